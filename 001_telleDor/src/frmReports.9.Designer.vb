@@ -1,0 +1,67 @@
+Partial Class frmReports
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents colBndVisible As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colBndMinWidth As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colBndWidth As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colBndFixed As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colBndOrder As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colBndOwnCols As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colRptID5 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colParaName As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colParaQry As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colIsActive As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colDomainID5 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colParaType As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colRptID6 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colDomainID6 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colComments As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colIsActive1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colCommentOrder As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colSummaryID As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colRptID7 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colDomainID7 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colQueryId1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colCaption As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colIsActive2 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colActivated_from As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents colCreated_By As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents chkIsPublic As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents cboRptType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents btnSetConditions As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LevelContainer As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents NavBarControl2 As DevExpress.XtraNavBar.NavBarControl
+    Friend WithEvents NavBarGroup1 As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents NavBarGroupControlContainer1 As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents btnLevelApply As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents chkIsTopRows As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkDetailTab As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtTopRows As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtTopColID As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents cboCardCaptionFormat As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtChildKeys As DevExpress.XtraEditors.PopupContainerEdit
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtParentKeys As DevExpress.XtraEditors.PopupContainerEdit
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents cboQueryID As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents cboBorderStyle As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cboViewType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtParentLevelID As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtLevelHead As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtRptLevelID As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents colrCount As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents btnGenCols As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents NavBarGroupControlContainer2 As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents miComments As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents txtRptComments As System.Windows.Forms.TextBox
+
+End Class
