@@ -1,0 +1,1 @@
+<%@ Application Codebehind="QBWS/Global.asax.cs" Inherits="QBWS.Global" %>

@@ -1,0 +1,1 @@
+<%@ WebService Language="c#" Codebehind="QBWS/QBWS.asmx.cs" Class="QBWS.QBService" %>
