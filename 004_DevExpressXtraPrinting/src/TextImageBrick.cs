@@ -105,9 +105,9 @@ namespace DevExpress.XtraPrinting {
 		/// throwing.
 		/// </summary>
 		Image GetImage() {
-			if(this.images == null || imageIndex < 0 || imageIndex >= ImageCollection.GetImageListImageCount(images))
+			if(this.images == null || imageIndex < 0 || imageIndex >= Utils.ImageCollection.GetImageListImageCount(images))
 				return null;
-			return ImageCollection.GetImageListImage(images, imageIndex);
+			return Utils.ImageCollection.GetImageListImage(images, imageIndex);
 		}
 		protected override void DrawObject(IGraphics gr, RectangleF rect) {
 			Brick.BrickPaint.DrawStringImage(gr, rect, ps.Gdi, this.Text, GetImage(), imageHorizAlignment);

@@ -253,7 +253,7 @@ namespace DevExpress.XtraPrinting {
 		}
 		#endregion
 		#region WEB
-		protected internal override Control GetHtmlControl(IScriptContainer scriptContainer, Rectangle bounds, Rectangle clipBounds) {
+		protected internal override System.Web.UI.Control GetHtmlControl(IScriptContainer scriptContainer, Rectangle bounds, Rectangle clipBounds) {
 			return CreateHtmlImageControl(scriptContainer, Style, Image, PictureBoxSizeMode.StretchImage);
 		}
 		#endregion

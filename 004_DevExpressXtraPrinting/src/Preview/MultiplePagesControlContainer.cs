@@ -104,13 +104,13 @@ namespace DevExpress.XtraPrinting.Preview {
 			base.OnMouseMove(e);
 			if(!canMouseSelect)
 				return;
-			Point point = PointToClient(Control.MousePosition);
+			Point point = PointToClient(MousePosition);
 			SetSelectionParams(point);
 			UpdateSelectionView(0, 0);
 		}
 		protected override void OnMouseDown(MouseEventArgs e) {
 			base.OnMouseDown(e);
-			Point point = PointToClient(Control.MousePosition);
+			Point point = PointToClient(MousePosition);
 			if(!GetPageRect(pages).Contains(point))
 				HideForm();
 		}

@@ -1,0 +1,118 @@
+// Stands in for the grid/printing library: how a grid view prints itself into a link's areas
+// (column headers, group and data rows, footer summaries), following its OptionsPrint.
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Linq;
+using DevExpress.Data;
+using DevExpress.XtraGrid.Columns;
+using DevExpress.XtraPrinting;
+using DevExpress.XtraPrinting.Native;
+
+namespace DevExpress.XtraGrid.Views.Grid {
+	public partial class GridView {
+		List<GridColumn> PrintColumns() { return VisibleColumns.Cast<GridColumn>().Where(c => OptionsView.ShowGroupedColumns || c.GroupIndex < 0).ToList(); }
+		int[] PrintWidths(List<GridColumn> cols, BrickGraphics graph, int indent) {
+			return CalcColumnWidths(cols, (int)graph.ClientPageSize.Width - indent, OptionsPrint.AutoWidth);
+		}
+		static int PrintRowHeight(Font font) { return (int)Math.Ceiling(Measurement.MeasureString(Measurement.FontMeasureGlyph, font, GraphicsUnit.Pixel).Height) + 6; }
+		Color PrintBack(string element, Color fallback) {
+			if(!OptionsPrint.UsePrintStyles) return fallback;
+			if(PrintStyles.Contains(element) && !PrintStyles[element].BackColor.IsEmpty) return PrintStyles[element].BackColor;
+			var a = AppearancePrint[element];
+			return a.Options.UseBackColor ? a.BackColor : fallback;
+		}
+		BorderSide CellSides() {
+			BorderSide s = BorderSide.None;
+			if(OptionsPrint.PrintHorzLines) s |= BorderSide.Top | BorderSide.Bottom;
+			if(OptionsPrint.PrintVertLines) s |= BorderSide.Left | BorderSide.Right;
+			return s;
+		}
+
+		protected internal override void CreatePrintArea(string areaName, BrickGraphics graph) {
+			switch(areaName) {
+				case "DetailHeader": if(OptionsPrint.PrintHeader) PrintHeader(graph); break;
+				case "Detail": PrintRows(graph); break;
+				case "DetailFooter": if(OptionsPrint.PrintFooter && OptionsView.ShowFooter) PrintFooter(graph); break;
+			}
+		}
+		void PrintHeader(BrickGraphics graph) {
+			List<GridColumn> cols = PrintColumns();
+			int indent = GroupCount * 16;
+			int[] w = PrintWidths(cols, graph, indent);
+			Font font = graph.DefaultFont;
+			int h = PrintRowHeight(font);
+			graph.BackColor = PrintBack("HeaderPanel", Color.LightGray);
+			float x = indent;
+			for(int i = 0; i < cols.Count; i++) {
+				TextBrick b = graph.DrawString(cols[i].GetTextCaption(), Color.Black, new RectangleF(x, 0, w[i], h), BorderSide.All);
+				b.Font = font;
+				x += w[i];
+			}
+			graph.BackColor = Color.Transparent;
+		}
+		// The rows to print: all groups expanded when ExpandAllGroups is set, otherwise the rows as shown.
+		IEnumerable<int> PrintRowHandles() {
+			if(!OptionsPrint.ExpandAllGroups || GroupCount == 0) {
+				for(int i = 0; i < RowCount; i++) yield return GetVisibleRowHandle(i);
+				yield break;
+			}
+			var groups = DataController.Groups;
+			for(int gi = 0; gi < groups.Count; gi++) {
+				yield return groups[gi].Handle;
+				bool leaf = gi + 1 >= groups.Count || groups[gi + 1].Level <= groups[gi].Level;
+				if(leaf) for(int r = groups[gi].ChildStart; r < groups[gi].ChildStart + groups[gi].ChildCount; r++) yield return r;
+			}
+		}
+		void PrintRows(BrickGraphics graph) {
+			List<GridColumn> cols = PrintColumns();
+			int indent = GroupCount * 16;
+			int[] w = PrintWidths(cols, graph, indent);
+			Font font = graph.DefaultFont;
+			float y = 0;
+			BorderSide sides = CellSides();
+			int rowIndex = 0;
+			foreach(int handle in PrintRowHandles()) {
+				if(IsGroupRow(handle)) {
+					int level = GetRowLevel(handle);
+					graph.BackColor = PrintBack("GroupRow", Color.Gainsboro);
+					TextBrick gb = graph.DrawString(GetGroupRowDisplayText(handle), Color.Black, new RectangleF(level * 16, y, w.Sum() + indent - level * 16, PrintRowHeight(font)), sides);
+					gb.Font = font;
+					graph.BackColor = Color.Transparent;
+					y += gb.Rect.Height;
+					continue;
+				}
+				bool odd = (rowIndex++ % 2) == 1;
+				graph.BackColor = odd && OptionsPrint.EnableAppearanceOddRow ? PrintBack("OddRow", Color.WhiteSmoke) : !odd && OptionsPrint.EnableAppearanceEvenRow ? PrintBack("EvenRow", Color.White) : Color.Transparent;
+				TableCellList cells = new TableCellList();
+				float x = indent;
+				for(int i = 0; i < cols.Count; i++) {
+					TextBrick b = graph.DrawString(GetRowCellDisplayText(handle, cols[i]), Color.Black, new RectangleF(x, y, w[i], PrintRowHeight(font)), sides);
+					b.Font = font;
+					b.TextValue = GetRowCellValue(handle, cols[i]);
+					object v = b.TextValue;
+					if(v is decimal || v is double || v is int || v is long || v is float || v is short) b.StringFormat = new BrickStringFormat(StringAlignment.Far, StringAlignment.Center);
+					cells.Add(b);
+					x += w[i];
+				}
+				graph.BackColor = Color.Transparent;
+				y += cells.Count > 0 ? cells.Height : PrintRowHeight(font);
+			}
+		}
+		void PrintFooter(BrickGraphics graph) {
+			List<GridColumn> cols = PrintColumns();
+			int indent = GroupCount * 16;
+			int[] w = PrintWidths(cols, graph, indent);
+			Font font = graph.DefaultFont;
+			graph.BackColor = PrintBack("FooterPanel", Color.LightGray);
+			float x = indent;
+			for(int i = 0; i < cols.Count; i++) {
+				TextBrick b = graph.DrawString(GetColumnSummaryText(cols[i]), Color.Black, new RectangleF(x, 0, w[i], PrintRowHeight(font)), BorderSide.All);
+				b.Font = font;
+				b.StringFormat = new BrickStringFormat(StringAlignment.Far, StringAlignment.Center);
+				x += w[i];
+			}
+			graph.BackColor = Color.Transparent;
+		}
+	}
+}
