@@ -48,6 +48,8 @@ namespace DevExpress.Data {
 		public IList<KeyValuePair<string, ColumnSortOrder>> SortInfo { get; set; }
 		public IList<string> GroupInfo { get; set; }
 		public Func<int, bool> ExtraRowFilter { get; set; }
+		// Maps a group field's value to its group key (date parts for interval grouping).
+		public IDictionary<string, Func<object, object>> GroupKeys { get; set; }
 
 		public void SetDataSource(object dataSource, string dataMember) {
 			DataSource = dataSource; DataMember = dataMember ?? string.Empty;
@@ -172,11 +174,13 @@ namespace DevExpress.Data {
 		string GroupKey(GroupRowInfo g) { return g.Level + "|" + g.FieldName + "|" + Convert.ToString(g.Value) + "|" + g.ChildStart; }
 		void BuildLevel(int level, int start, int end, string parentKey, Dictionary<string, bool> oldExpanded) {
 			PropertyDescriptor pd = Columns[GroupInfo[level]];
+			Func<object, object> key;
+			if(GroupKeys == null || !GroupKeys.TryGetValue(GroupInfo[level], out key)) key = v => v;
 			int i = start;
 			while(i < end) {
-				object v = pd == null ? null : pd.GetValue(list[rows[i]]);
+				object v = key(pd == null ? null : pd.GetValue(list[rows[i]]));
 				int j = i + 1;
-				while(j < end && CompareValues(v, pd == null ? null : pd.GetValue(list[rows[j]])) == 0) j++;
+				while(j < end && CompareValues(v, key(pd == null ? null : pd.GetValue(list[rows[j]]))) == 0) j++;
 				GroupRowInfo g = new GroupRowInfo { Level = level, FieldName = GroupInfo[level], Value = v, ChildStart = i, ChildCount = j - i, Expanded = AllGroupsExpanded };
 				bool e; if(oldExpanded.TryGetValue(GroupKey(g), out e)) g.Expanded = e;
 				g.Handle = -(groups.Count + 1);

@@ -57,14 +57,10 @@ namespace DevExpress.XtraEditors {
 			inner.KeyDown += (s, e) => OnKeyDown(e);
 			inner.KeyUp += (s, e) => OnKeyUp(e);
 			inner.KeyPress += (s, e) => OnKeyPress(e);
-			inner.Enter += (s, e) => OnEnter(e);
-			inner.Leave += (s, e) => OnLeave(e);
 			inner.Click += (s, e) => OnClick(e);
 			inner.DoubleClick += (s, e) => OnDoubleClick(e);
 			inner.MouseDown += (s, e) => OnMouseDown(e);
 			inner.MouseUp += (s, e) => OnMouseUp(e);
-			inner.Validating += (s, e) => OnValidating(e);
-			inner.Validated += (s, e) => OnValidated(e);
 			inner.GotFocus += (s, e) => OnGotFocus(e);
 			inner.LostFocus += (s, e) => OnLostFocus(e);
 		}

@@ -17,7 +17,7 @@ namespace DevExpress.XtraEditors {
 		public void Insert(int index, object item) { Items.Insert(index, item); }
 		public void Remove(object item) { Items.Remove(item); }
 		public void RemoveAt(int index) { Items.RemoveAt(index); }
-		public void Clear() { Items.Clear(); }
+		public void Clear() { if(owner.DataSource != null) owner.DataSource = null; else Items.Clear(); }
 		public bool Contains(object item) { return Items.Contains(item); }
 		public int IndexOf(object item) { return Items.IndexOf(item); }
 		public void BeginUpdate() { owner.BeginUpdate(); }

@@ -109,6 +109,8 @@ namespace DevExpress.XtraGrid {
 			vScroll.Scroll += (s, e) => { ColumnView v = DefaultView as ColumnView; if(v != null) v.TopRowIndex = vScroll.Value; };
 			Controls.Add(vScroll);
 			Size = new Size(400, 200);
+			// The navigator's EndEdit button posts the cell being edited and ends the row edit.
+			embeddedNavigator.Buttons.EndEdit.Click += (s, e) => { ColumnView v = (focusedView ?? mainView) as ColumnView; if(v != null) v.UpdateCurrentRow(); };
 		}
 		public UserLookAndFeel LookAndFeel { get { return lookAndFeel; } }
 		public ControlNavigator EmbeddedNavigator { get { return embeddedNavigator; } }
@@ -132,6 +134,7 @@ namespace DevExpress.XtraGrid {
 			get { return mainView; }
 			set {
 				if(mainView == value) return;
+				if(mainView != null && value != null) views.Remove(mainView);
 				mainView = value;
 				if(value != null) {
 					AttachView(value);
@@ -195,6 +198,7 @@ namespace DevExpress.XtraGrid {
 		protected override void OnMouseUp(MouseEventArgs e) { base.OnMouseUp(e); if(mainView != null) mainView.RaiseMouseUp(e); }
 		protected override void OnClick(EventArgs e) { base.OnClick(e); if(mainView != null) mainView.RaiseClick(e); }
 		protected override void OnDoubleClick(EventArgs e) { base.OnDoubleClick(e); if(mainView != null) mainView.RaiseDoubleClick(e); }
+		protected override void OnMouseDoubleClick(MouseEventArgs e) { base.OnMouseDoubleClick(e); if(mainView != null) mainView.OnMouseDoubleClickCore(e); }
 		protected override void OnMouseWheel(MouseEventArgs e) { base.OnMouseWheel(e); if(mainView != null) mainView.OnMouseWheelCore(e); UpdateScrollBar(); }
 		protected override bool IsInputKey(Keys keyData) {
 			Keys k = keyData & Keys.KeyCode;

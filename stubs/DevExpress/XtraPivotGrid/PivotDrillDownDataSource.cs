@@ -30,6 +30,5 @@ namespace DevExpress.XtraPivotGrid
         readonly DataRow row;
         internal PivotDrillDownDataRow(DataRow row) { this.row = row; }
         public object this[PivotGridField field] => row[field.FieldName];
-        public object this[string fieldName] => row[fieldName];
     }
 }

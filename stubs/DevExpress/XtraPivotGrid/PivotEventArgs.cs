@@ -18,8 +18,6 @@ namespace DevExpress.XtraPivotGrid
     {
         readonly PivotCellInfo cell;
         internal PivotCellEventArgs(PivotCellInfo cell) { this.cell = cell; }
-        public object Value => cell.Value;
-        public PivotGridField DataField => cell.DataField;
         /// <summary>The source rows behind the cell.</summary>
         public PivotDrillDownDataSource CreateDrillDownDataSource() => new PivotDrillDownDataSource(cell.Rows, cell.Table);
     }

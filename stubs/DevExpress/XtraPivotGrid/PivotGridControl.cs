@@ -50,7 +50,7 @@ namespace DevExpress.XtraPivotGrid
         public PivotGridFormatConditionCollection FormatConditions { get; }
         public PivotGridOptionsView OptionsView { get; }
         public PivotGridOptionsDataField OptionsDataField { get; } = new PivotGridOptionsDataField();
-        public PivotGridData Data { get; }
+        internal PivotGridData Data { get; }
 
         /// <summary>The laid-out table as last computed.</summary>
         public PivotViewInfo ViewInfo { get; private set; } = new PivotViewInfo();

@@ -101,7 +101,6 @@ namespace DevExpress.XtraPivotGrid
         readonly PivotGridField owner;
         internal PivotGridCustomTotalCollection(PivotGridField owner) { this.owner = owner; }
         public int Count => items.Count;
-        public PivotSummaryType this[int index] => items[index];
         public void Add(PivotSummaryType summaryType) { items.Add(summaryType); owner.Changed(); }
         public void RemoveAt(int index) { items.RemoveAt(index); owner.Changed(); }
         public void Clear() { items.Clear(); owner.Changed(); }

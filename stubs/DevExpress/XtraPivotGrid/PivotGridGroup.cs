@@ -19,8 +19,6 @@ namespace DevExpress.XtraPivotGrid
     public class PivotGridGroupFieldCollection : IEnumerable
     {
         readonly List<PivotGridField> items = new List<PivotGridField>();
-        public int Count => items.Count;
-        public PivotGridField this[int index] => items[index];
         public void Add(PivotGridField field) => items.Add(field);
         public IEnumerator GetEnumerator() => items.GetEnumerator();
     }

@@ -13,7 +13,9 @@ namespace DevExpress.XtraEditors.Repository {
 		public string Name { get { return Site != null ? Site.Name : name; } set { name = value; } }
 		string name = string.Empty;
 		public bool AutoHeight { get; set; }
-		public bool ReadOnly { get; set; }
+		bool readOnly;
+		public bool ReadOnly { get { return readOnly; } set { readOnly = value; Changed(); } }
+		protected void Changed() { if(OwnerEdit != null) OwnerEdit.OnPropertiesChanged(); }
 		public BorderStyles BorderStyle { get; set; }
 		public AppearanceObject Appearance { get { return appearance; } }
 		public AppearanceObject AppearanceFocused { get; } = new AppearanceObject();
@@ -36,8 +38,9 @@ namespace DevExpress.XtraEditors.Repository {
 		public void Remove(RepositoryItem item) { List.Remove(item); }
 	}
 	public class RepositoryItemTextEdit : RepositoryItem {
-		public int MaxLength { get; set; }
-		public char PasswordChar { get; set; }
+		int maxLength; char passwordChar;
+		public int MaxLength { get { return maxLength; } set { maxLength = value; Changed(); } }
+		public char PasswordChar { get { return passwordChar; } set { passwordChar = value; Changed(); } }
 		public bool UseSystemPasswordChar { get; set; }
 		public System.Windows.Forms.CharacterCasing CharacterCasing { get; set; }
 		public FormatInfoLite DisplayFormat { get; } = new FormatInfoLite();
@@ -56,7 +59,8 @@ namespace DevExpress.XtraEditors.Repository {
 	public class RepositoryItemButtonEdit : RepositoryItemTextEdit {
 		readonly EditorButtonCollection buttons = new EditorButtonCollection();
 		public EditorButtonCollection Buttons { get { return buttons; } }
-		public TextEditStyles TextEditStyle { get; set; }
+		TextEditStyles textEditStyle;
+		public TextEditStyles TextEditStyle { get { return textEditStyle; } set { textEditStyle = value; Changed(); } }
 		public event ButtonPressedEventHandler ButtonClick;
 		internal void RaiseButtonClick(object sender, ButtonPressedEventArgs e) { if(ButtonClick != null) ButtonClick(sender, e); }
 	}

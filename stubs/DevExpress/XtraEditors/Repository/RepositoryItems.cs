@@ -5,8 +5,9 @@ using DevExpress.XtraEditors.Controls;
 
 namespace DevExpress.XtraEditors.Repository {
 	public class RepositoryItemCheckEdit : RepositoryItem {
-		public string Caption { get; set; } = string.Empty;
-		public bool AllowGrayed { get; set; }
+		string caption = string.Empty; bool allowGrayed;
+		public string Caption { get { return caption; } set { caption = value ?? string.Empty; Changed(); } }
+		public bool AllowGrayed { get { return allowGrayed; } set { allowGrayed = value; Changed(); } }
 		public object ValueChecked { get; set; } = true;
 		public object ValueUnchecked { get; set; } = false;
 	}

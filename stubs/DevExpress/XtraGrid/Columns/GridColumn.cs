@@ -35,8 +35,7 @@ namespace DevExpress.XtraGrid.Columns {
 	public class ColumnFilterInfo {
 		public ColumnFilterInfo() { Type = ColumnFilterType.None; }
 		public ColumnFilterInfo(object value) : this() { Value = value; Type = ColumnFilterType.Value; }
-		public ColumnFilterInfo(string filterString) : this() { FilterString = filterString; Type = ColumnFilterType.Custom; }
-		public ColumnFilterInfo(string filterString, string displayText) : this(filterString) { DisplayText = displayText; }
+		public ColumnFilterInfo(string filterString, string displayText) : this() { FilterString = filterString; Type = ColumnFilterType.Custom; DisplayText = displayText; }
 		public ColumnFilterType Type { get; private set; }
 		public object Value { get; private set; }
 		public string FilterString { get; private set; }

@@ -68,6 +68,12 @@ namespace DevExpress.XtraGrid.Views.Base {
 		protected internal virtual void CreatePrintArea(string areaName, DevExpress.XtraPrinting.BrickGraphics graph) { }
 		protected internal virtual void OnDataSourceChanged() { }
 		public virtual BaseView CreateInstance() { return (BaseView)Activator.CreateInstance(GetType()); }
-		public virtual void Assign(BaseView v, bool copyEvents) { if(v == null) return; ViewCaption = v.ViewCaption; LevelName = v.LevelName; Tag = v.Tag; }
+		public virtual void Assign(BaseView v, bool copyEvents) {
+			if(v == null) return;
+			ViewCaption = v.ViewCaption; LevelName = v.LevelName; Tag = v.Tag; BorderStyle = v.BorderStyle;
+			if(!copyEvents) return;
+			KeyDown += v.KeyDown; KeyUp += v.KeyUp; KeyPress += v.KeyPress; MouseDown += v.MouseDown; MouseUp += v.MouseUp;
+			Click += v.Click; DoubleClick += v.DoubleClick; GotFocus += v.GotFocus; LostFocus += v.LostFocus;
+		}
 	}
 }

@@ -7,6 +7,7 @@ using System.ComponentModel;
 using System.Data;
 using System.Linq;
 using DevExpress.Data;
+using DevExpress.XtraGrid;
 using DevExpress.XtraGrid.Columns;
 using ListBindingHelper = System.Windows.Forms.ListBindingHelper;
 
@@ -55,9 +56,16 @@ namespace DevExpress.XtraGrid.Views.Base {
 		internal void SetDataSourceCore(object source, string member) {
 			dataSource = source;
 			dataController.SetDataSource(source, member);
-			if(columns.Count == 0 && AllowAutoPopulateColumns && dataController.Properties != null) PopulateColumns();
+			// Columns are made from the data only once the view is initialized, so designer columns are not doubled.
+			if(columns.Count == 0 && AllowAutoPopulateColumns && dataController.Properties != null && IsInitialized) PopulateColumns();
 			ApplySortAndGroup();
 			ResetFocus();
+		}
+		protected override void OnEndInit() {
+			if(columns.Count == 0 && AllowAutoPopulateColumns && dataController.Properties != null) PopulateColumns();
+			ApplySortAndGroup();
+			if(RowCount > 0 && !IsValidRowHandle(focusedRowHandle)) SetFocusedRowHandleCore(GetVisibleRowHandle(0), focusedRowHandle);
+			LayoutChanged();
 		}
 		protected virtual bool AllowAutoPopulateColumns { get { return OptionsBehavior.AutoPopulateColumns; } }
 		void ResetFocus() {
@@ -152,6 +160,15 @@ namespace DevExpress.XtraGrid.Views.Base {
 			foreach(GridColumn c in SortedColumns) sort.Add(new KeyValuePair<string, ColumnSortOrder>(c.FieldName, c.SortOrder));
 			var groups = new List<string>();
 			foreach(GridColumn c in GroupedColumns) groups.Add(c.FieldName);
+			var keys = new Dictionary<string, Func<object, object>>();
+			foreach(GridColumn c in GroupedColumns) {
+				ColumnGroupInterval gi = c.GroupInterval;
+				if(gi == ColumnGroupInterval.Date) keys[c.FieldName] = v => v is DateTime ? (object)((DateTime)v).Date : v;
+				else if(gi == ColumnGroupInterval.DateMonth) keys[c.FieldName] = v => v is DateTime ? (object)new DateTime(((DateTime)v).Year, ((DateTime)v).Month, 1) : v;
+				else if(gi == ColumnGroupInterval.DateYear) keys[c.FieldName] = v => v is DateTime ? (object)new DateTime(((DateTime)v).Year, 1, 1) : v;
+				else if(gi == ColumnGroupInterval.Alphabetical) keys[c.FieldName] = v => v == null || v is DBNull || Convert.ToString(v).Length == 0 ? v : Convert.ToString(v).Substring(0, 1).ToUpper();
+			}
+			dataController.GroupKeys = keys;
 			dataController.SortInfo = sort;
 			dataController.GroupInfo = groups;
 			dataController.FilterExpression = BuildFilter();
@@ -311,6 +328,17 @@ namespace DevExpress.XtraGrid.Views.Base {
 			int page = Math.Max(1, VisualClientPageRowCount - 1);
 			if(vi >= topRowIndex + page) topRowIndex = vi - page + 1;
 			if(invalidate) Invalidate();
+		}
+		// A detail clone takes the template's options and, when asked, its event handlers.
+		public override void Assign(BaseView v, bool copyEvents) {
+			base.Assign(v, copyEvents);
+			ColumnView cv = v as ColumnView;
+			if(cv == null) return;
+			OptionsBehavior.Editable = cv.OptionsBehavior.Editable;
+			OptionsSelection.MultiSelect = cv.OptionsSelection.MultiSelect;
+			if(!copyEvents) return;
+			FocusedRowChanged += cv.FocusedRowChanged; FocusedColumnChanged += cv.FocusedColumnChanged; CellValueChanged += cv.CellValueChanged;
+			SelectionChanged += cv.SelectionChanged; InitNewRow += cv.InitNewRow; RowUpdated += cv.RowUpdated; ValidateRow += cv.ValidateRow;
 		}
 		public event FocusedRowChangedEventHandler FocusedRowChanged;
 		public event FocusedColumnChangedEventHandler FocusedColumnChanged;

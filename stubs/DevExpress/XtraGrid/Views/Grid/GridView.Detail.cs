@@ -76,6 +76,7 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			view.ParentView = this;
 			view.SourceView = template;
 			view.SourceRowHandle = rowHandle;
+			view.LevelName = GetRelationNameCore(rowHandle, relationIndex);
 			if(GridControl != null) view.SetGridControl(GridControl);
 			ColumnView cv = view as ColumnView;
 			if(cv != null) {

@@ -6,12 +6,14 @@ using System.Linq;
 using System.Windows.Forms;
 using DevExpress.Data;
 using DevExpress.XtraGrid.Columns;
+using DevExpress.XtraGrid.Views.Base;
 using DevExpress.XtraGrid.Views.Grid.ViewInfo;
 
 namespace DevExpress.XtraGrid.Views.Grid {
 	public partial class GridView {
 		const int IndicatorWidth = 14, GroupIndent = 16;
 		readonly Dictionary<GridColumn, Rectangle> headerRects = new Dictionary<GridColumn, Rectangle>();
+		readonly Dictionary<BaseView, Rectangle> detailRects = new Dictionary<BaseView, Rectangle>();
 
 		int RowHeightFor(Font font) { return RowHeight > 0 ? RowHeight : font.Height + 6; }
 		internal int[] CalcColumnWidths(IList<GridColumn> cols, int available, bool autoWidth) {
@@ -28,6 +30,7 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			int rowHeight = RowHeightFor(font);
 			viewInfo.Clear();
 			headerRects.Clear();
+			detailRects.Clear();
 			viewInfo.RowHeight = rowHeight;
 			Rectangle r = bounds;
 			using(Brush back = new SolidBrush(SystemColors.Window)) g.FillRectangle(back, r);
@@ -94,6 +97,18 @@ namespace DevExpress.XtraGrid.Views.Grid {
 					if(focused) TextRenderer.DrawText(g, "\u25BA", font, ir, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
 				}
 				y += rr.Height;
+				BaseView detail = group ? null : GetVisibleDetailView(handle);
+				if(detail != null && y < rows.Bottom) {
+					int rowsShown = detail is DevExpress.XtraGrid.Views.Base.ColumnView ? ((DevExpress.XtraGrid.Views.Base.ColumnView)detail).RowCount : 0;
+					int height = Math.Min(DetailHeight > 0 ? DetailHeight : 350, (rowsShown + 2) * rowHeight + (detail is GridView && ((GridView)detail).OptionsView.ShowGroupPanel ? rowHeight + 8 : 0));
+					Rectangle dr = new Rectangle(rows.X + indicator + 16, y, rows.Width - indicator - 16, Math.Min(height, rows.Bottom - y));
+					Region clip = g.Clip;
+					g.SetClip(dr);
+					detail.Draw(g, dr);
+					detailRects[detail] = dr;
+					g.Clip = clip;
+					y += dr.Height;
+				}
 			}
 			if(OptionsView.ShowFooter) {
 				Rectangle fr = new Rectangle(r.X, rows.Bottom, r.Width, footerHeight);
@@ -131,7 +146,22 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			if(OptionsView.ShowHorzLines) g.DrawLine(SystemPens.ControlLight, cr.Left, cr.Bottom - 1, cr.Right - 1, cr.Bottom - 1);
 		}
 
+		// The widest of the caption and the first rows' texts.
+		protected internal override void BestFitColumn(GridColumn column) {
+			Font font = GridControl != null ? GridControl.Font : Control.DefaultFont;
+			int width = TextRenderer.MeasureText(column.GetTextCaption(), font).Width + 16;
+			for(int i = 0; i < Math.Min(DataRowCount, 500); i++) width = Math.Max(width, TextRenderer.MeasureText(GetRowCellDisplayText(i, column), font).Width + 8);
+			column.Width = width;
+		}
 		protected internal override void OnMouseDownCore(MouseEventArgs e) {
+			foreach(var kv in detailRects)
+				if(kv.Value.Contains(e.Location)) {
+					if(GridControl != null) GridControl.FocusedView = kv.Key;
+					kv.Key.OnMouseDownCore(e);
+					Invalidate();
+					return;
+				}
+			if(GridControl != null && ParentView == null) GridControl.FocusedView = this;
 			foreach(var kv in headerRects)
 				if(kv.Value.Contains(e.Location)) {
 					FocusedColumn = kv.Key;
@@ -148,8 +178,9 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			if((Control.ModifierKeys & Keys.Control) != 0 && OptionsSelection.MultiSelect) { if(IsRowSelected(ri.RowHandle)) UnselectRow(ri.RowHandle); else SelectRow(ri.RowHandle); return; }
 			FocusedRowHandle = ri.RowHandle;
 			if(ri.IsGroupRow) SetRowExpanded(ri.RowHandle, !GetRowExpanded(ri.RowHandle));
-			int x = e.X - (OptionsView.ShowIndicator ? IndicatorWidth : 0);
 			foreach(var kv in headerRects) if(e.X >= kv.Value.Left && e.X < kv.Value.Right) { FocusedColumn = kv.Key; break; }
+			if(!ri.IsGroupRow && FocusedColumn != null && FocusedColumn.ColumnType == typeof(bool) && CanEdit(FocusedColumn)) ShowEditor();
+			if(!ri.IsGroupRow && OptionsView.ShowIndicator && e.X < viewInfo.ViewRects.Rows.X + IndicatorWidth && GetRelationCount(ri.RowHandle) > 0) SetMasterRowExpanded(ri.RowHandle, !GetMasterRowExpanded(ri.RowHandle));
 		}
 		void ShowColumnMenu(GridColumn column, Point location) {
 			if(!OptionsMenu.EnableColumnMenu) return;

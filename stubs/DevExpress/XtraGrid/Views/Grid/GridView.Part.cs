@@ -205,7 +205,13 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			GroupRowInfo g = DataController.GetGroup(rowHandle);
 			if(g == null) return string.Empty;
 			GridColumn c = Columns.ColumnByFieldName(g.FieldName);
-			string text = (c == null ? g.FieldName : c.GetTextCaption()) + ": " + (c == null ? Convert.ToString(g.Value) : c.DisplayFormat.GetDisplayText(g.Value));
+			string value = c == null ? Convert.ToString(g.Value) : c.DisplayFormat.GetDisplayText(g.Value);
+			if(c != null && g.Value is DateTime) {
+				if(c.GroupInterval == ColumnGroupInterval.DateMonth) value = ((DateTime)g.Value).ToString("MMMM yyyy");
+				else if(c.GroupInterval == ColumnGroupInterval.DateYear) value = ((DateTime)g.Value).ToString("yyyy");
+				else if(c.GroupInterval == ColumnGroupInterval.Date) value = ((DateTime)g.Value).ToShortDateString();
+			}
+			string text = (c == null ? g.FieldName : c.GetTextCaption()) + ": " + value;
 			string summary = GetGroupSummaryText(rowHandle);
 			return summary.Length > 0 ? text + " " + summary : text;
 		}
@@ -214,7 +220,6 @@ namespace DevExpress.XtraGrid.Views.Grid {
 		internal string GetGroupSummaryText(int groupHandle) {
 			var parts = new List<string>();
 			foreach(GridGroupSummaryItem item in groupSummary) {
-				if(item.ShowInGroupColumnFooter != null) continue;
 				object v = CalcSummary(item.SummaryType, item.FieldName, DataController.GetChildRows(groupHandle));
 				parts.Add(item.GetDisplayText(v));
 			}

@@ -6,6 +6,7 @@ using System.Drawing;
 using System.Linq;
 using DevExpress.Data;
 using DevExpress.XtraGrid.Columns;
+using DevExpress.XtraGrid.Views.Base;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraPrinting.Native;
 
@@ -64,19 +65,21 @@ namespace DevExpress.XtraGrid.Views.Grid {
 				if(leaf) for(int r = groups[gi].ChildStart; r < groups[gi].ChildStart + groups[gi].ChildCount; r++) yield return r;
 			}
 		}
-		void PrintRows(BrickGraphics graph) {
+		void PrintRows(BrickGraphics graph) { float y = 0; PrintRowsAt(graph, 0, ref y); }
+		// Prints this view's rows from y on, starting x0 to the right; with PrintDetails the open (or, with
+		// ExpandAllDetails, all) detail views follow their master row, indented, with their own headers.
+		void PrintRowsAt(BrickGraphics graph, float x0, ref float y) {
 			List<GridColumn> cols = PrintColumns();
 			int indent = GroupCount * 16;
-			int[] w = PrintWidths(cols, graph, indent);
+			int[] w = CalcColumnWidths(cols, (int)(graph.ClientPageSize.Width - x0) - indent, OptionsPrint.AutoWidth);
 			Font font = graph.DefaultFont;
-			float y = 0;
 			BorderSide sides = CellSides();
 			int rowIndex = 0;
 			foreach(int handle in PrintRowHandles()) {
 				if(IsGroupRow(handle)) {
 					int level = GetRowLevel(handle);
 					graph.BackColor = PrintBack("GroupRow", Color.Gainsboro);
-					TextBrick gb = graph.DrawString(GetGroupRowDisplayText(handle), Color.Black, new RectangleF(level * 16, y, w.Sum() + indent - level * 16, PrintRowHeight(font)), sides);
+					TextBrick gb = graph.DrawString(GetGroupRowDisplayText(handle), Color.Black, new RectangleF(x0 + level * 16, y, w.Sum() + indent - level * 16, PrintRowHeight(font)), sides);
 					gb.Font = font;
 					graph.BackColor = Color.Transparent;
 					y += gb.Rect.Height;
@@ -85,7 +88,7 @@ namespace DevExpress.XtraGrid.Views.Grid {
 				bool odd = (rowIndex++ % 2) == 1;
 				graph.BackColor = odd && OptionsPrint.EnableAppearanceOddRow ? PrintBack("OddRow", Color.WhiteSmoke) : !odd && OptionsPrint.EnableAppearanceEvenRow ? PrintBack("EvenRow", Color.White) : Color.Transparent;
 				TableCellList cells = new TableCellList();
-				float x = indent;
+				float x = x0 + indent;
 				for(int i = 0; i < cols.Count; i++) {
 					TextBrick b = graph.DrawString(GetRowCellDisplayText(handle, cols[i]), Color.Black, new RectangleF(x, y, w[i], PrintRowHeight(font)), sides);
 					b.Font = font;
@@ -97,6 +100,27 @@ namespace DevExpress.XtraGrid.Views.Grid {
 				}
 				graph.BackColor = Color.Transparent;
 				y += cells.Count > 0 ? cells.Height : PrintRowHeight(font);
+				if(OptionsPrint.PrintDetails) PrintDetailsOf(graph, handle, x0 + indent + 16, ref y);
+			}
+		}
+		void PrintDetailsOf(BrickGraphics graph, int handle, float x0, ref float y) {
+			int count = GetRelationCount(handle);
+			for(int r = 0; r < count; r++) {
+				BaseView open = GetDetailView(handle, r);
+				if(open == null && !OptionsPrint.ExpandAllDetails) continue;
+				GridView detail = (open ?? CreateDetailView(handle, r)) as GridView;
+				if(detail == null) continue;
+				if(detail.OptionsPrint.PrintHeader) {
+					List<GridColumn> cols = detail.PrintColumns();
+					int[] w = detail.CalcColumnWidths(cols, (int)(graph.ClientPageSize.Width - x0), detail.OptionsPrint.AutoWidth);
+					graph.BackColor = detail.PrintBack("HeaderPanel", Color.LightGray);
+					float x = x0;
+					float h = PrintRowHeight(graph.DefaultFont);
+					for(int i = 0; i < cols.Count; i++) { graph.DrawString(cols[i].GetTextCaption(), Color.Black, new RectangleF(x, y, w[i], h), BorderSide.All).Font = graph.DefaultFont; x += w[i]; }
+					graph.BackColor = Color.Transparent;
+					y += h;
+				}
+				detail.PrintRowsAt(graph, x0, ref y);
 			}
 		}
 		void PrintFooter(BrickGraphics graph) {
