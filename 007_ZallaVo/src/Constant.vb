@@ -1,4 +1,4 @@
-Module Constant
+Public Module Constant
     Public Const RPTALIGNLEFT = 1
     Public Const RPTALIGNCENTER = 2
     Public Const RPTALIGNRIGHT = 3

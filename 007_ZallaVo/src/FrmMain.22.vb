@@ -468,7 +468,7 @@ Partial Public Class FrmMain
     End Sub
 
 
-    Private Sub btnclose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub btnclose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnexit.ItemClick
         Me.Close()
     End Sub
 

@@ -290,14 +290,14 @@ Partial Public Class FrmMain
 
     Private Sub mnualpha_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
     End Sub
-    Private Sub mnusavelay_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub mnusavelay_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnusavelay.ItemClick
         Dim filename As String
         filename = ShowSaveFileDialog("Xml Layout Save", "xml Layout File|*.xml")
         SaveLayoutToXml(filename, CurrentView)
 
 
     End Sub
-    Private Sub mnurestorelay_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub mnurestorelay_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnurestorelay.ItemClick
         Dim fileopen As New OpenFileDialog
         fileopen.Filter = "(*.xml)|*.xml"
         If fileopen.ShowDialog() = DialogResult.OK Then

@@ -388,7 +388,7 @@ Err_Handler:
                 Exit Function
             End If
             For i = 1 To n - 1
-                i2 = InStr(i1 + 1, Search, Delimiter)
+                i2 = InStr(CInt(i1) + 1, Search, Delimiter)
                 If i2 = 0 Then 'last element
                     If i = n - 1 Then
                         ParseString = Microsoft.VisualBasic.Mid(Search, i1 + 1)

@@ -58,7 +58,7 @@ L1:
         With MyCn
             .ConnectionString = ConnectionString & sDatasource
             ' In Access mode the whole string is replaced, so sDatasource has no effect there.
-            If gSvr = clsServer.svrServerName.svrAcces Then
+            If gSvr = clsServer.svrServerName.svrAccess Then
                 .ConnectionString = "Provider=Jet OLEDB:Database; Password=<password>"
             End If
             .Open()
@@ -86,24 +86,24 @@ L0:
 
         Try
             Select Case gsvr
-                Case clsServer.svrServerName.svrAcces
+                Case clsServer.svrServerName.svrAccess
                     mcn.connectionstring = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & Trim(sDatabaseSource) & ";Jet OLEDB:Database Password=" & pass
-                Case clsServer.svrServerName.svrMicroSoftSQl
+                Case clsServer.svrServerName.svrSQLServer
                     mcn.connectionstring = "Provider=sqloledb;Data Source=" & Trim(sDatabaseSource) & ";Initial Catalog=" & Trim(myDatabasename) & ";User Id=" & Trim(uname) & ";Password=" & Trim(pass)
                 Case clsServer.svrServerName.svrSybase
                     mcn.connectionstring = "Provider=Sybase ASE OLE DB Provider;Data Source=" & Trim(sDatabaseSource) & ";Server Name=" & Trim(myServername) & ";Database=" & Trim(myDatabasename) & ";User ID=" & Trim(uname) & ";Password=" & Trim(pass)
-                Case clsServer.svrServerName.svrOracle8
+                Case clsServer.svrServerName.svrOracle
                     mcn.connectionstring = "Provider=msdaora;Data Source=" & Trim(sDatabaseSource) & ";User ID=" & Trim(uname) & ";Password=" & Trim(pass)
-                Case clsServer.svrServerName.svrVFP6
+                Case clsServer.svrServerName.svrVfp
                     mcn.connectionstring = "Provider=VFPOLEDB.1;Data Source =" & Trim(sDatabaseSource)
-                Case clsServer.svrServerName.svrxbase
+                Case clsServer.svrServerName.svrDOSfp
                     mcn.connectionstring = "Provider=VFPOLEDB.1;Data Source =" & Trim(sDatabaseSource)
                 Case clsServer.svrServerName.svrMySql
                     ' The MySQL case does not use sDatabaseSource.
                     mcn.connectionstring = "Provider=MySQLProv;Data Source=mySQLDB;User Id=" & uname & ";Password=" & pass
-                Case clsServer.svrServerName.svrXls
+                Case clsServer.svrServerName.svrExcel
                     mcn.connectionstring = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Trim(sDatabaseSource) & ";Extended Properties=Excel 8.0;"
-                Case clsServer.svrServerName.svrMicroSoftSqlExp
+                Case clsServer.svrServerName.svrSQLExpress
                     ' SQL Express builds the server from ExSvrName plus the SQLEXPRESS instance
                     ' and takes sDatabaseSource as the catalog, ignoring uname and pass.
                     mcn.connectionstring = "Provider=sqloledb;Data Source=" & Trim(goSvr.ExSvrName) & "\SQLEXPRESS;Initial Catalog=" & Trim(sDatabaseSource) & ";User Id=sa;Password=<password>"

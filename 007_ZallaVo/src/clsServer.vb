@@ -1129,7 +1129,7 @@ ErrLayer:
 
     Sub New()
 
-        LogStartSec = GetTickCount()
+        LogStartSec = Environment.TickCount
         LogFinishSec = LogStartSec
         LogFinishTime = LogStartTime
 
