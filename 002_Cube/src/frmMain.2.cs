@@ -514,7 +514,7 @@ namespace Cube
 		{
 			// The export file name is built from the report id. Any old copy is deleted first so
 			// the export writes a new file.
-			string f = "c:\\tmp" + Constant.goSvr.RptId.Trim() + ".xls";
+			string f = Tmppath + "tmp" + Constant.goSvr.RptId.Trim() + ".xls";
 			if (System.IO.File.Exists(f))
 				System.IO.File.Delete(f);
 			ExportTo("Microsoft Excel Document", "Microsoft Excel|*.xls", "XLS", f, "Email");

@@ -18,9 +18,9 @@ namespace Cube
         private void btnEmailTEXT_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
         {
             string mailtext;
-            // The id is appended straight after "c:\tmp", so id R01 gives the file c:\tmpR01.txt,
-            // not a file inside a tmp folder.
-            mailtext = string.Concat("c:\\tmp" + Constant.goSvr.RptId.Trim(), ".txt");
+            // The id is appended straight after "tmp" in the temp folder, so id R01 gives the file
+            // tmpR01.txt there, not a file inside a tmp folder.
+            mailtext = string.Concat(Tmppath + "tmp" + Constant.goSvr.RptId.Trim(), ".txt");
             // A leftover file is removed first so the attachment holds only this export.
             if (global::System.IO.File.Exists(mailtext))
             {
@@ -39,7 +39,7 @@ namespace Cube
             string mailhtml;
             // This builds the same path as the text export but ends in .htm, even though the save
             // filter lists *.html.
-            mailhtml = string.Concat("c:\\tmp" + Constant.goSvr.RptId.Trim(), ".htm");
+            mailhtml = string.Concat(Tmppath + "tmp" + Constant.goSvr.RptId.Trim(), ".htm");
             if (global::System.IO.File.Exists(mailhtml))
             {
                 global::System.IO.File.Delete(mailhtml);

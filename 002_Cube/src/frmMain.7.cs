@@ -325,7 +325,7 @@ namespace Cube
 
                     // Only DateTime columns are offered in the date field list used for interval
                     // grouping.
-                    if (Strings.Compare(dType, "System.DateTime") == 0)
+                    if (string.Compare(dType, "System.DateTime") == 0)
                     {
                         cboDateField.Properties.Items.Add(new DevExpress.XtraEditors.Controls.ImageComboBoxItem(pivotfield.ToString(), pivotfield, -1));
                         cboStyleCondition.SelectedIndex = 0;

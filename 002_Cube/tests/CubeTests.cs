@@ -1,0 +1,204 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using DevExpress.Data.PivotGrid;
+using DevExpress.XtraPivotGrid;
+using Xunit;
+using ZallaVo;
+
+namespace Cube.Tests
+{
+    /// <summary>
+    /// Drives Cube's main window over a cube report seeded in OneKey: report CT0001 on table
+    /// CubeTestSales, Region in rows, Amount in data, SaleDate in the filter area, Product available.
+    /// </summary>
+    public class CubeTests : IDisposable
+    {
+        const string RptId = "CT0001";
+        frmMain form;
+
+        public CubeTests()
+        {
+            Constant.gSvr = 9;
+            Constant.goCn = new clsCn();
+            Constant.goSvr = new clsServer();
+            Constant.goSvr.RptId = RptId;
+            Constant.goSvr.DomainID = "1";
+            Constant.goSvr.dboSystem = "OneKey";
+            Constant.goSvr.ExSvrName = "localhost";
+            Constant.goSvr.UserName = "Admin";
+            Constant.goCn.SetConnectionProperties(ref Constant.mCn, "OneKey", clsServer.svrServerName.svrSQLExpress, "Admin", "<password>", null, null);
+            foreach (var sql in new[]
+            {
+                "DROP TABLE IF EXISTS CubeTestSales",
+                "CREATE TABLE CubeTestSales (Region VARCHAR(20), Product VARCHAR(20), SaleDate DATETIME, Amount DECIMAL(10,2))",
+                "INSERT INTO CubeTestSales VALUES ('North','Apple','2023-01-10',10), ('North','Pear','2023-06-05',20), ('South','Apple','2024-02-01',30), ('South','Pear','2024-03-15',40), ('West','Apple','2024-07-20',5)",
+                "DELETE FROM RptMain WHERE RptID = 'CT0001'",
+                "DELETE FROM RptLevel WHERE RptID = 'CT0001'",
+                "DELETE FROM RptColumn WHERE RptId = 'CT0001'",
+                "DELETE FROM RptStyleConditions WHERE RptId = 'CT0001'",
+                "INSERT INTO RptMain (RptID, DomainID, RptHead, RptType, IsPublic) VALUES ('CT0001', 1, 'Cube test', 1, 1)",
+                "INSERT INTO RptLevel (RptID, RptLevelId, DomainID, RptLevelNm, LevelHead, LDataPath, LBackEnd, LQuery, IsTopRows, TopRows) VALUES ('CT0001', '000001', 1, 'Sales', 'Sales', 'OneKey', 9, 'SELECT Region, Product, SaleDate, Amount FROM CubeTestSales', 0, 0)",
+                "INSERT INTO RptColumn (RptId, RptLevelId, RptColId, DomainID, ColName, ColCaption, FieldName, smyfieldnm, ColumnType, colvisible, colorder, width, IsPivot, PivotArea, SummaryCatg, SummaryType, SummaryVariationType, GroupInterval) VALUES " +
+                "('CT0001','000001',1,1,'Region','Region','Region','Region','C',1,0,100,1,1,0,0,0,0), " +
+                "('CT0001','000001',2,1,'Product','Product','Product','Product','C',1,1,100,0,0,0,0,0,0), " +
+                "('CT0001','000001',3,1,'SaleDate','SaleDate','SaleDate','SaleDate','D',1,0,100,1,3,0,0,0,0), " +
+                "('CT0001','000001',4,1,'Amount','Amount','Amount','Amount','N',1,0,100,1,4,0,0,0,0)",
+            })
+                Constant.goCn.dbCmd(sql, Constant.mCn);
+            form = Open();
+        }
+
+        public void Dispose()
+        {
+            form.Close();
+            form.Dispose();
+        }
+
+        static frmMain Open()
+        {
+            var f = new frmMain();
+            f.Show();
+            Application.DoEvents();
+            return f;
+        }
+
+        static T Get<T>(object o, string name) =>
+            (T)o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(o);
+
+        static void Call(object o, string name) =>
+            o.GetType().GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(o, new object[] { null, null });
+
+        PivotGridControl Pivot => Get<PivotGridControl>(form, "PivotGridControl1");
+
+        /// <summary>The value shown at a row label (first column) under a column header.</summary>
+        object Cell(string rowLabel, string header)
+        {
+            var view = Pivot.ViewInfo;
+            int col = view.Headers.IndexOf(header);
+            var row = view.Rows.First(r => r.Texts[0] == rowLabel);
+            return row.Cells[col].Value;
+        }
+
+        static object Db(string sql) => Constant.goCn.dbVal(sql, Constant.mCn);
+
+        [Fact]
+        public void Load_ShowsEachRegionTotalAndTheGrandTotal()
+        {
+            Assert.Equal(30m, Convert.ToDecimal(Cell("North", "Amount")));
+            Assert.Equal(70m, Convert.ToDecimal(Cell("South", "Amount")));
+            Assert.Equal(5m, Convert.ToDecimal(Cell("West", "Amount")));
+            Assert.Equal(105m, Convert.ToDecimal(Cell("Grand Total", "Amount")));
+        }
+
+        [Fact]
+        public void AddToCube_ProductInColumns_SplitsTheTotalsAndIsSaved()
+        {
+            Assert.Equal("Product", Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboAvailableFields").EditValue.ToString());
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboArea").EditValue = (int)PivotArea.ColumnArea;
+            Call(form, "btnAddToCube_Click");
+            Assert.Equal(10m, Convert.ToDecimal(Cell("North", "Apple")));
+            Assert.Equal(20m, Convert.ToDecimal(Cell("North", "Pear")));
+            Assert.Equal(30m, Convert.ToDecimal(Cell("North", "Grand Total")));
+            Assert.Equal(2, Convert.ToInt32(Db("SELECT PivotArea FROM RptColumn WHERE RptId = 'CT0001' AND RptColId = 2")));
+        }
+
+        [Fact]
+        public void ShowTop_KeepsTheTwoLargestRegions()
+        {
+            var region = Pivot.Fields.FieldByName("Region");
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboValueforthefield").EditValue = region;
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboBasedOn").EditValue = Pivot.Fields.FieldByName("Amount");
+            Get<DevExpress.XtraEditors.SpinEdit>(form, "spinShowTop").EditValue = 2m;
+            Call(form, "btnShowTop_Click");
+            var labels = Pivot.ViewInfo.Rows.Select(r => r.Texts[0]).ToArray();
+            Assert.Equal(new[] { "South", "North", "Grand Total" }, labels);
+        }
+
+        [Fact]
+        public void MovingRegionToColumns_ChangesTheTotalsAndThePickers()
+        {
+            Pivot.Fields.FieldByName("Region").Area = PivotArea.ColumnArea;
+            Assert.Equal(30m, Convert.ToDecimal(Cell("Grand Total", "North")));
+            Assert.Equal(105m, Convert.ToDecimal(Cell("Grand Total", "Grand Total")));
+            Assert.Equal(0, Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboFieldSortFor").Properties.Items.Count);
+            Assert.False(Get<DevExpress.XtraEditors.SimpleButton>(form, "btnSortbySummary").Enabled);
+        }
+
+        [Fact]
+        public void IntervalGrouping_GroupsSaleDateByYear()
+        {
+            var date = Pivot.Fields.FieldByName("SaleDate");
+            date.Area = PivotArea.ColumnArea;
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboDateField").EditValue = date;
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboGroupinterval").EditValue = (int)PivotGroupInterval.DateYear;
+            Call(form, "btnIntervalGrouping_Click");
+            Assert.Equal("SaleDate (Year)", date.Caption);
+            Assert.Equal(30m, Convert.ToDecimal(Cell("North", "2023")));
+            Assert.Equal(75m, Convert.ToDecimal(Cell("Grand Total", "2024")));
+        }
+
+        [Fact]
+        public void SummaryType_SavedWithTheLayout_IsReadBack()
+        {
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboField").EditValue = Pivot.Fields.FieldByName("Amount");
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboSummaryType").EditValue = (int)PivotSummaryType.Average;
+            Call(form, "btnSubmit_Click");
+            Call(form, "btnSaveLayout_ItemClick");
+            form.Close();
+            form.Dispose();
+            form = Open();
+            var amount = Pivot.Fields.FieldByName("Amount");
+            Assert.Equal(PivotSummaryType.Average, amount.SummaryType);
+            Assert.Equal("Amount(Average)", amount.Caption);
+            Assert.Equal(15m, Convert.ToDecimal(Cell("North", "Amount(Average)")));
+        }
+
+        [Fact]
+        public void Refresh_RebuildsTheCubeWithoutDuplicates()
+        {
+            Call(form, "btnRefresh_ItemClick");
+            Assert.Equal(3, Pivot.Fields.Count);
+            Assert.Equal(3, Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboAvailableFields1").Properties.Items.Count);
+            Assert.Equal(105m, Convert.ToDecimal(Cell("Grand Total", "Amount")));
+        }
+
+        [Fact]
+        public void EmailText_ExportsThePivotAndMailsItAsAttachment()
+        {
+            string exported = null;
+            var mailDir = "/tmp/cube-mail-tests";
+            if (Directory.Exists(mailDir)) Directory.Delete(mailDir, true);
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var mail = Application.OpenForms.OfType<FrmEMail>().FirstOrDefault();
+                if (mail == null) return;
+                timer.Stop();
+                exported = File.ReadAllText(Path.GetTempPath() + "tmp" + RptId + ".txt");
+                mail.Controls.Find("txtTo", false)[0].Text = "boss@localhost";
+                ((Button)mail.Controls.Find("btnSend", false)[0]).PerformClick();
+            };
+            timer.Start();
+            Call(form, "btnEmailTEXT_ItemClick");
+            Assert.Contains("North\t30", exported);
+            var eml = File.ReadAllText(Directory.GetFiles(mailDir, "*.eml").Single());
+            Assert.Contains("boss@localhost", eml);
+            Assert.Contains("tmp" + RptId + ".txt", eml);
+            Assert.False(File.Exists(Path.GetTempPath() + "tmp" + RptId + ".txt"));
+        }
+
+        [Fact]
+        public void RemoveFromCube_MarksTheColumnRemovedAndOffersItAgain()
+        {
+            var cbo = Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboAvailableFields1");
+            cbo.EditValue = Pivot.Fields.FieldByName("Region");
+            Call(form, "btnRemovefromCube_Click");
+            Assert.Null(Pivot.Fields.FieldByName("Region"));
+            Assert.Equal(0, Convert.ToInt32(Db("SELECT PivotArea FROM RptColumn WHERE RptId = 'CT0001' AND RptColId = 1")));
+            Assert.Equal(105m, Convert.ToDecimal(Cell("Grand Total", "Amount")));
+        }
+    }
+}
