@@ -167,7 +167,7 @@ namespace Cube
 				// The Freight branch and the other branch scale in the same way. With 250000 and
 				// "lakhs" the cell shows 2.5, with "thousand" it shows 250, and with "hundred" it
 				// shows 2500. Any other unit text leaves CustomValue unset.
-				if (Operators.CompareString(e.DataField.FieldName,PivotGridControl1.Fields["Freight"].FieldName,false) == 0) 
+				if (Operators.CompareString(e.DataField.FieldName,PivotGridControl1.Fields["Freight"]?.FieldName,false) == 0) 
 				{
 					string str = cboUnitConversion.EditValue.ToString().ToLower();
 					if (Operators.CompareString(str,"decimal",false)==0) 

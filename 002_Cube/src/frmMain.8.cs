@@ -313,15 +313,66 @@ namespace Cube
 			btnFormula.Enabled = Strings.Trim(txtbtnFormula.Text).Length > 0;
 		}
 
-		/// <summary>Writes the pivot grid to fileName in the format ext names (XLS, TXT or HTML).</summary>
+		/// <summary>
+		/// Writes the pivot grid in the format ext names (XLS, TXT, HTML, MHT, PDF or RTF): to fileName
+		/// when mailing, otherwise to the file chosen in a save dialog (nothing when it is cancelled).
+		/// </summary>
 		private void ExportTo(string title, string filter, string ext, string fileName, string mode)
 		{
-			if (ext == "XLS")
+			if (mode != "Email")
+			{
+				using (SaveFileDialog sfd = new SaveFileDialog())
+				{
+					sfd.Title = "Export To " + title;
+					sfd.Filter = filter;
+					sfd.FileName = Constant.goSvr.RptId.Trim();
+					if (sfd.ShowDialog() != DialogResult.OK)
+						return;
+					fileName = sfd.FileName;
+				}
+			}
+			if (ext == "MHT")
+				PivotGridControl1.ExportToMht(fileName);
+			else if (ext == "PDF")
+				PivotGridControl1.ExportToPdf(fileName);
+			else if (ext == "RTF")
+				PivotGridControl1.ExportToRtf(fileName);
+			else if (ext == "XLS")
 				PivotGridControl1.ExportToXls(fileName);
 			else if (ext == "TXT")
 				PivotGridControl1.ExportToText(fileName);
 			else if (ext == "HTML")
 				PivotGridControl1.ExportToHtml(fileName);
+		}
+
+		private void iExportHTML_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+		{
+			ExportTo("HTML Document", "HTML Documents|*.html", "HTML", null, "File");
+		}
+
+		private void iExportMHT_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+		{
+			ExportTo("MHT Document", "MHT Documents|*.mht", "MHT", null, "File");
+		}
+
+		private void iExportPDF_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+		{
+			ExportTo("PDF Document", "PDF Documents|*.pdf", "PDF", null, "File");
+		}
+
+		private void iExportExcel_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+		{
+			ExportTo("Microsoft Excel Document", "Microsoft Excel|*.xls", "XLS", null, "File");
+		}
+
+		private void iExportRTF_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+		{
+			ExportTo("RTF Document", "RTF Documents|*.rtf", "RTF", null, "File");
+		}
+
+		private void iExportText_ItemClick(object sender, DevExpress.XtraBars.ItemClickEventArgs e)
+		{
+			ExportTo("Text Document", "Text Files|*.txt", "TXT", null, "File");
 		}
 
 		/// <summary>The paint-style menu shows the style chosen last.</summary>

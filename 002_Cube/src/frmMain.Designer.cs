@@ -371,7 +371,7 @@ namespace Cube
 			this.siFile.LinksPersistInfo.AddRange(new DevExpress.XtraBars.LinkPersistInfo[] { new DevExpress.XtraBars.LinkPersistInfo(this.iSaveAll), new DevExpress.XtraBars.LinkPersistInfo(this.siPrintExportTo), new DevExpress.XtraBars.LinkPersistInfo(this.BarSubItem1), new DevExpress.XtraBars.LinkPersistInfo(this.iBarButtontoggleView), new DevExpress.XtraBars.LinkPersistInfo(this.btnexit) });
 			this.siPrintExportTo.Caption = "&Print/Export";
 			this.siPrintExportTo.Name = "siPrintExportTo";
-			this.siPrintExportTo.LinksPersistInfo.AddRange(new DevExpress.XtraBars.LinkPersistInfo[] { new DevExpress.XtraBars.LinkPersistInfo(this.iPrint) });
+			this.siPrintExportTo.LinksPersistInfo.AddRange(new DevExpress.XtraBars.LinkPersistInfo[] { new DevExpress.XtraBars.LinkPersistInfo(this.iPrint), new DevExpress.XtraBars.LinkPersistInfo(this.iExportHTML, true), new DevExpress.XtraBars.LinkPersistInfo(this.iExportMHT), new DevExpress.XtraBars.LinkPersistInfo(this.iExportPDF), new DevExpress.XtraBars.LinkPersistInfo(this.iExportExcel), new DevExpress.XtraBars.LinkPersistInfo(this.iExportRTF), new DevExpress.XtraBars.LinkPersistInfo(this.iExportText) });
 			this.BarSubItem1.Caption = "E-&Mail";
 			this.BarSubItem1.Name = "BarSubItem1";
 			this.BarSubItem1.LinksPersistInfo.AddRange(new DevExpress.XtraBars.LinkPersistInfo[] { new DevExpress.XtraBars.LinkPersistInfo(this.btnEmailExcel), new DevExpress.XtraBars.LinkPersistInfo(this.btnEmailTEXT), new DevExpress.XtraBars.LinkPersistInfo(this.btnEmailHTML) });
@@ -637,6 +637,12 @@ namespace Cube
 			this.iFindResults.ItemClick += this.iFindResults_ItemClick;
 			this.iSaveAll.ItemClick += this.iSaveAll_ItemClick;
 			this.iPrint.ItemClick += this.iPrint_ItemClick;
+			this.iExportHTML.ItemClick += this.iExportHTML_ItemClick;
+			this.iExportMHT.ItemClick += this.iExportMHT_ItemClick;
+			this.iExportPDF.ItemClick += this.iExportPDF_ItemClick;
+			this.iExportExcel.ItemClick += this.iExportExcel_ItemClick;
+			this.iExportRTF.ItemClick += this.iExportRTF_ItemClick;
+			this.iExportText.ItemClick += this.iExportText_ItemClick;
 			this.iBarButtontoggleView.ItemClick += this.iBarButtontoggleView_ItemClick;
 			this.btnEmailExcel.ItemClick += this.btnEmailExcel_ItemClick;
 			this.btnEmailTEXT.ItemClick += this.btnEmailTEXT_ItemClick;

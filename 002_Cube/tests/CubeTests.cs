@@ -200,5 +200,30 @@ namespace Cube.Tests
             Assert.Equal(0, Convert.ToInt32(Db("SELECT PivotArea FROM RptColumn WHERE RptId = 'CT0001' AND RptColId = 1")));
             Assert.Equal(105m, Convert.ToDecimal(Cell("Grand Total", "Amount")));
         }
+
+        [Fact]
+        public void ExportPdf_WritesThePivotToTheChosenFile()
+        {
+            var file = Path.Combine(Path.GetTempPath(), "cube-export-test.pdf");
+            File.Delete(file);
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var dialog = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == "Export To PDF Document");
+                if (dialog == null) return;
+                timer.Stop();
+                var all = dialog.Controls.Cast<Control>().SelectMany(Flatten).ToList();
+                all.OfType<ComboBox>().First(c => c.Text == RptId).Text = file;
+                all.OfType<Button>().First(b => b.Text.Replace("&", "") == "Save").PerformClick();
+            };
+            timer.Start();
+            Call(form, "iExportPDF_ItemClick");
+            var pdf = File.ReadAllText(file);
+            Assert.StartsWith("%PDF-1.4", pdf);
+            Assert.Contains("(North  30", pdf);
+        }
+
+        static System.Collections.Generic.IEnumerable<Control> Flatten(Control c) =>
+            new[] { c }.Concat(c.Controls.Cast<Control>().SelectMany(Flatten));
     }
 }

@@ -56,7 +56,7 @@ namespace DevExpress.XtraEditors {
 		protected ComboBoxEdit(RepositoryItemComboBox properties) : base(properties) { Button.Text = "\u25BC"; }
 		public new RepositoryItemComboBox Properties { get { return (RepositoryItemComboBox)base.Properties; } }
 		public int SelectedIndex {
-			get { return selectedIndex; }
+			get { return selectedIndex >= 0 ? selectedIndex : FindItem(EditValue); }
 			set {
 				if(value < -1 || value >= Properties.Items.Count) value = -1;
 				EditValue = value < 0 ? null : ItemValue(Properties.Items[value]);
@@ -67,7 +67,7 @@ namespace DevExpress.XtraEditors {
 			set { SelectedIndex = Properties.Items.IndexOf(value); if(selectedIndex < 0) EditValue = value; }
 		}
 		public string SelectedText { get { return textBox.SelectedText; } }
-		protected virtual object ItemValue(object item) { return item; }
+		protected virtual object ItemValue(object item) { return ComboBoxItemCollection.ValueOf(item); }
 		protected int FindItem(object value) {
 			for(int i = 0; i < Properties.Items.Count; i++) if(object.Equals(ItemValue(Properties.Items[i]), value)) return i;
 			for(int i = 0; i < Properties.Items.Count; i++) if(value != null && Convert.ToString(Properties.Items[i]) == Convert.ToString(value)) return i;

@@ -15,11 +15,14 @@ namespace DevExpress.XtraEditors {
 		public int Add(object item) { return Items.Add(item); }
 		public void AddRange(object[] items) { Items.AddRange(items); }
 		public void Insert(int index, object item) { Items.Insert(index, item); }
-		public void Remove(object item) { Items.Remove(item); }
+		public void Remove(object item) { int i = IndexOf(item); if(i >= 0) Items.RemoveAt(i); }
 		public void RemoveAt(int index) { Items.RemoveAt(index); }
 		public void Clear() { if(owner.DataSource != null) owner.DataSource = null; else Items.Clear(); }
-		public bool Contains(object item) { return Items.Contains(item); }
-		public int IndexOf(object item) { return Items.IndexOf(item); }
+		public bool Contains(object item) { return IndexOf(item) >= 0; }
+		public int IndexOf(object item) {
+			for(int i = 0; i < Items.Count; i++) if(object.Equals(Items[i], item) || Items[i] is ImageListBoxItem && object.Equals(((ImageListBoxItem)Items[i]).Value, item)) return i;
+			return -1;
+		}
 		public void BeginUpdate() { owner.BeginUpdate(); }
 		public void EndUpdate() { owner.EndUpdate(); }
 		public IEnumerator GetEnumerator() { return Items.GetEnumerator(); }
@@ -31,7 +34,7 @@ namespace DevExpress.XtraEditors {
 		public ListBoxControl() { items = new ListBoxItemCollection(this); IntegralHeight = false; }
 		internal ListBox.ObjectCollection BaseItems { get { return base.Items; } }
 		public new ListBoxItemCollection Items { get { return items; } }
-		public object GetItem(int index) { return base.Items[index]; }
+		public object GetItem(int index) { return GetItemValue(index); }
 		public object GetItemValue(int index) { object i = base.Items[index]; return i is ImageListBoxItem ? ((ImageListBoxItem)i).Value : i; }
 		public string GetItemText(int index) { return Convert.ToString(base.Items[index]); }
 		public object StyleController { get; set; }

@@ -229,28 +229,56 @@ namespace DevExpress.XtraPivotGrid
 
         public void DestroyCustomization() => customization?.Close();
 
-        /// <summary>Opens a print preview of the table as text lines.</summary>
+        /// <summary>Opens a preview of the table as text-line pages (drawn here, so no printer is needed) with a Print button.</summary>
         public void ShowPrintPreview()
         {
-            var lines = new List<string>(ExportLines("\t"));
-            int next = 0;
+            var lines = new List<string>(ExportLines("    "));
+            const int perPage = 60;
+            using (var form = new Form { Text = "Print Preview", Width = 900, Height = 700, StartPosition = FormStartPosition.CenterParent })
             using (var doc = new PrintDocument())
-            using (var dlg = new PrintPreviewDialog { Document = doc })
             {
+                var pages = new FlowLayoutPanel { Dock = DockStyle.Fill, AutoScroll = true, FlowDirection = FlowDirection.TopDown, WrapContents = false, BackColor = SystemColors.AppWorkspace };
+                for (int first = 0; first < lines.Count || first == 0; first += perPage)
+                {
+                    var bmp = new Bitmap(827, 1169);
+                    using (var g = Graphics.FromImage(bmp))
+                    {
+                        g.Clear(Color.White);
+                        DrawLines(g, lines, first, perPage, new RectangleF(60, 60, 707, 1049));
+                    }
+                    pages.Controls.Add(new PictureBox { Image = bmp, SizeMode = PictureBoxSizeMode.AutoSize, Margin = new Padding(10) });
+                }
+                int next = 0;
                 doc.BeginPrint += (s, e) => next = 0;
                 doc.PrintPage += (s, e) =>
                 {
-                    float y = e.MarginBounds.Top;
-                    float h = Font.GetHeight(e.Graphics);
-                    while (next < lines.Count && y + h < e.MarginBounds.Bottom)
-                    {
-                        e.Graphics.DrawString(lines[next++].Replace("\t", "    "), Font, Brushes.Black, e.MarginBounds.Left, y);
-                        y += h;
-                    }
+                    next += DrawLines(e.Graphics, lines, next, int.MaxValue, e.MarginBounds);
                     e.HasMorePages = next < lines.Count;
                 };
-                dlg.ShowDialog(FindForm());
+                var print = new Button { Text = "Print...", Dock = DockStyle.Top };
+                print.Click += (s, e) =>
+                {
+                    using (var pd = new PrintDialog { Document = doc })
+                        if (pd.ShowDialog(form) == DialogResult.OK) doc.Print();
+                };
+                form.Controls.Add(pages);
+                form.Controls.Add(print);
+                form.FormClosed += (s, e) => { foreach (PictureBox p in pages.Controls) p.Image.Dispose(); };
+                form.ShowDialog(FindForm());
             }
+        }
+
+        // Draws lines from first until the bounds are full (at most max lines); returns how many were drawn.
+        int DrawLines(Graphics g, List<string> lines, int first, int max, RectangleF bounds)
+        {
+            float h = Font.GetHeight(g), y = bounds.Top;
+            int n = 0;
+            while (first + n < lines.Count && n < max && y + h <= bounds.Bottom)
+            {
+                g.DrawString(lines[first + n++], Font, Brushes.Black, bounds.Left, y);
+                y += h;
+            }
+            return n;
         }
 
         IEnumerable<string> ExportLines(string separator)
@@ -271,7 +299,96 @@ namespace DevExpress.XtraPivotGrid
         }
 
         /// <summary>Writes the table as an HTML page.</summary>
-        public void ExportToHtml(string filePath)
+        public void ExportToHtml(string filePath) => File.WriteAllText(filePath, HtmlPage(), Encoding.UTF8);
+
+        /// <summary>Writes the table as a web archive: one MIME part holding the HTML page.</summary>
+        public void ExportToMht(string filePath)
+        {
+            const string boundary = "----=_PivotGridExport";
+            var sb = new StringBuilder();
+            sb.Append("MIME-Version: 1.0\r\nContent-Type: multipart/related; boundary=\"").Append(boundary).Append("\"; type=\"text/html\"\r\n\r\n");
+            sb.Append("--").Append(boundary).Append("\r\nContent-Type: text/html; charset=\"utf-8\"\r\nContent-Transfer-Encoding: base64\r\nContent-Location: file:///export.htm\r\n\r\n");
+            sb.Append(Convert.ToBase64String(Encoding.UTF8.GetBytes(HtmlPage()), Base64FormattingOptions.InsertLineBreaks));
+            sb.Append("\r\n\r\n--").Append(boundary).Append("--\r\n");
+            File.WriteAllText(filePath, sb.ToString(), Encoding.ASCII);
+        }
+
+        /// <summary>Writes the table as an RTF document holding one table.</summary>
+        public void ExportToRtf(string filePath)
+        {
+            var sb = new StringBuilder("{\\rtf1\\ansi\\deff0{\\fonttbl{\\f0 Arial;}}\\f0\\fs18\r\n");
+            var lines = new List<string[]> { ViewInfo.Headers.ToArray() };
+            foreach (var row in ViewInfo.Rows) lines.Add(row.Texts);
+            foreach (var texts in lines)
+            {
+                sb.Append("\\trowd");
+                for (int i = 1; i <= texts.Length; i++) sb.Append("\\cellx").Append(i * 1800);
+                foreach (var t in texts) sb.Append("\\pard\\intbl ").Append(Rtf(t)).Append("\\cell");
+                sb.Append("\\row\r\n");
+            }
+            sb.Append("}\r\n");
+            File.WriteAllText(filePath, sb.ToString(), Encoding.ASCII);
+        }
+
+        static string Rtf(string s)
+        {
+            var sb = new StringBuilder();
+            foreach (char c in s ?? "")
+                if (c == '\\' || c == '{' || c == '}') sb.Append('\\').Append(c);
+                else if (c > 127) sb.Append("\\u").Append((int)(short)c).Append('?');
+                else sb.Append(c);
+            return sb.ToString();
+        }
+
+        /// <summary>Writes the table as a PDF of text lines in a fixed-width font, 60 lines a page.</summary>
+        public void ExportToPdf(string filePath)
+        {
+            var lines = new List<string>(ExportLines("  "));
+            var pages = new List<List<string>>();
+            for (int i = 0; i < lines.Count || pages.Count == 0; i += 60) pages.Add(lines.GetRange(i, Math.Min(60, Math.Max(0, lines.Count - i))));
+            var objects = new List<string>
+            {
+                "<< /Type /Catalog /Pages 2 0 R >>",
+                null,
+                "<< /Type /Font /Subtype /Type1 /BaseFont /Courier /Encoding /WinAnsiEncoding >>",
+            };
+            var kids = new StringBuilder();
+            foreach (var page in pages)
+            {
+                var content = new StringBuilder("BT /F1 9 Tf 36 806 Td 12 TL\n");
+                foreach (var l in page) content.Append('(').Append(PdfText(l)).Append(") '\n");
+                content.Append("ET");
+                objects.Add("<< /Length " + content.Length + " >>\nstream\n" + content + "\nendstream");
+                objects.Add("<< /Type /Page /Parent 2 0 R /MediaBox [0 0 595 842] /Resources << /Font << /F1 3 0 R >> >> /Contents " + (objects.Count) + " 0 R >>");
+                kids.Append(objects.Count).Append(" 0 R ");
+            }
+            objects[1] = "<< /Type /Pages /Kids [" + kids + "] /Count " + pages.Count + " >>";
+            var pdf = new StringBuilder("%PDF-1.4\n");
+            var offsets = new List<int>();
+            for (int i = 0; i < objects.Count; i++)
+            {
+                offsets.Add(pdf.Length);
+                pdf.Append(i + 1).Append(" 0 obj\n").Append(objects[i]).Append("\nendobj\n");
+            }
+            int xref = pdf.Length;
+            pdf.Append("xref\n0 ").Append(objects.Count + 1).Append("\n0000000000 65535 f \n");
+            foreach (var o in offsets) pdf.Append(o.ToString("D10")).Append(" 00000 n \n");
+            pdf.Append("trailer\n<< /Size ").Append(objects.Count + 1).Append(" /Root 1 0 R >>\nstartxref\n").Append(xref).Append("\n%%EOF\n");
+            File.WriteAllBytes(filePath, Encoding.GetEncoding(28591).GetBytes(pdf.ToString()));
+        }
+
+        // One byte per character (Latin-1), so string lengths are byte offsets.
+        static string PdfText(string s)
+        {
+            var sb = new StringBuilder();
+            foreach (char c in s)
+                if (c == '(' || c == ')' || c == '\\') sb.Append('\\').Append(c);
+                else if (c < 32 || c > 255) sb.Append('?');
+                else sb.Append(c);
+            return sb.ToString();
+        }
+
+        string HtmlPage()
         {
             var sb = new StringBuilder("<html><head><meta charset=\"utf-8\"></head><body><table border=\"1\">\n<tr>");
             foreach (var h in ViewInfo.Headers) sb.Append("<th>").Append(Html(h)).Append("</th>");
@@ -283,7 +400,7 @@ namespace DevExpress.XtraPivotGrid
                 sb.Append("</tr>\n");
             }
             sb.Append("</table></body></html>\n");
-            File.WriteAllText(filePath, sb.ToString(), Encoding.UTF8);
+            return sb.ToString();
         }
 
         static string Html(string s) => System.Net.WebUtility.HtmlEncode(s ?? "");

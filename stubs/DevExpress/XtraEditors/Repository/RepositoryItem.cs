@@ -69,9 +69,15 @@ namespace DevExpress.XtraEditors.Repository {
 		public int Add(object item) { return List.Add(item); }
 		public void AddRange(object[] items) { foreach(object i in items) List.Add(i); }
 		public void Insert(int index, object item) { List.Insert(index, item); }
-		public void Remove(object item) { List.Remove(item); }
-		public int IndexOf(object item) { return List.IndexOf(item); }
-		public bool Contains(object item) { return List.Contains(item); }
+		public void Remove(object item) { int i = IndexOf(item); if(i >= 0) List.RemoveAt(i); }
+		public int IndexOf(object item) {
+			for(int i = 0; i < List.Count; i++) if(object.Equals(List[i], item) || object.Equals(ValueOf(List[i]), item)) return i;
+			return -1;
+		}
+		public bool Contains(object item) { return IndexOf(item) >= 0; }
+		// An ImageComboBoxItem stands for its Value; other items are their own value.
+		internal static object ValueOf(object item) { return item is ImageComboBoxItem ? ((ImageComboBoxItem)item).Value : item; }
+		public new IEnumerator GetEnumerator() { foreach(object i in InnerList) yield return ValueOf(i); }
 		public void BeginUpdate() { }
 		public void EndUpdate() { }
 		internal ArrayList InnerListCopy() { return new ArrayList(InnerList); }
