@@ -96,6 +96,7 @@ namespace DevExpress.XtraPrinting {
 		}
 		protected override void CreateInnerPageHeader(BrickGraphics graph) {
 			printable.CreateArea("InnerPageHeader", ps.Graph);
+			base.CreateInnerPageHeader(graph);
 		}
 		protected override void CreateInnerPageFooter(BrickGraphics graph) {
 			printable.CreateArea("InnerPageFooter", ps.Graph);

@@ -88,7 +88,7 @@ Partial Public Class FrmMain
         Next
         Return -1
     End Function
-    Private Sub CurrentView_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CurrentView_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' The keypad plus and minus keys expand and collapse the focused master row.
         If e.KeyCode = Keys.Add Then
             CurrentView.SetMasterRowExpanded(CurrentView.FocusedRowHandle, True)

@@ -45,6 +45,9 @@ Partial Public Class FrmMain
         cmd.Parameters.AddWithValue("@DomainID", goSvr.DomainID)
         Dim da As New OleDbDataAdapter(cmd)
         da.Fill(dsRpt, tboRptMain)
+        ' The printed page header shows the company and the report's title.
+        RptCoName = goSvr.CompanyName
+        If dsRpt.Tables(tboRptMain).Rows.Count > 0 Then reporthead = dsRpt.Tables(tboRptMain).Rows(0)("RptHead") & ""
 
         CreateLevel(goSvr.RptId)
     End Sub

@@ -18,19 +18,6 @@ Partial Public Class FrmMain
         MyMain.CloseConnection(TmpCon)
     End Sub
 
-    ' F3 finds the next row holding the last search text, Shift+F3 the previous one.
-    Private Sub FrmMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        Dim found As Integer
-        If e.KeyCode = Keys.F3 And Trim(StrSearch) <> "" Then
-            If e.Shift Then
-                found = FindRowReverse(CurrentView, StrSearch, ColName, CurrentView.FocusedRowHandle - 1)
-            Else
-                found = FindRowForward(CurrentView, StrSearch, ColName, CurrentView.FocusedRowHandle + 1)
-            End If
-            If found >= 0 Then CurrentView.FocusedRowHandle = found
-        End If
-    End Sub
-
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
         GridProperties(e.Button.Tag, e.Button.Pushed)
     End Sub
@@ -38,7 +25,7 @@ Partial Public Class FrmMain
     ' Opens the same report in Cube; [instance=true] hides Cube's way back.
     Private Sub btnToggleToCube_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnToggleToCube.ItemClick
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Shell(Application.StartupPath & "\Cube.exe [BackEnd=9][Path=" & goSvr.dboSystem & "][ExSvrName=" & goSvr.ExSvrName & "][RptId=" & goSvr.RptId & "][UserName=" & goSvr.UserName & "][DomainId=" & goSvr.DomainID & "][instance=true]", AppWinStyle.MinimizedFocus)
+        Shell(IO.Path.Combine(Application.StartupPath, "Cube.exe") & " [BackEnd=9][Path=" & goSvr.dboSystem & "][ExSvrName=" & goSvr.ExSvrName & "][RptId=" & goSvr.RptId & "][UserName=" & goSvr.UserName & "][DomainId=" & goSvr.DomainID & "][instance=true]", AppWinStyle.MinimizedFocus)
     End Sub
 
     Private Sub mnuexportrows_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuexportrows.Click

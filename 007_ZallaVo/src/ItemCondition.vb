@@ -8,6 +8,11 @@ Public Class ItemCondition
         Me.condition = condition
     End Sub
 
+    ' The text the editor's list shows for the entry.
+    Public Overrides Function ToString() As String
+        Return condition.Condition.ToString()
+    End Function
+
     Public ReadOnly Property Index() As Integer
         Get
             Dim i As Integer

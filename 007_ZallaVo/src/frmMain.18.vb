@@ -140,9 +140,9 @@ Partial Public Class FrmMain
     ' ========================================================================
     Private Sub mnumailexcel_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnumailexcel.ItemClick
         Dim fname As String
-        ' This is a file in the root of C:, not a folder: id " R12 " gives "c:\tmpR12.xls". An
+        ' A file in the temp folder: id " R12 " gives "tmpR12.xls" there. An
         ' earlier file of that name is deleted so the export starts fresh.
-        fname = "c:\tmp" + Constant.goSvr.RptId.Trim + ".xls"
+        fname = IO.Path.GetTempPath() + "tmp" + Constant.goSvr.RptId.Trim + ".xls"
         If System.IO.File.Exists(fname) Then
             System.IO.File.Delete(fname)
         End If
@@ -171,7 +171,7 @@ Partial Public Class FrmMain
         Dim fname As String
         ' The HTML export uses the same ".xls" name as the Excel export, so both share one
         ' temporary file.
-        fname = "c:\tmp" + Constant.goSvr.RptId.Trim + ".xls"
+        fname = IO.Path.GetTempPath() + "tmp" + Constant.goSvr.RptId.Trim + ".xls"
         If System.IO.File.Exists(fname) Then
             System.IO.File.Delete(fname)
         End If
@@ -196,7 +196,7 @@ Partial Public Class FrmMain
     Private Sub mnumailxml_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnumailxml.ItemClick
         Dim fname As String
         ' The XML export also writes to the ".xls" name shared with the other mail exports.
-        fname = "c:\tmp" + Constant.goSvr.RptId.Trim + ".xls"
+        fname = IO.Path.GetTempPath() + "tmp" + Constant.goSvr.RptId.Trim + ".xls"
         If System.IO.File.Exists(fname) Then
             System.IO.File.Delete(fname)
         End If
