@@ -201,7 +201,7 @@ Public Module Start
         sMess = Trim(sMess)
     End Sub
     'If Date is ok it will format date as mm/dd/yyyy else empty
-    Public Function MyIsDate(ByVal ctrl As Control) As Object
+    Public Function MyIsDate(ByVal ctrl As System.Windows.Forms.Control) As Object
         Dim iIsDate As Integer
 
         ' IsDate gives a Boolean, so the Integer holds -1 for a valid date and 0 otherwise.
@@ -314,7 +314,7 @@ ErrHndl:
                 s = Left(Search, p1 - 1)
             Else
                 For i = 1 To (n - 1)
-                    p2 = InStr(p1 + 1, Search, Delimiter)
+                    p2 = InStr(CInt(p1 + 1), Search, Delimiter)
 
                     If p2 = 0 Then
                         If i = n - 1 Then
@@ -488,7 +488,7 @@ ErrHndl:
 #End Region
 
 #Region "Time Related Routines"
-    Public Sub ShowTime(ByVal C As Control, Optional ByVal sString As Object = Nothing)
+    Public Sub ShowTime(ByVal C As System.Windows.Forms.Control, Optional ByVal sString As Object = Nothing)
         C.Text = Format((FinishTime - StartTime) / 1000, "####0.0000") & " Secs   " & IIf(IsNothing(sString), "", sString)
         C.Refresh()
     End Sub

@@ -23,6 +23,7 @@ Module UserProf
     Public btnShRpt As Boolean = False
 
     Private IsParam As Boolean = False
+    Public Para As String                              'the command line the last View/Export Report started
 
     Public Sub AssignDomainRights()
         Dim odbInd As OleDb.OleDbConnection = New OleDb.OleDbConnection
@@ -172,7 +173,7 @@ Module UserProf
 
     Public Sub ShowRpt(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim Para As String = ""
+            Para = ""
             Dim frm As _telleDor.frmCallPara
             Dim iCountS As Integer
             Dim iCountN As Integer
@@ -190,7 +191,7 @@ Module UserProf
                 Case 0
                     FindParam()
                     If IsParam = False Then
-                        Para = Application.StartupPath & "\ZallaVo.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                        Para = IO.Path.Combine(Application.StartupPath, "ZallaVo.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                                "][ExSvrName=" & goSvr.ExSvrName & _
                                                "][RptID=" & Trim(u_CurrentReportID) _
                                                & "][UserName=" & u_UserName & _
@@ -215,7 +216,7 @@ Module UserProf
                         For iCountN = 1 To goSvr.NC_CountD
                             sDPara = Trim(sDPara & "[" & goSvr.ParaD(iCountN) & "=" & goSvr.ParaValD(iCountN) & "]")
                         Next
-                        Para = Application.StartupPath & "\ZallaVo.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                        Para = IO.Path.Combine(Application.StartupPath, "ZallaVo.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                                   "][ExSvrName=" & goSvr.ExSvrName & _
                                                   "][RptID=" & Trim(u_CurrentReportID) _
                                                   & "][UserName=" & u_UserName & _
@@ -226,7 +227,7 @@ Module UserProf
                 Case 1
                     FindParam()
                     If IsParam = False Then
-                        Para = Application.StartupPath & "\Cube.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                        Para = IO.Path.Combine(Application.StartupPath, "Cube.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                                    "][ExSvrName=" & goSvr.ExSvrName & _
                                                    "][RptID=" & Trim(u_CurrentReportID) _
                                                    & "][UserName=" & u_UserName & _
@@ -252,7 +253,7 @@ Module UserProf
                             sDParan = Trim(sDParan & "[" & goSvr.ParaD(iCountNn) & "=" & goSvr.ParaValD(iCountNn) & "]")
                         Next
 
-                        Para = Application.StartupPath & "\Cube.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                        Para = IO.Path.Combine(Application.StartupPath, "Cube.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                                   "][ExSvrName=" & goSvr.ExSvrName & _
                                                   "][RptID=" & Trim(u_CurrentReportID) _
                                                   & "][UserName=" & u_UserName & _
@@ -275,7 +276,7 @@ Module UserProf
 
     Public Sub ExportRpt(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim Para As String = ""
+            Para = ""
             Dim frmExport As _telleDor.FrmExport
 
             frmExport = New _telleDor.FrmExport
@@ -307,7 +308,7 @@ Module UserProf
                 Case 0
                     FindParam()
                     If IsParam = False Then
-                        Para = Application.StartupPath & "\ZallaVo.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                        Para = IO.Path.Combine(Application.StartupPath, "ZallaVo.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                          "][ExSvrName=" & goSvr.ExSvrName & _
                                          "][RptID=" & Trim(u_CurrentReportID) & "][FormatTyp=" & goSvr.FormatTyp _
                                          & "][ExName=" & goSvr.ExName & _
@@ -332,7 +333,7 @@ Module UserProf
                         For iCountN = 1 To goSvr.NC_CountD
                             sDPara = Trim(sDPara & "[" & goSvr.ParaD(iCountN) & "=" & goSvr.ParaValD(iCountN) & "]")
                         Next
-                        Para = Application.StartupPath & "\ZallaVo.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                        Para = IO.Path.Combine(Application.StartupPath, "ZallaVo.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                          "][ExSvrName=" & goSvr.ExSvrName & _
                                          "][RptID=" & Trim(u_CurrentReportID) & "][FormatTyp=" & goSvr.FormatTyp _
                                          & "][ExName=" & goSvr.ExName & _
@@ -342,7 +343,7 @@ Module UserProf
                 Case 1
                     FindParam()
                     If IsParam = False Then
-                        Para = Application.StartupPath & "\Cube.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                        Para = IO.Path.Combine(Application.StartupPath, "Cube.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                          "][ExSvrName=" & goSvr.ExSvrName & _
                                          "][RptID=" & Trim(u_CurrentReportID) & "][FormatTyp=" & goSvr.FormatTyp _
                                          & "][ExName=" & goSvr.ExName & _
@@ -365,7 +366,7 @@ Module UserProf
                             For iCountNp = 1 To goSvr.NC_CountD
                                 sDParap = Trim(sDParap & "[" & goSvr.ParaD(iCountNp) & "=" & goSvr.ParaValD(iCountNp) & "]")
                             Next
-                            Para = Application.StartupPath & "\Cube.Exe [BackEnd=9][Path=" & goSvr.DataPath & _
+                            Para = IO.Path.Combine(Application.StartupPath, "Cube.exe") & " [BackEnd=9][Path=" & goSvr.DataPath & _
                                              "][ExSvrName=" & goSvr.ExSvrName & _
                                              "][RptID=" & Trim(u_CurrentReportID) & "][FormatTyp=" & goSvr.FormatTyp _
                                              & "][ExName=" & goSvr.ExName & _

@@ -17,6 +17,7 @@ Public Class clsCn
     Public PWD As String
     Public RDBMSName As String
     Public ConnectionString As String
+    Private tmpConStr As String
     Public Function RowsetSQL(ByVal sSql As String) As String
         ' Single quotes in the query become double quotes because the whole query sits inside
         ' a single-quoted OPENROWSET argument. A quote left in would end that argument early,

@@ -205,7 +205,7 @@ Public Class clsServer
     Private EventLineId As Integer
     Private LogStartTime As Date
     Private LogFinishTime As Date
-    Private LogStartSec As Double = GetTickCount()
+    Private LogStartSec As Double = Environment.TickCount
     Private LogFinishSec As Double = LogStartSec
     Private CurrentProcedure As String
     '=================================================DATA BASE DECLARAION AND INITIALIZE

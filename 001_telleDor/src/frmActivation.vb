@@ -14,6 +14,8 @@ Public Class frmActivation
     Private mCn As OleDb.OleDbConnection
     Private ds As New DataSet
     Private sStr As String
+    Private i1(11) As String, i2(11) As Integer
+    Private RegDKey, ActDKey, Reg12Key, ActAsciiKey, RegAsciiKey, Act6Key As String
 
     Private Sub btnRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRegister.Click
         Dim ActiveConn As New OleDb.OleDbConnection

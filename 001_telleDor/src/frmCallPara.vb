@@ -86,6 +86,9 @@ Public Class frmCallPara
 
                 For Each dr In ds.Tables("TempParaLevel").Rows
                     sStr = "SELECT * FROM Para_Query_Master WHERE QueryID=" & dr("QueryID")
+                    If ds.Tables.Contains("TempLevelQ") = True Then
+                        ds.Tables("TempLevelQ").Clear()
+                    End If
                     Call goCn.OpenRecordsetEditable(ds, sStr, mCn, "TempLevelQ")
                     If ds.Tables("TempLevelQ").Rows.Count <> 0 Then
 

@@ -28,9 +28,9 @@ Public Class frmExportRep
             Constant.goCn.SetConnectionProperties(mCn, goSvr.DataPath, clsServer.svrServerName.svrSQLExpress, "Admin", "YOUR_DB_PASSWORD")
             cmdStr = "SELECT D.DomainID, D.DomainName FROM DomainMaster AS D  INNER JOIN ARights AS A ON D.DomainID=A.DomainID WHERE A.UserID = " & UserProf.u_UserID
             goCn.OpenRecordsetEditable(dsRptID, cmdStr, mCn, "DomainMaster")
-            cboDomain.DataSource = dsRptID.Tables("DomainMaster")
             cboDomain.ValueMember = "DomainID"
             cboDomain.DisplayMember = "DomainName"
+            cboDomain.DataSource = dsRptID.Tables("DomainMaster")
             ' Rows(0) throws when the user has rights to no domain. The Catch below shows that
             ' error. Setting the value also raises SelectedIndexChanged, which fills the report
             ' list.

@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Imports clsServer
+Imports _telleDor.clsServer
 Public Class frmMainForm
     Dim mCn As OleDbConnection
     Dim WithEvents item As DevExpress.XtraNavBar.NavBarItem
@@ -354,8 +354,8 @@ Public Class frmMainForm
                         FindParam()
                         Dim frmRpt As frmCallPara
                         If Not IsParam Then
-                            strFile = Application.StartupPath & _
-                           "\ZallaVo.Exe [BackEnd=9][Path=" & _
+                            strFile = IO.Path.Combine(Application.StartupPath, "ZallaVo.exe") & _
+                           " [BackEnd=9][Path=" & _
                            Constant.goSvr.DataPath & "][ExSvrName=" & _
                            Constant.goSvr.ExSvrName & _
                            "][RptID=" & Trim(UserProf.u_CurrentReportID) & _
@@ -384,8 +384,8 @@ Public Class frmMainForm
                                     dString = Trim(dString & "[" & Constant.goSvr.ParaD(i) & "=" & Constant.goSvr.ParaValD(i) & "]")
                                 Next
 
-                                strFile = Application.StartupPath & _
-                                "\ZallaVo.Exe [BackEnd=9][Path=" & _
+                                strFile = IO.Path.Combine(Application.StartupPath, "ZallaVo.exe") & _
+                                " [BackEnd=9][Path=" & _
                                 Constant.goSvr.DataPath & "][ExSvrName=" & _
                                 Constant.goSvr.ExSvrName & _
                            "][RptID=" & Trim(UserProf.u_CurrentReportID) & _
@@ -398,8 +398,8 @@ Public Class frmMainForm
                         FindParam()
                         Dim frmRpt As frmCallPara
                         If Not IsParam Then
-                            strFile = Application.StartupPath & _
-                           "\Cube.Exe [BackEnd=9][Path=" & _
+                            strFile = IO.Path.Combine(Application.StartupPath, "Cube.exe") & _
+                           " [BackEnd=9][Path=" & _
                            Constant.goSvr.DataPath & "][ExSvrName=" & _
                            Constant.goSvr.ExSvrName & _
                            "][RptID=" & Trim(UserProf.u_CurrentReportID) & _
@@ -428,8 +428,8 @@ Public Class frmMainForm
                                     dString = Trim(dString & "[" & Constant.goSvr.ParaD(i) & "=" & Constant.goSvr.ParaValD(i) & "]")
                                 Next
 
-                                strFile = Application.StartupPath & _
-                                "\Cube.Exe [BackEnd=9][Path=" & _
+                                strFile = IO.Path.Combine(Application.StartupPath, "Cube.exe") & _
+                                " [BackEnd=9][Path=" & _
                                 Constant.goSvr.DataPath & "][ExSvrName=" & _
                                 Constant.goSvr.ExSvrName & _
                            "][RptID=" & Trim(UserProf.u_CurrentReportID) & _

@@ -43,9 +43,9 @@ Public Class frmPara
 			sStr = "SELECT * FROM DomainMaster"
 			goCn.OpenRecordsetEditable(dsD, sStr, mCn, "DomainMaster")
 			CloseConnection(mCn)
-			Me.cboParameterDomain.DataSource = dsD.Tables("DomainMaster")
 			Me.cboParameterDomain.ValueMember = "DomainID"
 			Me.cboParameterDomain.DisplayMember = "DomainName"
+			Me.cboParameterDomain.DataSource = dsD.Tables("DomainMaster")
 			If Not addMode Then
 				Me.txtParameterName.Text = Trim(dsD.Tables("Para_Master").Rows(0)("ParamName"))
 				Me.txtParaCaption.Text = Trim(dsD.Tables("Para_Master").Rows(0)("ParaCaption"))

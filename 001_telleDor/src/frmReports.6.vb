@@ -317,7 +317,7 @@ Partial Public Class frmReports
         chklbox.Items.Clear()
         ' For txtParentKeys the list shows the fields of the parent level named in
         ' txtParentLevelID. Any other editor gets the fields of the current level.
-        If CType(sender, Control).Name = "txtParentKeys" Then
+        If CType(sender, System.Windows.Forms.Control).Name = "txtParentKeys" Then
             If txtParentLevelID.Text.Length > 0 Then
                 ' Lists the columns of the parent level of the same report, one item per
                 ' FieldName.
@@ -351,7 +351,7 @@ Partial Public Class frmReports
         ' The current value is split on commas, and an item is checked only on an exact match. For
         ' example, "RptId,LevelNo" checks both of those fields, but "RptId, LevelNo" checks only
         ' RptId, because the second part keeps its leading space.
-        If CType(sender, Control).Text.ToString.Length > 0 Then
+        If CType(sender, System.Windows.Forms.Control).Text.ToString.Length > 0 Then
             arrSubItem_Code = CStr(edit.EditValue).Split(New Char() {","c})
             For Each chkItem In chklbox.Items
                 chkItem.CheckState = IIf(Array.IndexOf(arrSubItem_Code, CStr(chkItem.Value)) > -1, CheckState.Checked, CheckState.Unchecked)

@@ -148,11 +148,13 @@ CREATE TABLE para_master (
   DomainID INT NULL
 );
 
+-- A parameter used by a query cannot be deleted (frmParamManager).
 CREATE TABLE para_query_master (
   QueryID INT NOT NULL,
   ParameterID INT NOT NULL,
   ParamValue VARCHAR(255) NULL,
-  PRIMARY KEY (QueryID, ParameterID)
+  PRIMARY KEY (QueryID, ParameterID),
+  FOREIGN KEY (ParameterID) REFERENCES para_master (ParameterID)
 );
 
 -- Report header. RptType: 0 grid, 1 cube, 3 KPI (RptPath is started).

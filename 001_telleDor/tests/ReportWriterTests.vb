@@ -1,0 +1,284 @@
+' The report writer (frmReports, frmQueryEdit), report definition import/export (frmExportRep)
+' and requests (frmNewRequest from My Desk), against the OneKey database and the user database
+' of ReportData.sql (the data server of query 1, whose parameter is Region).
+<Collection("UI")>
+Public Class ReportWriterTests
+    Public Sub New()
+        Fresh()
+        Process.Start("bash", "-c ""mariadb -h 127.0.0.1 -P 3306 -u sa < '" & IO.Path.Combine(Root(), "001_telleDor", "tests", "ReportData.sql") & "'""").WaitForExit()
+        Db("INSERT INTO DataServer (ServerID, ServerName, DomainID, ServerBackEnd, ServerPath) VALUES (1, 'Sample', 1, 9, 'TelleDorSample');" &
+           "INSERT INTO query_info_master (qi_id, qi_name, qi_query, ServerId, DomainId) VALUES (1, 'Sales', 'SELECT Region, SaleDate, Amount, Paid FROM Sales WHERE Region = ''{Region}''', 1, 1);" &
+           "INSERT INTO para_master (ParameterID, ParamName, ParamType, DomainID) VALUES (1, 'Region', 0, 1);" &
+           "INSERT INTO para_query_master (QueryID, ParameterID) VALUES (1, 1)")
+        Login("Admin", "admin").Close()
+    End Sub
+
+    Private Function Writer() As frmReports
+        Dim f As New frmReports
+        f.Show()
+        Return f
+    End Function
+
+    ' Closes a form and lets its closing messages run out: under Mono the first modal window
+    ' opened after frmReports closes returns at once otherwise.
+    Private Sub Shut(ByVal f As Form)
+        f.Close()
+        Application.DoEvents()
+    End Sub
+
+    ' Makes a row of the writer's data current, as a click on its node in the tree does.
+    Private Sub Pick(ByVal f As frmReports, ByVal table As String, Optional ByVal index As Integer = 0)
+        Dim t = GetType(frmReports)
+        Dim ds1 As DataSet = t.GetField("ds1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
+        t.GetField("CurrentDataRow", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(f, ds1.Tables(table).Rows(index))
+        t.GetMethod("ShowDataInPanel", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, Nothing)
+    End Sub
+
+    ' Answers a file dialog with a path, as typing it and pressing Save/Open does.
+    Private Sub Choose(ByVal dialog As FileDialog, ByVal path As String)
+        Dim bf = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(dialog), ComboBox).Text = path
+        CType(GetType(FileDialog).GetField("openSaveButton", bf).GetValue(dialog), Button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub ReportWriter_NewDefinition_SavedToNineTablesAndReadBack()
+        Dim f = Writer()
+        f.miReport.PerformClick()
+        f.txtRptHead.Text = "Sales by Month"
+        f.btnRepApply.PerformClick()
+        f.miParameter.PerformClick()
+        f.txtParaName.Text = "Month"
+        f.btnParaApply.PerformClick()
+        Pick(f, "RptMain")
+        f.miComments.PerformClick()
+        f.txtRptComments.Text = "Monthly totals"
+        f.btnRptCommApply.PerformClick()
+        Pick(f, "RptMain")
+        f.miMISSummary.PerformClick()
+        f.txtCap.Text = "Totals"
+        f.cboMISQueryID.SelectedIndex = 0
+        f.btnMISSummaryApply.PerformClick()
+        Pick(f, "RptMain")
+        f.miLevel.PerformClick()
+        f.cboQueryID.SelectedIndex = 0
+        f.btnLevelApply.PerformClick()
+        f.miBand.PerformClick()
+        f.btnBandApply.PerformClick()
+        Pick(f, "RptLevel")
+        f.miColumn.PerformClick()
+        f.txtColCaption.Text = "Amount"
+        f.btnColApply.PerformClick()
+        f.btnSave.PerformClick()
+        Assert.Equal({"Rows Affected" & vbCrLf & "Main : 1" & vbCrLf & "Comments : 1" & vbCrLf & "Level : 1" & vbCrLf & "Columns : 1" & vbCrLf & "Band : 1" & vbCrLf & "Style Conditions : 0" & vbCrLf & "MIS Summary : 1" & vbCrLf & "Parameter : 1"}, Messages)
+        Assert.Equal("000001" & vbTab & "Sales by Month" & vbTab & "ERP,VRP", Db("SELECT m.RptID, m.RptHead, u.Rights FROM RptMain m JOIN RptURights u ON u.RptID = m.RptID"))
+        Assert.Equal("Month|Monthly totals|Totals|000001|b1|Amount", Db("SELECT CONCAT_WS('|', (SELECT ParaName FROM RptPara), (SELECT Comments FROM RptComments), (SELECT Caption FROM RptMIS_Summary), (SELECT RptLevelId FROM RptLevel), (SELECT RptBandNm FROM RptBand), (SELECT ColCaption FROM RptColumn))"))
+        Shut(f)
+        Dim g = Writer()
+        Assert.Equal(1, g.GridView1.RowCount)
+        Assert.Equal("Sales by Month", g.txtRptHead.Text)
+        Shut(g)
+    End Sub
+
+    <Fact>
+    Public Sub GenerateColumns_RunsLevelQueryWithParameter_AddsItsColumns()
+        Dim f = Writer()
+        f.miReport.PerformClick()
+        f.txtRptHead.Text = "Sales"
+        f.btnRepApply.PerformClick()
+        f.miLevel.PerformClick()
+        f.cboQueryID.SelectedIndex = 0
+        Raise(f.cboQueryID, "Validated")
+        Dim stepNo As Integer = 0
+        Answer = Function(w)
+                     Dim p = TryCast(w, frmParamValue)
+                     If p IsNot Nothing AndAlso p.txtParamVal.Text = "" Then
+                         p.txtParamVal.Text = "North"
+                         p.BeginInvoke(New Action(AddressOf p.btnOk.PerformClick))
+                     End If
+                     Dim q = TryCast(w, frmQueryEdit)
+                     If q IsNot Nothing AndAlso stepNo = 0 Then
+                         stepNo = 1
+                         q.BeginInvoke(New Action(AddressOf q.btnExecuteSQL.PerformClick))
+                     ElseIf q IsNot Nothing AndAlso stepNo = 1 AndAlso q.GridView1.RowCount > 0 Then
+                         stepNo = 2
+                         q.BeginInvoke(New Action(Sub()
+                                                      q.btnGenRptCols.PerformClick()
+                                                      q.btnSave.PerformClick()
+                                                  End Sub))
+                     End If
+                     Return True
+                 End Function
+        f.btnGenCols.PerformClick()
+        f.btnSave.PerformClick()
+        Assert.Equal("Columns Created Successfully", Messages(0))
+        Assert.Equal("Region C|SaleDate D|Amount N|Paid L", Db("SELECT GROUP_CONCAT(CONCAT(FieldName, ' ', ColumnType) ORDER BY RptColId SEPARATOR '|') FROM RptColumn"))
+        Shut(f)
+    End Sub
+
+    <Fact>
+    Public Sub ExportImport_DefinitionReimported_KeepsURights()
+        Db("INSERT INTO RptMain (RptID, DomainID, RptHead, RptType, IsPublic, OwnerUser, URights) VALUES ('000007', 1, 'Stock', 0, 1, 1, 'VRP');" &
+           "INSERT INTO RptLevel (RptID, RptLevelId, DomainID, LevelHead, QueryID) VALUES ('000007', '000001', 1, 'Items', 1);" &
+           "INSERT INTO RptBand (RptID, RptLevelId, RptBandId, DomainID, RptBandNm) VALUES ('000007', '000001', 1, 1, 'b1');" &
+           "INSERT INTO RptColumn (RptId, RptLevelId, RptColId, DomainID, FieldName) VALUES ('000007', '000001', 1, 1, 'Qty'), ('000007', '000001', 2, 1, 'Price')")
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "rw" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim f As New frmExportRep With {.PubImportExport = True}
+        f.Show()
+        f.cboReports.SelectedIndex = 0
+        Answer = Function(w)
+                     If w.GetType().Name = "DialogForm" Then w.BeginInvoke(New Action(Sub() Choose(f.SaveFileDialog1, file)))
+                     Return True
+                 End Function
+        f.btnOk.PerformClick()
+        f.Close()
+        Assert.Equal({"Report Exported Successfully!"}, Messages)
+        Db("UPDATE RptMain SET RptHead = 'Changed', URights = 'ERP,VRP'; DELETE FROM RptColumn WHERE RptColId = 2")
+        Dim g As New frmExportRep With {.PubImportExport = False}
+        g.Show()
+        Answer = Function(w)
+                     If w.GetType().Name = "DialogForm" Then w.BeginInvoke(New Action(Sub() Choose(g.OpenFileDialog1, file)))
+                     Return True
+                 End Function
+        g.cboReports.PerformButtonClick()
+        g.btnOk.PerformClick()
+        g.Close()
+        IO.File.Delete(file)
+        Assert.Equal("Report Imported Successfully", Messages.Last().Trim())
+        Assert.Equal("Stock" & vbTab & "ERP,VRP" & vbTab & "Qty,Price" & vbTab & "b1", Db("SELECT RptHead, URights, (SELECT GROUP_CONCAT(FieldName ORDER BY RptColId) FROM RptColumn), (SELECT RptBandNm FROM RptBand) FROM RptMain"))
+    End Sub
+
+    <Fact>
+    Public Sub Requests_NewRequestInOutboxAndInbox_OpeningItSetsStatus()
+        Dim desk As New frmMainForm
+        desk.Show()
+        Answer = Function(w)
+                     Dim r = TryCast(w, frmNewRequest)
+                     If r IsNot Nothing AndAlso r.addNMode AndAlso r.txtRqstPurpose.Text = "" Then
+                         r.txtRqstPurpose.Text = "Monthly stock"
+                         r.txtRqustDesc.Text = "Stock per item and month"
+                         r.cboPriority.SelectedIndex = 2
+                         r.BeginInvoke(New Action(Sub()
+                                                      Raise(r.txtRqustDesc, "KeyUp", New KeyEventArgs(Keys.K))
+                                                      r.btnSave.PerformClick()
+                                                  End Sub))
+                     ElseIf r IsNot Nothing AndAlso Not r.addNMode AndAlso r.cboReqstStatus.SelectedIndex = 0 Then
+                         r.cboReqstStatus.SelectedIndex = 3
+                         r.BeginInvoke(New Action(AddressOf r.btnSave.PerformClick))
+                     End If
+                     Return True
+                 End Function
+        Raise(desk.iNewRequest, "LinkClicked")
+        Raise(desk.iOutbox, "LinkClicked")
+        Assert.Equal("Monthly stock|Admin|Not Started|New Report|High", String.Join("|", desk.lstView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(5).Select(Function(i) i.Text)))
+        Raise(desk.iInbox, "LinkClicked")
+        desk.lstView1.Items(0).Selected = True
+        Raise(desk.lstView1, "Click")
+        Raise(desk.lstView1, "DoubleClick")
+        Assert.Equal("Monthly stock" & vbTab & "1" & vbTab & "1" & vbTab & "3", Db("SELECT Purpose, UserID, AssignTo, Status FROM RptRequest"))
+        desk.Close()
+    End Sub
+
+    ' A report with one level (query 1) and one column, as the writer saves it.
+    Private Sub SeedReport()
+        Db("INSERT INTO RptMain (RptID, DomainID, RptHead, RptType, IsPublic, OwnerUser) VALUES ('000007', 1, 'Stock', 0, 1, 1);" &
+           "INSERT INTO RptLevel (RptID, RptLevelId, DomainID, LevelHead, QueryID) VALUES ('000007', '000001', 1, 'Items', 1);" &
+           "INSERT INTO RptColumn (RptId, RptLevelId, RptColId, DomainID, FieldName, ColCaption, ColumnType, HeaderStyle, Style, ShowBtnMod, SortOrder, AutoFilldn, BestFit, colvisible, PivotArea, SummaryCatg, SummaryType, SummaryVariationType, GroupInterval) " &
+           "VALUES ('000007', '000001', 1, 1, 'Qty', 'Qty', 'N', 1, 1, 0, 'N', 1, 0, 1, 1, 1, 1, 1, 1)")
+    End Sub
+
+    <Fact>
+    Public Sub Close_WithUnsavedReport_OffersSave()
+        Dim f = Writer()
+        f.miReport.PerformClick()
+        f.txtRptHead.Text = "Unsaved"
+        f.btnRepApply.PerformClick()
+        f.btnClose.PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"Do you want to Save Changes ?"}, Messages)
+        Assert.True(f.IsDisposed)
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM RptMain"))
+    End Sub
+
+    <Fact>
+    Public Sub Save_ReportChangedUnderneath_ShowsConcurrencyDialog()
+        SeedReport()
+        Dim f = Writer()
+        Pick(f, "RptMain")
+        f.txtRptHead.Text = "Mine"
+        f.btnRepApply.PerformClick()
+        Db("UPDATE RptMain SET RptHead = 'Theirs'")
+        f.btnSave.PerformClick()
+        Assert.StartsWith("Original record in DataSet:", Messages(0))
+        Assert.Contains("Theirs", Messages(0))
+        Assert.Equal("Theirs", Db("SELECT RptHead FROM RptMain"))
+        Shut(f)
+    End Sub
+
+    <Fact>
+    Public Sub StyleConditionsAndSummary_OfColumn_SavedWithReport()
+        SeedReport()
+        Dim f = Writer()
+        Pick(f, "RptColumn")
+        f.cboPivotArea.SelectedIndex = 4
+        Answer = Function(w)
+                     Dim c = TryCast(w, frmStyleConditions)
+                     If c IsNot Nothing AndAlso c.grdConditions.Rows.Count = 0 Then
+                         c.BeginInvoke(New Action(Sub()
+                                                      c.btnAdd.PerformClick()
+                                                      c.grdConditions.Rows(0).Cells("Value1").Value = 100
+                                                      c.btnOk.PerformClick()
+                                                  End Sub))
+                     End If
+                     Dim d = TryCast(w, frmSummDet)
+                     If d IsNot Nothing AndAlso d.cboSmyType.SelectedIndex = 0 Then
+                         d.cboSmyType.SelectedIndex = 1
+                         d.txtSmyDisplayFmt.Text = "#,##0"
+                         d.BeginInvoke(New Action(AddressOf d.btnOk.PerformClick))
+                     End If
+                     Return True
+                 End Function
+        f.btnSetConditions.PerformClick()
+        f.btnColApply.PerformClick()
+        f.btnSummary.PerformClick()
+        f.btnSave.PerformClick()
+        Assert.Equal("1" & vbTab & "100" & vbTab & "1", Db("SELECT StyleId, Value1, IsCell FROM RptStyleConditions WHERE RptId = '000007' AND RptColId = 1 AND RptLevelId = '000001'"))
+        Assert.Equal("S" & vbTab & "Qty" & vbTab & "#,##0", Db("SELECT SmyType, SmyFieldNm, SmyDisplayFmt FROM RptColumn"))
+        Shut(f)
+    End Sub
+
+    <Fact>
+    Public Sub Print_ReportList_PreviewWithPageHeader()
+        SeedReport()
+        Dim f = Writer()
+        f.btnPrint.PerformClick()
+        Assert.True(f.PrintableComponentLink1.PrintingSystem.Pages.Count > 0)
+        Assert.True(f.PrintableComponentLink1.PreviewFormEx.Visible)
+        f.PrintableComponentLink1.PreviewFormEx.Close()
+        Shut(f)
+    End Sub
+
+    <Fact>
+    Public Sub Delete_ReportAnsweredYes_RemovedWithItsRowsOnSave()
+        SeedReport()
+        Dim f = Writer()
+        Pick(f, "RptMain")
+        ' Answers Yes to the delete prompt while the helpers' watch (which closes it unanswered) waits.
+        Dim watch As Timer = GetType(Ui).GetField("_Watch", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        watch.Stop()
+        Dim yes As New Timer With {.Interval = 10}
+        AddHandler yes.Tick, Sub()
+                                 For Each mb As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                     Dim b = mb.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = "Yes")
+                                     If b IsNot Nothing Then b.PerformClick()
+                                 Next
+                             End Sub
+        yes.Start()
+        f.btnDelete.PerformClick()
+        yes.Stop()
+        watch.Start()
+        f.btnSave.PerformClick()
+        Assert.Equal("0|0|0", Db("SELECT CONCAT_WS('|', (SELECT COUNT(*) FROM RptMain), (SELECT COUNT(*) FROM RptLevel), (SELECT COUNT(*) FROM RptColumn))"))
+        Shut(f)
+    End Sub
+End Class
