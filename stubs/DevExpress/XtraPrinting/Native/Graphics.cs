@@ -43,7 +43,8 @@ namespace DevExpress.XtraPrinting.Native {
 		public void DrawText(IGraphics gr, RectangleF rect, string text) {
 			if(string.IsNullOrEmpty(text)) return;
 			BrickStyle s = Style;
-			StringFormat sf = s.StringFormat == null ? new StringFormat() : s.StringFormat.Value;
+			StringFormat sf = new StringFormat(s.StringFormat == null ? new StringFormat() : s.StringFormat.Value);
+			sf.FormatFlags |= StringFormatFlags.NoClip; // Mono's printing drops clipped text of short boxes
 			using(Brush b = new SolidBrush(s.ForeColor)) gr.DrawString(text, s.Font ?? System.Windows.Forms.Control.DefaultFont, b, RectangleF.Inflate(rect, -1, -1), sf);
 		}
 		public void DrawImage(Image image, IGraphics gr, RectangleF rect, GdiCache gdi, PictureBoxSizeMode sizeMode) {
