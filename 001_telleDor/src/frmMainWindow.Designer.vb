@@ -23,7 +23,9 @@ Partial Class frmMainWindow
         Me.mnuQueryManager = New DevExpress.XtraBars.BarButtonItem
         Me.btnReportWriter = New DevExpress.XtraBars.BarButtonItem
         Me.btnReportRights = New DevExpress.XtraBars.BarButtonItem
-        Me.mnuImpExp = New DevExpress.XtraBars.BarButtonItem
+        Me.mnuImpExp = New DevExpress.XtraBars.BarSubItem
+        Me.mnuExportRep = New DevExpress.XtraBars.BarButtonItem
+        Me.mnuImportRep = New DevExpress.XtraBars.BarButtonItem
         Me.barDockControlTop = New DevExpress.XtraBars.BarDockControl
         Me.barDockControlBottom = New DevExpress.XtraBars.BarDockControl
         Me.barDockControlLeft = New DevExpress.XtraBars.BarDockControl
@@ -43,7 +45,7 @@ Partial Class frmMainWindow
         Me.BarManager1.DockControls.Add(Me.barDockControlLeft)
         Me.BarManager1.DockControls.Add(Me.barDockControlRight)
         Me.BarManager1.Form = Me
-        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.mnuUserM, Me.mnuParameterManager, Me.mnuDomainManager, Me.mnuUserManager, Me.mnuServerManager, Me.mnuQueryManager, Me.btnReportWriter, Me.btnReportRights, Me.mnuImpExp})
+        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.mnuUserM, Me.mnuParameterManager, Me.mnuDomainManager, Me.mnuUserManager, Me.mnuServerManager, Me.mnuQueryManager, Me.btnReportWriter, Me.btnReportRights, Me.mnuImpExp, Me.mnuExportRep, Me.mnuImportRep})
         '
         'Bar1
         '
@@ -96,7 +98,12 @@ Partial Class frmMainWindow
         'mnuImpExp
         '
         Me.mnuImpExp.Caption = "Import/Export"
+        Me.mnuImpExp.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.mnuExportRep), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuImportRep)})
         Me.mnuImpExp.Name = "mnuImpExp"
+        Me.mnuExportRep.Caption = "Export Reports"
+        Me.mnuExportRep.Name = "mnuExportRep"
+        Me.mnuImportRep.Caption = "Import Reports"
+        Me.mnuImportRep.Name = "mnuImportRep"
         '
         'barDockControlTop
         '
@@ -155,7 +162,9 @@ Partial Class frmMainWindow
     Friend WithEvents mnuQueryManager As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents btnReportWriter As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents btnReportRights As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents mnuImpExp As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuImpExp As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuExportRep As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuImportRep As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
     Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
     Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl

@@ -32,7 +32,7 @@ Public Class frmMainWindow
         ShowForm(New frmRptURights With {.MdiParent = Me})
     End Sub
 
-    Private Sub mnuImpExp_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnuImpExp.ItemClick
-        ShowForm(New frmExportRep With {.MdiParent = Me})
+    Private Sub mnuExportRep_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnuExportRep.ItemClick, mnuImportRep.ItemClick
+        ShowForm(New frmExportRep With {.MdiParent = Me, .PubImportExport = (e.Item Is mnuExportRep)})
     End Sub
 End Class

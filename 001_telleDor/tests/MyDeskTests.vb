@@ -63,11 +63,11 @@ Public Class MyDeskTests
     <Fact>
     Public Sub MainMenu_OpensTheFormsItNames()
         Dim opened As New List(Of String)
-        For Each b In {frmMain.mnuParameterManager, frmMain.mnuDomainManager, frmMain.mnuUserManager, frmMain.mnuServerManager, frmMain.btnReportWriter, frmMain.btnReportRights, frmMain.mnuImpExp}
+        For Each b In {frmMain.mnuParameterManager, frmMain.mnuDomainManager, frmMain.mnuUserManager, frmMain.mnuServerManager, frmMain.btnReportWriter, frmMain.btnReportRights, frmMain.mnuExportRep, frmMain.mnuImportRep}
             b.PerformClick()
-            opened.Add(frmMain.ActiveMdiChild.GetType().Name)
+            opened.Add(frmMain.ActiveMdiChild.GetType().Name & If(TypeOf frmMain.ActiveMdiChild Is frmExportRep, ":" & frmMain.ActiveMdiChild.Text, ""))
         Next
-        Assert.Equal({"frmParamManager", "frmDomainManager", "frmUserManager", "frmDataServer", "frmReports", "frmRptURights", "frmExportRep"}, opened)
+        Assert.Equal({"frmParamManager", "frmDomainManager", "frmUserManager", "frmDataServer", "frmReports", "frmRptURights", "frmExportRep:Export Report", "frmExportRep:Import Report"}, opened)
         Assert.Empty(Messages)
     End Sub
 End Class

@@ -211,7 +211,7 @@ namespace Cube
                                 contmp[i] = new System.Data.OleDb.OleDbConnection();
                                 Constant.goCn.SetConnectionProperties(ref contmp[i], Strings.Trim(Conversions.ToString(rows[0]["ServerPath"])), (clsServer.svrServerName)Conversions.ToByte(Strings.Trim(Conversions.ToString(rows[0]["ServerBackEnd"]))), "Admin", "DB_PASSWORD_PLACEHOLDER", null, null);
                             }
-                            else if (Conversions.ToByte(rows[0]["ServerBackend"]) == 8)
+                            else if (Conversions.ToByte(rows[0]["ServerBackend"]) == 8 || Conversions.ToByte(rows[0]["ServerBackend"]) == 9)
                             {
                                 contmp[i] = new System.Data.OleDb.OleDbConnection();
                                 Constant.goCn.SetConnectionProperties(ref contmp[i], Strings.Trim(Conversions.ToString(rows[0]["ServerPath"])), (clsServer.svrServerName)Conversions.ToByte(Strings.Trim(Conversions.ToString(rows[0]["ServerBackEnd"]))), "Admin", "DB_PASSWORD_PLACEHOLDER", null, null);

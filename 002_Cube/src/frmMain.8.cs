@@ -44,6 +44,14 @@ namespace Cube
 			ShowSummary(rptid);
 			dlg.Close();
 			EnableDisable();
+			// [FormatTyp][ExName] from Export Report: the cube is written to ExName as HTML (1),
+			// Excel (2) or text (3) and the form closes; the pivot writes no XML, so 4 writes nothing.
+			if (!string.IsNullOrEmpty(Constant.goSvr.FormatTyp) && !string.IsNullOrEmpty(Constant.goSvr.ExName))
+			{
+				string ext = Constant.goSvr.FormatTyp == "1" ? "HTML" : Constant.goSvr.FormatTyp == "2" ? "XLS" : Constant.goSvr.FormatTyp == "3" ? "TXT" : null;
+				ExportTo(null, null, ext, Constant.goSvr.ExName, "Export");
+				Close();
+			}
 		}
 
 		/// <summary>Fills a table of ds from a query whose ? markers take the given values in order.</summary>
@@ -73,7 +81,9 @@ namespace Cube
 			FillTable(dsColdata, "SELECT * FROM " + tboRptCol + " WHERE RptId = ? AND DomainID = ? ORDER BY colorder", tboRptCol, Constant.goSvr.RptId, domainId);
 			if (dsRpt.Tables[tborptlevel].Rows.Count == 0)
 				return;
-			dsleveldata = FillingDataInDataSet(dsRpt);
+			// A level written by the report writer names a stored query (QueryID) on a data server;
+			// older levels carry their own path, back end and query.
+			dsleveldata = Information.IsDBNull(dsRpt.Tables[tborptlevel].Rows[0]["QueryID"]) ? FillingDataInDataSet(dsRpt) : FillingData(dsRpt);
 			PivotGridControl1.DataSource = new DataView(dsleveldata.Tables[0]);
 		}
 
@@ -314,12 +324,12 @@ namespace Cube
 		}
 
 		/// <summary>
-		/// Writes the pivot grid in the format ext names (XLS, TXT, HTML, MHT, PDF or RTF): to fileName
-		/// when mailing, otherwise to the file chosen in a save dialog (nothing when it is cancelled).
+		/// Writes the pivot grid in the format ext names (XLS, TXT, HTML, MHT, PDF or RTF): in "File"
+		/// mode to the file chosen in a save dialog (nothing when it is cancelled), otherwise to fileName.
 		/// </summary>
 		private void ExportTo(string title, string filter, string ext, string fileName, string mode)
 		{
-			if (mode != "Email")
+			if (mode == "File")
 			{
 				using (SaveFileDialog sfd = new SaveFileDialog())
 				{

@@ -46,6 +46,19 @@ namespace Cube.Tests
                 "('CT0001','000001',2,1,'Product','Product','Product','Product','C',1,1,100,0,0,0,0,0,0), " +
                 "('CT0001','000001',3,1,'SaleDate','SaleDate','SaleDate','SaleDate','D',1,0,100,1,3,0,0,0,0), " +
                 "('CT0001','000001',4,1,'Amount','Amount','Amount','Amount','N',1,0,100,1,4,0,0,0,0)",
+                // CT0002, as the report writer makes it: its level names only a stored query on a
+                // SQL Express (9) data server whose path is the database, with a {Skip} parameter.
+                "DELETE FROM RptMain WHERE RptID = 'CT0002'",
+                "DELETE FROM RptLevel WHERE RptID = 'CT0002'",
+                "DELETE FROM RptColumn WHERE RptId = 'CT0002'",
+                "DELETE FROM query_info_master WHERE qi_id = 9201",
+                "DELETE FROM DataServer WHERE ServerID = 9201",
+                "INSERT INTO DataServer (ServerID, ServerName, DomainID, ServerBackEnd, ServerPath) VALUES (9201, 'Cube test', 1, 9, 'OneKey')",
+                "INSERT INTO query_info_master (qi_id, qi_name, qi_query, ServerId, DomainId) VALUES (9201, 'Sales', 'SELECT Region, Amount FROM CubeTestSales WHERE Region <> ''{Skip}''', 9201, 1)",
+                "INSERT INTO RptMain (RptID, DomainID, RptHead, RptType, IsPublic) VALUES ('CT0002', 1, 'Cube query test', 1, 1)",
+                "INSERT INTO RptLevel (RptID, RptLevelId, DomainID, RptLevelNm, QueryID) VALUES ('CT0002', '000001', 1, 'Sales', 9201)",
+                "INSERT INTO RptColumn (RptId, RptLevelId, RptColId, DomainID, ColName, ColCaption, FieldName, smyfieldnm, ColumnType, colvisible, colorder, width, IsPivot, PivotArea) VALUES " +
+                "('CT0002','000001',1,1,'Region','Region','Region','Region','C',1,0,100,1,1), ('CT0002','000001',2,1,'Amount','Amount','Amount','Amount','N',1,0,100,1,4)",
             })
                 Constant.goCn.dbCmd(sql, Constant.mCn);
             form = Open();
@@ -221,6 +234,35 @@ namespace Cube.Tests
             var pdf = File.ReadAllText(file);
             Assert.StartsWith("%PDF-1.4", pdf);
             Assert.Contains("(North  30", pdf);
+        }
+
+        [Fact]
+        public void Load_LevelWithOnlyAStoredQuery_ReadsItFromItsDataServer()
+        {
+            form.Close();
+            form.Dispose();
+            Constant.goSvr.RptId = "CT0002";
+            form = Open();
+            Assert.Equal(70m, Convert.ToDecimal(Cell("South", "Amount")));
+            Assert.Equal(105m, Convert.ToDecimal(Cell("Grand Total", "Amount")));
+        }
+
+        [Fact]
+        public void ExportReport_StartedWithFormatTypAndExName_WritesTheFileWithTheParameterAndEnds()
+        {
+            var file = Path.Combine(Path.GetTempPath(), "cube-batch.html");
+            File.Delete(file);
+            var exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Cube.exe");
+            var args = "\"" + exe + "\" \"[BackEnd=9][Path=OneKey][ExSvrName=localhost][RptID=CT0002][UserName=Admin][DomainID=1][NC_CountS=1][NC_ParaS=Skip][Skip=West][FormatTyp=1][ExName=" + file + "]\"";
+            using (var p = System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("mono", args) { UseShellExecute = false }))
+            {
+                try { Assert.True(p.WaitForExit(60000), "Cube did not end"); }
+                finally { if (!p.HasExited) p.Kill(); }
+            }
+            var html = File.ReadAllText(file);
+            Assert.Contains("<td>North</td><td>30.00</td>", html);
+            Assert.Contains("<td>South</td><td>70.00</td>", html);
+            Assert.DoesNotContain("West", html);
         }
 
         static System.Collections.Generic.IEnumerable<Control> Flatten(Control c) =>

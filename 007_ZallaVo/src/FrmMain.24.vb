@@ -160,7 +160,7 @@ Partial Public Class FrmMain
                             End If
                             Continue For
                         End If
-                    Case 4, 8
+                    Case 4, 8, 9
                         contmp(i) = New OleDbConnection
                         goCn.SetConnectionProperties(contmp(i), Trim(rows(0)("ServerPath")), CByte(Trim(rows(0)("ServerBackEnd"))), "Admin", "DB_PASSWORD_PLACEHOLDER", Nothing, Nothing)
                     Case 0, 10
