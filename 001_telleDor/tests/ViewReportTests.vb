@@ -1,4 +1,3 @@
-Imports System.Runtime.InteropServices
 
 ' View and Export Report from My Desk's Available Reports, as User: 007's sample grid report
 ' 900001 and a cube report 900003 over the same query; the City parameter filters the customers.
@@ -112,11 +111,15 @@ Public Class ViewReportTests
             Try
                 ' Yes to exporting with groups expanded, OK to "Report Exported Successfully",
                 ' No to opening the file.
-                WaitForWindow("Export Report")
+                Dim pumping As Action = Sub()
+                                            Dim w As Stopwatch = Stopwatch.StartNew()
+                                            Pump(Function() w.ElapsedMilliseconds >= 200)
+                                        End Sub
+                WaitForWindow("Export Report", , pumping)
                 XKey("Return")
-                WaitForWindow("ZallaVo")
+                WaitForWindow("ZallaVo", , pumping)
                 XKey("Return")
-                WaitForWindow("Export To...")
+                WaitForWindow("Export To...", , pumping)
                 XKey("Tab", "space")
                 Assert.True(viewer.WaitForExit(30000), "the viewer did not end")
             Finally
@@ -126,41 +129,5 @@ Public Class ViewReportTests
         Dim html As String = IO.File.ReadAllText(file)
         Assert.Contains("<td>Birch Supplies</td>", html)
         Assert.DoesNotContain("Alder Trading", html)
-    End Sub
-
-    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
-    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
-    Private Declare Function XStringToKeysym Lib "libX11.so.6" (ByVal name As String) As IntPtr
-    Private Declare Function XKeysymToKeycode Lib "libX11.so.6" (ByVal display As IntPtr, ByVal keysym As IntPtr) As Integer
-    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal display As IntPtr) As IntPtr
-    Private Declare Function XQueryTree Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef count As Integer) As Integer
-    Private Declare Function XFetchName Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByRef name As IntPtr) As Integer
-    Private Declare Function XTestFakeKeyEvent Lib "libXtst.so.6" (ByVal display As IntPtr, ByVal keycode As Integer, ByVal press As Boolean, ByVal delay As IntPtr) As Integer
-
-    ' The viewer is another process: its questions are answered with keys on the X display.
-    Private Shared Sub XKey(ByVal ParamArray names() As String)
-        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
-        For Each name As String In names
-            Dim code As Integer = XKeysymToKeycode(display, XStringToKeysym(name))
-            XTestFakeKeyEvent(display, code, True, IntPtr.Zero)
-            XTestFakeKeyEvent(display, code, False, IntPtr.Zero)
-        Next
-        XCloseDisplay(display)
-    End Sub
-
-    Private Shared Sub WaitForWindow(ByVal title As String)
-        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
-        Dim root, parent, children, name As IntPtr, count As Integer, found As Boolean
-        Dim waited As Stopwatch = Stopwatch.StartNew()
-        Do
-            Pump(Function() waited.ElapsedMilliseconds Mod 200 < 20)
-            XQueryTree(display, XDefaultRootWindow(display), root, parent, children, count)
-            For i As Integer = 0 To count - 1
-                If XFetchName(display, Marshal.ReadIntPtr(children, i * IntPtr.Size), name) <> 0 Then found = found OrElse Marshal.PtrToStringAnsi(name) = title
-            Next
-        Loop Until found OrElse waited.ElapsedMilliseconds > 60000
-        XCloseDisplay(display)
-        Assert.True(found, title)
-        Threading.Thread.Sleep(500)
     End Sub
 End Class

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Runtime.InteropServices
 Imports MySqlConnector
 
 ' One test per job of frmUnlockMe, against OneKey on the local MariaDB (bash stubs/db.sh start).
@@ -67,52 +66,15 @@ Public Class frmUnlockMeTests
         Return text
     End Function
 
-    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
-    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
-    Private Declare Function XStringToKeysym Lib "libX11.so.6" (ByVal name As String) As IntPtr
-    Private Declare Function XKeysymToKeycode Lib "libX11.so.6" (ByVal display As IntPtr, ByVal keysym As IntPtr) As Integer
-    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal display As IntPtr) As IntPtr
-    Private Declare Function XQueryTree Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef count As Integer) As Integer
-    Private Declare Function XFetchName Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByRef name As IntPtr) As Integer
-    Private Declare Function XTestFakeKeyEvent Lib "libXtst.so.6" (ByVal display As IntPtr, ByVal keycode As Integer, ByVal press As Boolean, ByVal delay As IntPtr) As Integer
-
-    ' Presses keys on the X display as a user would; they go to the window that has the focus.
-    Private Shared Sub XKey(ByVal ParamArray names() As String)
-        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
-        For Each name As String In names
-            Dim code As Integer = XKeysymToKeycode(display, XStringToKeysym(name))
-            XTestFakeKeyEvent(display, code, True, IntPtr.Zero)
-            XTestFakeKeyEvent(display, code, False, IntPtr.Zero)
-        Next
-        XCloseDisplay(display)
-    End Sub
-
-    ' Waits until the display has a top-level window with the given title.
-    Private Shared Sub WaitForWindow(ByVal title As String)
-        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
-        Dim root, parent, children, name As IntPtr, count As Integer, found As Boolean
-        Dim waited As Stopwatch = Stopwatch.StartNew()
-        Do
-            Threading.Thread.Sleep(200)
-            XQueryTree(display, XDefaultRootWindow(display), root, parent, children, count)
-            For i As Integer = 0 To count - 1
-                If XFetchName(display, Marshal.ReadIntPtr(children, i * IntPtr.Size), name) <> 0 Then found = found OrElse Marshal.PtrToStringAnsi(name) = title
-            Next
-        Loop Until found OrElse waited.ElapsedMilliseconds > 30000
-        XCloseDisplay(display)
-        Assert.True(found, title)
-        Threading.Thread.Sleep(500)
-    End Sub
-
     ' Runs the program, presses F10, types the keys into its InputBox and returns its .exe.config after, then restores it.
     Private Shared Function ConfigAfterF10(ByVal ParamArray keys() As String) As String
         Dim config As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UnLockMe.exe.config")
         Dim original As String = File.ReadAllText(config)
         Dim program As Process = Process.Start(New ProcessStartInfo("mono", "UnLockMe.exe") With {.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False})
         Try
-            WaitForWindow("Unlock User Login")
+            WaitForWindow("Unlock User Login", 30000)
             XKey("F10")
-            WaitForWindow("telleDor")
+            WaitForWindow("telleDor", 30000)
             XKey(keys)
             Dim waited As Stopwatch = Stopwatch.StartNew()
             While File.ReadAllText(config) = original AndAlso waited.ElapsedMilliseconds < 5000
