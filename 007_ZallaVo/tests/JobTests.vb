@@ -129,7 +129,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub PrintPreviewDrawsThePageHeaderAndPrintOffersThePrinters()
+    Public Sub PrintPreviewDrawsThePageHeaderAndBandsAndPrintOffersThePrinters()
         Dim file = Path.Combine(Dir, "preview.txt")
         Dim seen = Run(Sub(m)
                            m.mnuPrintPrv.PerformClick()
@@ -142,6 +142,9 @@ Public Class JobTests
         Assert.Contains("Customer Orders", lines(0) & lines(1))
         Assert.Contains("Page 1 of 1", lines(0) & lines(1))
         Assert.Contains(lines, Function(l) l.Contains("Birch Supplies"))
+        ' The Orders level's bands over their columns.
+        Dim header = Array.FindIndex(lines, Function(l) l.Contains("Order No"))
+        Assert.Matches("^\s*Order\s+Values\s*$", lines(header - 1))
     End Sub
 
     <Fact>

@@ -187,8 +187,11 @@ namespace DevExpress.XtraPrinting {
 			doc.BeginPrint += (s, e) => current = 0;
 			doc.PrintPage += (s, e) => {
 				if(pages.Count == 0) { e.HasMorePages = false; return; }
-				e.Graphics.PageUnit = GraphicsUnit.Display;
-				e.Graphics.ScaleTransform(100f / 96f, 100f / 96f);
+				// Points and a transform: Mono's printer surface places text in other units than lines under Display
+				// (or PageScale), and keeps the last page's transform.
+				e.Graphics.PageUnit = GraphicsUnit.Point;
+				e.Graphics.ResetTransform();
+				e.Graphics.ScaleTransform(72f / 96f, 72f / 96f);
 				Page.IsPrinting = true;
 				try { DrawPage(e.Graphics, current); } finally { Page.IsPrinting = false; }
 				current++;

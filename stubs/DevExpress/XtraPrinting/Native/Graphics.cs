@@ -44,7 +44,7 @@ namespace DevExpress.XtraPrinting.Native {
 			if(string.IsNullOrEmpty(text)) return;
 			BrickStyle s = Style;
 			StringFormat sf = new StringFormat(s.StringFormat == null ? new StringFormat() : s.StringFormat.Value);
-			sf.FormatFlags |= StringFormatFlags.NoClip; // Mono's printing drops clipped text of short boxes
+			sf.FormatFlags |= StringFormatFlags.NoClip; // text taller than its box (e.g. a page info line) shows whole
 			using(Brush b = new SolidBrush(s.ForeColor)) gr.DrawString(text, s.Font ?? System.Windows.Forms.Control.DefaultFont, b, RectangleF.Inflate(rect, -1, -1), sf);
 		}
 		public void DrawImage(Image image, IGraphics gr, RectangleF rect, GdiCache gdi, PictureBoxSizeMode sizeMode) {

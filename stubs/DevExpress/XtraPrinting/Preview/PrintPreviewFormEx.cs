@@ -38,6 +38,14 @@ namespace DevExpress.XtraPrinting.Preview {
 			manager.ItemClick += OnItemClick;
 			foreach(BarItem item in manager.Items) item.Enabled = true;
 			manager.EndInit();
+			// The tool bar flows into rows: Mono lays a tool strip too long for the window over itself (hidden items
+			// counted, page buttons hidden). Its items are put in again, as Mono keeps their first placement.
+			ToolStrip bar = manager.PreviewBar.strip;
+			ToolStripItem[] items = new ToolStripItem[bar.Items.Count];
+			bar.Items.CopyTo(items, 0);
+			bar.Items.Clear();
+			bar.LayoutStyle = ToolStripLayoutStyle.Flow;
+			bar.Items.AddRange(items);
 			Reload();
 		}
 		public PrintingSystem PrintingSystem { get { return ps; } }

@@ -1,6 +1,7 @@
 // Stands in for the grid/printing library: banded grid views, bands and banded columns
-// (columns show in band order; band headers are plain properties).
+// (columns show in band order; the band row shows each band's caption over its columns).
 using System.Collections;
+using System.Collections.Generic;
 using System.ComponentModel;
 using DevExpress.Utils;
 using DevExpress.XtraGrid.Columns;
@@ -71,6 +72,26 @@ namespace DevExpress.XtraGrid.Views.BandedGrid {
 		protected override GridOptionsHint CreateOptionsHint() { return new BandedGridOptionsHint(); }
 		protected override GridOptionsCustomization CreateOptionsCustomization() { return new BandedGridOptionsCustomization(); }
 		protected internal override GridColumn CreateColumnInstance() { return new BandedGridColumn(); }
+		// A detail clone takes the template's bands too (its columns are put in them as they are copied).
+		public override void Assign(DevExpress.XtraGrid.Views.Base.BaseView v, bool copyEvents) {
+			base.Assign(v, copyEvents);
+			BandedGridView bv = v as BandedGridView;
+			if(bv == null) return;
+			bands.Clear();
+			foreach(GridBand b in bv.Bands) { GridBand copy = bands.AddBand(b.Caption); copy.Name = b.Name; copy.Visible = b.Visible; copy.Width = b.Width; copy.Fixed = b.Fixed; }
+		}
+		internal override List<KeyValuePair<string, int>> BandRow(List<GridColumn> cols, int[] widths, bool print) {
+			var row = new List<KeyValuePair<string, int>>();
+			if(!OptionsView.ShowBands || print && !OptionsPrint.PrintBandHeader) return row;
+			GridBand before = null;
+			for(int i = 0; i < cols.Count; i++) {
+				GridBand band = cols[i] is BandedGridColumn ? ((BandedGridColumn)cols[i]).OwnerBand : null;
+				if(i > 0 && band == before) row[row.Count - 1] = new KeyValuePair<string, int>(row[row.Count - 1].Key, row[row.Count - 1].Value + widths[i]);
+				else row.Add(new KeyValuePair<string, int>(band == null ? string.Empty : band.Caption, widths[i]));
+				before = band;
+			}
+			return row;
+		}
 	}
 	public class AdvBandedGridView : BandedGridView { }
 }

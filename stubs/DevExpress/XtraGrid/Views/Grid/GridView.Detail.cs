@@ -89,6 +89,8 @@ namespace DevExpress.XtraGrid.Views.Grid {
 						copy.VisibleIndex = c.VisibleIndex;
 						copy.SortOrder = c.SortOrder;
 						copy.GroupIndex = c.GroupIndex;
+						var band = c is BandedGrid.BandedGridColumn ? ((BandedGrid.BandedGridColumn)c).OwnerBand : null;
+						if(band != null) ((BandedGrid.BandedGridColumn)copy).OwnerBand = ((BandedGrid.BandedGridView)cv).Bands[band.Index];
 					}
 				}
 				cv.SetDataSourceCore(GetChildDataView(rowHandle, relationIndex), null);

@@ -47,6 +47,19 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			int indicator = OptionsView.ShowIndicator ? IndicatorWidth : 0;
 			int indent = GroupCount * GroupIndent;
 			int[] widths = CalcColumnWidths(cols, r.Width - indicator - indent, OptionsView.ColumnAutoWidth);
+			List<KeyValuePair<string, int>> bandRow = BandRow(cols, widths, false);
+			if(bandRow.Count > 0) {
+				Rectangle br = new Rectangle(r.X, r.Y, r.Width, rowHeight);
+				g.FillRectangle(SystemBrushes.Control, br);
+				int x = r.X + indicator + indent;
+				foreach(var band in bandRow) {
+					Rectangle cr = new Rectangle(x, br.Y, band.Value, br.Height);
+					ControlPaint.DrawBorder3D(g, cr, Border3DStyle.RaisedInner);
+					TextRenderer.DrawText(g, band.Key, font, Rectangle.Inflate(cr, -2, 0), SystemColors.ControlText, TextFormatFlags.VerticalCenter | TextFormatFlags.HorizontalCenter | TextFormatFlags.EndEllipsis);
+					x += band.Value;
+				}
+				r.Y += br.Height; r.Height -= br.Height;
+			}
 			if(OptionsView.ShowColumnHeaders) {
 				Rectangle hr = new Rectangle(r.X, r.Y, r.Width, rowHeight);
 				g.FillRectangle(SystemBrushes.Control, hr);

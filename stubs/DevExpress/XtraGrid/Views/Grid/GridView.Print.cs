@@ -1,5 +1,5 @@
 // Stands in for the grid/printing library: how a grid view prints itself into a link's areas
-// (column headers, group and data rows, footer summaries), following its OptionsPrint.
+// (band and column headers, group and data rows, footer summaries), following its OptionsPrint.
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -13,6 +13,22 @@ using DevExpress.XtraPrinting.Native;
 namespace DevExpress.XtraGrid.Views.Grid {
 	public partial class GridView {
 		List<GridColumn> PrintColumns() { return VisibleColumns.Cast<GridColumn>().Where(c => OptionsView.ShowGroupedColumns || c.GroupIndex < 0).ToList(); }
+		// The band row over cols (banded views): each band's caption with the width of its columns; none in other views.
+		internal virtual List<KeyValuePair<string, int>> BandRow(List<GridColumn> cols, int[] widths, bool print) { return new List<KeyValuePair<string, int>>(); }
+		// Prints the band row at (x, y); returns its height.
+		float PrintBandRow(BrickGraphics graph, List<KeyValuePair<string, int>> row, float x, float y) {
+			if(row.Count == 0) return 0;
+			float h = PrintRowHeight(graph.DefaultFont);
+			graph.BackColor = PrintBack("BandPanel", Color.LightGray);
+			foreach(var band in row) {
+				TextBrick b = graph.DrawString(band.Key, Color.Black, new RectangleF(x, y, band.Value, h), BorderSide.All);
+				b.Font = graph.DefaultFont;
+				b.StringFormat = new BrickStringFormat(StringAlignment.Center, StringAlignment.Center);
+				x += band.Value;
+			}
+			graph.BackColor = Color.Transparent;
+			return h;
+		}
 		int[] PrintWidths(List<GridColumn> cols, BrickGraphics graph, int indent) {
 			return CalcColumnWidths(cols, (int)graph.ClientPageSize.Width - indent, OptionsPrint.AutoWidth);
 		}
@@ -43,10 +59,11 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			int[] w = PrintWidths(cols, graph, indent);
 			Font font = graph.DefaultFont;
 			int h = PrintRowHeight(font);
+			float y = PrintBandRow(graph, BandRow(cols, w, true), indent, 0);
 			graph.BackColor = PrintBack("HeaderPanel", Color.LightGray);
 			float x = indent;
 			for(int i = 0; i < cols.Count; i++) {
-				TextBrick b = graph.DrawString(cols[i].GetTextCaption(), Color.Black, new RectangleF(x, 0, w[i], h), BorderSide.All);
+				TextBrick b = graph.DrawString(cols[i].GetTextCaption(), Color.Black, new RectangleF(x, y, w[i], h), BorderSide.All);
 				b.Font = font;
 				x += w[i];
 			}
@@ -110,9 +127,10 @@ namespace DevExpress.XtraGrid.Views.Grid {
 				if(open == null && !OptionsPrint.ExpandAllDetails) continue;
 				GridView detail = (open ?? CreateDetailView(handle, r)) as GridView;
 				if(detail == null) continue;
+				List<GridColumn> cols = detail.PrintColumns();
+				int[] w = detail.CalcColumnWidths(cols, (int)(graph.ClientPageSize.Width - x0), detail.OptionsPrint.AutoWidth);
+				y += detail.PrintBandRow(graph, detail.BandRow(cols, w, true), x0, y);
 				if(detail.OptionsPrint.PrintHeader) {
-					List<GridColumn> cols = detail.PrintColumns();
-					int[] w = detail.CalcColumnWidths(cols, (int)(graph.ClientPageSize.Width - x0), detail.OptionsPrint.AutoWidth);
 					graph.BackColor = detail.PrintBack("HeaderPanel", Color.LightGray);
 					float x = x0;
 					float h = PrintRowHeight(graph.DefaultFont);
