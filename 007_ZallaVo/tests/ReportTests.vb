@@ -85,6 +85,23 @@ Public Class ReportTests
         Assert.NotEqual("Never", r.Probe("export"))
     End Sub
 
+    ' A click on the expand button left of a customer's first cell (past the row indicator and the City
+    ' group indent) opens the customer's orders below the row.
+    <Fact>
+    Public Sub ExpandButtonOfACustomerShowsItsOrders()
+        Dim r = Start("900001", "Admin", Function(f)
+                                             Dim view As Object = f.MyGrid.MainView
+                                             view.ExpandAllGroups()
+                                             f.MyGrid.Refresh()
+                                             Dim row As Object = view.ViewInfo.RowsInfo.GetInfoByHandle(0)
+                                             Dim click As New MouseEventArgs(MouseButtons.Left, 1, row.Bounds.X + 14 + 16 + 8, row.Bounds.Y + 8, 0)
+                                             GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.MyGrid, {click})
+                                             Dim orders As Object = view.GetVisibleDetailView(0)
+                                             Return New Dictionary(Of String, Object) From {{"orders", If(orders Is Nothing, 0, orders.RowCount)}}
+                                         End Function)
+        Assert.Equal(3, r.Probe("orders"))
+    End Sub
+
     <Fact>
     Public Sub MissingReportIdClosesWithoutShowingTheGrid()
         Dim r = Start("999999", "Admin")

@@ -128,6 +128,8 @@ namespace DevExpress.XtraEditors {
 			}
 		}
 		protected override void OnEditValueSet(object value) { try { spin.Value = Convert.ToDecimal(value ?? 0m); } catch(ArgumentOutOfRangeException) { } }
+		// Typing goes to the spin box, not to the hidden text box of the text editor.
+		protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); if(!spin.ContainsFocus) spin.Focus(); }
 		protected internal override void OnPropertiesChanged() {
 			base.OnPropertiesChanged();
 			spin.DecimalPlaces = Properties.IsFloatValue ? 2 : 0;

@@ -40,6 +40,8 @@ namespace DevExpress.XtraBars.Docking {
 			caption.Controls.Add(closeButton);
 			Controls.Add(caption);
 		}
+		// The caption stays last in the controls, so it is docked first and the content fills what is below it.
+		protected override void OnControlAdded(ControlEventArgs e) { base.OnControlAdded(e); if(e.Control != caption) caption.SendToBack(); }
 		public override string Text { get { return base.Text; } set { base.Text = value; captionLabel.Text = value; } }
 		public new DockingStyle Dock {
 			get { return dock; }
@@ -66,7 +68,8 @@ namespace DevExpress.XtraBars.Docking {
 		public DockManager DockManager { get; internal set; }
 		public event DockPanelEventHandler ClosedPanel;
 		public event DockPanelEventHandler ClosingPanel;
-		public new void Show() { Visible = true; BringToFront(); }
+		// A tab (Fill) or floating panel comes on top; one docked to an edge keeps its place in the docking order.
+		public new void Show() { Visible = true; if(dock == DockingStyle.Fill || dock == DockingStyle.Float) BringToFront(); }
 		public new void Hide() { Visible = false; }
 		public void Close() {
 			if(ClosingPanel != null) ClosingPanel(this, new DockPanelEventArgs(this));

@@ -65,6 +65,18 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			Dictionary<int, BaseView> d;
 			return details.TryGetValue(rowHandle, out d) ? d.Values.FirstOrDefault() : null;
 		}
+		// The height this view needs shown as a detail: its panels, rows, open details (each at most
+		// DetailHeight high) and a spare row.
+		internal int CalcDetailHeight() {
+			int rowHeight = RowHeightFor(GridControl != null ? GridControl.Font : System.Windows.Forms.Control.DefaultFont);
+			int height = (OptionsView.ShowGroupPanel ? rowHeight + 8 : 0) + (OptionsView.ShowColumnHeaders ? rowHeight : 0) + (OptionsView.ShowFooter ? rowHeight + 4 : 0) + rowHeight;
+			for(int vi = 0; vi < RowCount; vi++) {
+				int handle = GetVisibleRowHandle(vi);
+				GridView detail = IsGroupRow(handle) ? null : GetVisibleDetailView(handle) as GridView;
+				height += rowHeight + (detail == null ? 0 : Math.Min(DetailHeight > 0 ? DetailHeight : 350, detail.CalcDetailHeight()));
+			}
+			return height;
+		}
 		// A detail view: a copy of the level's template (or of this view's kind) bound to the child rows.
 		internal BaseView CreateDetailView(int rowHandle, int relationIndex) {
 			string caption;

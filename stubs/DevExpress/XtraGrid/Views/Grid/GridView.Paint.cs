@@ -11,7 +11,7 @@ using DevExpress.XtraGrid.Views.Grid.ViewInfo;
 
 namespace DevExpress.XtraGrid.Views.Grid {
 	public partial class GridView {
-		const int IndicatorWidth = 14, GroupIndent = 16;
+		const int IndicatorWidth = 14, GroupIndent = 16, DetailButtonWidth = 16;
 		readonly Dictionary<GridColumn, Rectangle> headerRects = new Dictionary<GridColumn, Rectangle>();
 		readonly Dictionary<BaseView, Rectangle> detailRects = new Dictionary<BaseView, Rectangle>();
 
@@ -45,7 +45,8 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			}
 			List<GridColumn> cols = VisibleColumns.Cast<GridColumn>().Where(c => OptionsView.ShowGroupedColumns || c.GroupIndex < 0).ToList();
 			int indicator = OptionsView.ShowIndicator ? IndicatorWidth : 0;
-			int indent = GroupCount * GroupIndent;
+			int detailButton = OptionsView.ShowDetailButtons && DataRowCount > 0 && GetRelationCount(0) > 0 ? DetailButtonWidth : 0;
+			int indent = GroupCount * GroupIndent + detailButton;
 			int[] widths = CalcColumnWidths(cols, r.Width - indicator - indent, OptionsView.ColumnAutoWidth);
 			if(OptionsView.ShowColumnHeaders) {
 				Rectangle hr = new Rectangle(r.X, r.Y, r.Width, rowHeight);
@@ -88,6 +89,7 @@ namespace DevExpress.XtraGrid.Views.Grid {
 						DrawCell(g, font, handle, cols[i], cr, focused || selected);
 						x += widths[i];
 					}
+					if(detailButton > 0 && GetRelationCount(handle) > 0) DrawDetailButton(g, new Rectangle(rr.X + indicator + indent - detailButton, rr.Y, detailButton, rowHeight), GetMasterRowExpanded(handle));
 					if(!string.IsNullOrEmpty(preview))
 						TextRenderer.DrawText(g, preview, font, new Rectangle(rr.X + indicator + indent + 8, rr.Y + rowHeight, rr.Width, rowHeight), Color.Blue, TextFormatFlags.Left);
 				}
@@ -100,7 +102,7 @@ namespace DevExpress.XtraGrid.Views.Grid {
 				BaseView detail = group ? null : GetVisibleDetailView(handle);
 				if(detail != null && y < rows.Bottom) {
 					int rowsShown = detail is DevExpress.XtraGrid.Views.Base.ColumnView ? ((DevExpress.XtraGrid.Views.Base.ColumnView)detail).RowCount : 0;
-					int height = Math.Min(DetailHeight > 0 ? DetailHeight : 350, (rowsShown + 2) * rowHeight + (detail is GridView && ((GridView)detail).OptionsView.ShowGroupPanel ? rowHeight + 8 : 0));
+					int height = Math.Min(DetailHeight > 0 ? DetailHeight : 350, detail is GridView ? ((GridView)detail).CalcDetailHeight() : (rowsShown + 2) * rowHeight);
 					Rectangle dr = new Rectangle(rows.X + indicator + 16, y, rows.Width - indicator - 16, Math.Min(height, rows.Bottom - y));
 					Region clip = g.Clip;
 					g.SetClip(dr);
@@ -145,6 +147,14 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			if(OptionsView.ShowVertLines) g.DrawLine(SystemPens.ControlLight, cr.Right - 1, cr.Top, cr.Right - 1, cr.Bottom - 1);
 			if(OptionsView.ShowHorzLines) g.DrawLine(SystemPens.ControlLight, cr.Left, cr.Bottom - 1, cr.Right - 1, cr.Bottom - 1);
 		}
+		// A master row's button: a boxed plus that opens its detail, a minus once open.
+		static void DrawDetailButton(Graphics g, Rectangle r, bool expanded) {
+			Rectangle b = new Rectangle(r.X + (r.Width - 9) / 2, r.Y + (r.Height - 9) / 2, 8, 8);
+			g.FillRectangle(SystemBrushes.Window, b);
+			g.DrawRectangle(SystemPens.ControlDark, b);
+			g.DrawLine(SystemPens.ControlText, b.X + 2, b.Y + 4, b.Right - 2, b.Y + 4);
+			if(!expanded) g.DrawLine(SystemPens.ControlText, b.X + 4, b.Y + 2, b.X + 4, b.Bottom - 2);
+		}
 
 		// The widest of the caption and the first rows' texts.
 		protected internal override void BestFitColumn(GridColumn column) {
@@ -180,7 +190,8 @@ namespace DevExpress.XtraGrid.Views.Grid {
 			if(ri.IsGroupRow) SetRowExpanded(ri.RowHandle, !GetRowExpanded(ri.RowHandle));
 			foreach(var kv in headerRects) if(e.X >= kv.Value.Left && e.X < kv.Value.Right) { FocusedColumn = kv.Key; break; }
 			if(!ri.IsGroupRow && FocusedColumn != null && FocusedColumn.ColumnType == typeof(bool) && CanEdit(FocusedColumn)) ShowEditor();
-			if(!ri.IsGroupRow && OptionsView.ShowIndicator && e.X < viewInfo.ViewRects.Rows.X + IndicatorWidth && GetRelationCount(ri.RowHandle) > 0) SetMasterRowExpanded(ri.RowHandle, !GetMasterRowExpanded(ri.RowHandle));
+			int button = viewInfo.ViewRects.Rows.X + (OptionsView.ShowIndicator ? IndicatorWidth : 0) + GroupCount * GroupIndent;
+			if(!ri.IsGroupRow && OptionsView.ShowDetailButtons && e.X >= button && e.X < button + DetailButtonWidth && GetRelationCount(ri.RowHandle) > 0) SetMasterRowExpanded(ri.RowHandle, !GetMasterRowExpanded(ri.RowHandle));
 		}
 		void ShowColumnMenu(GridColumn column, Point location) {
 			if(!OptionsMenu.EnableColumnMenu) return;
