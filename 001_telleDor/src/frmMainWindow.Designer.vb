@@ -26,6 +26,7 @@ Partial Class frmMainWindow
         Me.mnuImpExp = New DevExpress.XtraBars.BarSubItem
         Me.mnuExportRep = New DevExpress.XtraBars.BarButtonItem
         Me.mnuImportRep = New DevExpress.XtraBars.BarButtonItem
+        Me.mnuActivation = New DevExpress.XtraBars.BarButtonItem
         Me.barDockControlTop = New DevExpress.XtraBars.BarDockControl
         Me.barDockControlBottom = New DevExpress.XtraBars.BarDockControl
         Me.barDockControlLeft = New DevExpress.XtraBars.BarDockControl
@@ -45,7 +46,7 @@ Partial Class frmMainWindow
         Me.BarManager1.DockControls.Add(Me.barDockControlLeft)
         Me.BarManager1.DockControls.Add(Me.barDockControlRight)
         Me.BarManager1.Form = Me
-        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.mnuUserM, Me.mnuParameterManager, Me.mnuDomainManager, Me.mnuUserManager, Me.mnuServerManager, Me.mnuQueryManager, Me.btnReportWriter, Me.btnReportRights, Me.mnuImpExp, Me.mnuExportRep, Me.mnuImportRep})
+        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.mnuUserM, Me.mnuParameterManager, Me.mnuDomainManager, Me.mnuUserManager, Me.mnuServerManager, Me.mnuQueryManager, Me.btnReportWriter, Me.btnReportRights, Me.mnuImpExp, Me.mnuExportRep, Me.mnuImportRep, Me.mnuActivation})
         '
         'Bar1
         '
@@ -57,7 +58,7 @@ Partial Class frmMainWindow
         'mnuUserM
         '
         Me.mnuUserM.Caption = "Manage"
-        Me.mnuUserM.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.mnuParameterManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuDomainManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuUserManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuServerManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuQueryManager), New DevExpress.XtraBars.LinkPersistInfo(Me.btnReportWriter), New DevExpress.XtraBars.LinkPersistInfo(Me.btnReportRights), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuImpExp)})
+        Me.mnuUserM.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.mnuParameterManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuDomainManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuUserManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuServerManager), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuQueryManager), New DevExpress.XtraBars.LinkPersistInfo(Me.btnReportWriter), New DevExpress.XtraBars.LinkPersistInfo(Me.btnReportRights), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuImpExp), New DevExpress.XtraBars.LinkPersistInfo(Me.mnuActivation)})
         Me.mnuUserM.Name = "mnuUserM"
         '
         'mnuParameterManager
@@ -104,6 +105,11 @@ Partial Class frmMainWindow
         Me.mnuExportRep.Name = "mnuExportRep"
         Me.mnuImportRep.Caption = "Import Reports"
         Me.mnuImportRep.Name = "mnuImportRep"
+        '
+        'mnuActivation
+        '
+        Me.mnuActivation.Caption = "Activation"
+        Me.mnuActivation.Name = "mnuActivation"
         '
         'barDockControlTop
         '
@@ -165,6 +171,7 @@ Partial Class frmMainWindow
     Friend WithEvents mnuImpExp As DevExpress.XtraBars.BarSubItem
     Friend WithEvents mnuExportRep As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents mnuImportRep As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuActivation As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
     Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
     Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl

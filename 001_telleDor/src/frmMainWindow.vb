@@ -35,4 +35,9 @@ Public Class frmMainWindow
     Private Sub mnuExportRep_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnuExportRep.ItemClick, mnuImportRep.ItemClick
         ShowForm(New frmExportRep With {.MdiParent = Me, .PubImportExport = (e.Item Is mnuExportRep)})
     End Sub
+
+    Private Sub mnuActivation_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles mnuActivation.ItemClick
+        Dim frm As New frmActivation
+        frm.ShowDialog(Me)
+    End Sub
 End Class

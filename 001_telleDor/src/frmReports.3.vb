@@ -17,6 +17,14 @@ Partial Public Class frmReports
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono validates every child control when the form closes; .NET Framework validates only the
+    ''' active one, as Validate(True) does.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return Validate(True)
+    End Function
+
     Private Sub frmReports_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AssignTableNames()
     

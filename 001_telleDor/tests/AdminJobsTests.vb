@@ -298,13 +298,13 @@ Public Class AdminJobsTests
 
     <Fact>
     Public Sub Activation_WrongCode_Refused()
-        Dim a As New frmActivation
-        a.Show()
-        a.txtRegCode.Text = "ABCDEFGHIJKL"
-        a.txtActCode.Text = "000000"
-        a.btnRegister.PerformClick()
+        OnDialog(Of frmActivation)(Sub(a)
+                                       a.txtRegCode.Text = "ABCDEFGHIJKL"
+                                       a.txtActCode.Text = "000000"
+                                       a.btnRegister.PerformClick()
+                                   End Sub)
+        frmMain.mnuActivation.PerformClick()
         Assert.Equal({"Registration Code and Activation Code are Invalid"}, Messages)
         Assert.Equal("", Db("SELECT CONCAT(ActKey, RegKey) FROM sign"))
-        a.Close()
     End Sub
 End Class

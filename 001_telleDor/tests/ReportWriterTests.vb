@@ -1,6 +1,7 @@
-' The report writer (frmReports, frmQueryEdit), report definition import/export (frmExportRep)
-' and requests (frmNewRequest from My Desk), against the OneKey database and the user database
-' of ReportData.sql (the data server of query 1, whose parameter is Region).
+' The report writer (frmReports, frmQueryEdit), a report it writes opened in ZallaVo from My Desk,
+' report definition import/export (frmExportRep) and requests (frmNewRequest from My Desk), against
+' the OneKey database and the user database of ReportData.sql (the data server of query 1, whose
+' parameter is Region).
 <Collection("UI")>
 Public Class ReportWriterTests
     Public Sub New()
@@ -80,16 +81,19 @@ Public Class ReportWriterTests
         Shut(g)
     End Sub
 
-    <Fact>
-    Public Sub GenerateColumns_RunsLevelQueryWithParameter_AddsItsColumns()
-        Dim f = Writer()
-        f.miReport.PerformClick()
-        f.txtRptHead.Text = "Sales"
-        f.btnRepApply.PerformClick()
+    ' Adds a level on a query and generates its columns through frmQueryEdit, as the user does
+    ' (a Region parameter is answered North).
+    Private Sub AddLevel(ByVal f As frmReports, ByVal query As Integer, Optional ByVal parentKey As String = "")
+        Pick(f, "RptMain")
         f.miLevel.PerformClick()
-        f.cboQueryID.SelectedIndex = 0
+        f.cboQueryID.SelectedValue = query
         Raise(f.cboQueryID, "Validated")
-        Dim stepNo As Integer = 0
+        If parentKey <> "" Then
+            f.txtParentLevelID.Text = "000001"
+            f.txtParentKeys.Text = parentKey
+            f.txtChildKeys.Text = parentKey
+        End If
+        f.btnLevelApply.PerformClick()
         Answer = Function(w)
                      Dim p = TryCast(w, frmParamValue)
                      If p IsNot Nothing AndAlso p.txtParamVal.Text = "" Then
@@ -97,11 +101,11 @@ Public Class ReportWriterTests
                          p.BeginInvoke(New Action(AddressOf p.btnOk.PerformClick))
                      End If
                      Dim q = TryCast(w, frmQueryEdit)
-                     If q IsNot Nothing AndAlso stepNo = 0 Then
-                         stepNo = 1
+                     If q IsNot Nothing AndAlso q.Tag Is Nothing Then
+                         q.Tag = 1
                          q.BeginInvoke(New Action(AddressOf q.btnExecuteSQL.PerformClick))
-                     ElseIf q IsNot Nothing AndAlso stepNo = 1 AndAlso q.GridView1.RowCount > 0 Then
-                         stepNo = 2
+                     ElseIf q IsNot Nothing AndAlso q.Tag = 1 AndAlso q.GridView1.RowCount > 0 Then
+                         q.Tag = 2
                          q.BeginInvoke(New Action(Sub()
                                                       q.btnGenRptCols.PerformClick()
                                                       q.btnSave.PerformClick()
@@ -110,10 +114,74 @@ Public Class ReportWriterTests
                      Return True
                  End Function
         f.btnGenCols.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub GenerateColumns_RunsLevelQueryWithParameter_AddsItsColumns()
+        Dim f = Writer()
+        f.miReport.PerformClick()
+        f.txtRptHead.Text = "Sales"
+        f.btnRepApply.PerformClick()
+        AddLevel(f, 1)
         f.btnSave.PerformClick()
         Assert.Equal("Columns Created Successfully", Messages(0))
         Assert.Equal("Region C|SaleDate D|Amount N|Paid L", Db("SELECT GROUP_CONCAT(CONCAT(FieldName, ' ', ColumnType) ORDER BY RptColId SEPARATOR '|') FROM RptColumn"))
         Shut(f)
+    End Sub
+
+    <Fact>
+    Public Sub TwoLevelReportWithGeneratedColumns_OpensInZallaVoFromMyDesk()
+        Db("INSERT INTO query_info_master (qi_id, qi_name, qi_query, ServerId, DomainId) VALUES (2, 'Regions', 'SELECT DISTINCT Region FROM Sales', 1, 1), (3, 'All sales', 'SELECT Region, SaleDate, Amount FROM Sales', 1, 1)")
+        Dim f = Writer()
+        f.miReport.PerformClick()
+        f.txtRptHead.Text = "Sales by Region"
+        f.btnRepApply.PerformClick()
+        AddLevel(f, 2)
+        AddLevel(f, 3, "Region")
+        f.miBand.PerformClick()
+        f.btnBandApply.PerformClick()
+        Pick(f, "RptMain")
+        f.miComments.PerformClick()
+        f.txtRptComments.Text = "All regions"
+        f.btnRptCommApply.PerformClick()
+        f.btnSave.PerformClick()
+        Shut(f)
+        Dim desk As New frmMainForm
+        desk.Show()
+        Raise(desk.imyReports, "LinkClicked")
+        desk.lstView1.Items(0).Selected = True
+        Raise(desk.lstView1, "DoubleClick")
+        desk.lstView1.Items(0).Selected = True
+        Raise(desk.lstView1, "Click")
+        MyMain.ContextMenuStrip1.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "View Report").PerformClick()
+        desk.Close()
+        Assert.Equal(IO.Path.Combine(Application.StartupPath, "ZallaVo.exe") & " [BackEnd=9][Path=OneKey][ExSvrName=localhost][RptID=000001][UserName=Admin][DomainID=1]", UserProf.Para)
+
+        ' The viewer that telleDor's build puts beside it, given the values of that line.
+        Dim tests As String = IO.Path.Combine(Root(), "001_telleDor", "tests") & "/"
+        Dim viewer = Reflection.Assembly.LoadFrom(IO.Path.Combine(Root(), "001_telleDor", "src", AppDomain.CurrentDomain.BaseDirectory.Substring(tests.Length), "ZallaVo.exe"))
+        Dim constant = viewer.GetType("ZallaVo.Constant")
+        For Each v In New Dictionary(Of String, Object) From {{"gSvr", CByte(9)}, {"AppPath", "OneKey"}, {"AppExServerName", "localhost"}, {"AppRptId", "000001"}, {"AppUsernm", "Admin"}, {"AppDomainId", "1"}}
+            constant.GetField(v.Key).SetValue(Nothing, v.Value)
+        Next
+        Dim shown As String = ""
+        Dim t As New Timer With {.Interval = 250}
+        AddHandler t.Tick, Sub()
+                               Dim m = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().FullName = "ZallaVo.FrmMain" AndAlso x.Visible)
+                               If m Is Nothing Then Return
+                               Try
+                                   Dim master As DataTable = CObj(m.GetType().GetProperty("MyGrid", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(m)).DataSource
+                                   shown = master.Rows.Count & " " & master.Rows(0)("Region") & " " & master.Rows(0).GetChildRows(master.ChildRelations(0)).Length
+                               Catch ex As Exception
+                                   shown = ex.Message
+                               End Try
+                               m.Close()
+                           End Sub
+        t.Start()
+        viewer.GetType("ZallaVo.MyMain").GetMethod("Main").Invoke(Nothing, Nothing)
+        t.Stop()
+        Assert.Equal("2 North 2", shown)
+        Assert.Equal({"Columns Created Successfully", "Columns Created Successfully", "Rows Affected" & vbCrLf & "Main : 1" & vbCrLf & "Comments : 1" & vbCrLf & "Level : 2" & vbCrLf & "Columns : 4" & vbCrLf & "Band : 1" & vbCrLf & "Style Conditions : 0" & vbCrLf & "MIS Summary : 0" & vbCrLf & "Parameter : 0", "File not found."}, Messages)
     End Sub
 
     <Fact>
@@ -198,6 +266,20 @@ Public Class ReportWriterTests
         Assert.Equal({"Do you want to Save Changes ?"}, Messages)
         Assert.True(f.IsDisposed)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM RptMain"))
+    End Sub
+
+    <Fact>
+    Public Sub Exit_WithReportCurrent_ClosesTheWriterOnly()
+        SeedReport()
+        Dim f = Writer()
+        Pick(f, "RptMain")
+        ' An exception raised while the form closes; run from telleDor's start, it ends the program.
+        Dim failed As Threading.ThreadExceptionEventHandler = Sub(s, e) Messages.Add(e.Exception.Message)
+        AddHandler Application.ThreadException, failed
+        f.btnClose.PerformClick()
+        RemoveHandler Application.ThreadException, failed
+        Assert.True(f.IsDisposed)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>

@@ -10,8 +10,7 @@ Public Class ViewReportTests
         Fresh()
         Dim p = Process.Start(New ProcessStartInfo("bash", "-c ""mariadb -h 127.0.0.1 -P 3306 -u sa < '" & IO.Path.Combine(Root(), "007_ZallaVo", "tests", "Data", "ZallaVoSample.sql") & "'""") With {.UseShellExecute = False})
         p.WaitForExit()
-        Db("INSERT INTO RptMain (RptID, DomainID, RptHead, RptType, IsPublic, OwnerUser) VALUES ('900003', 1, 'Customer Cube', 1, 0, 1);" &
-           "UPDATE RptMain SET LastModifiedDateTime = NOW() WHERE RptID LIKE '9000%';" &
+        Db("INSERT INTO RptMain (RptID, DomainID, RptHead, RptType, IsPublic, OwnerUser, LastModifiedDateTime) VALUES ('900003', 1, 'Customer Cube', 1, 0, 1, NOW());" &
            "INSERT INTO RptLevel (RptID, RptLevelId, DomainID, RptLevelNm, QueryID) VALUES ('900003', '000001', 1, 'Customers', 9001);" &
            "UPDATE RptURights SET Rights = 'VRP,ERP' WHERE RptID = '900001';" &
            "INSERT INTO RptURights (RptID, UserID, Rights) VALUES ('900003', 2, 'ERP')")

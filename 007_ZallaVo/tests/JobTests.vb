@@ -372,13 +372,18 @@ Public Class JobTests
 
     <Fact>
     Public Sub AboutShowsItsBoxAndExitClosesTheViewer()
-        Dim open As Boolean = True
+        Dim open As Boolean = True, shown As String = ""
         Dim seen = Run(Sub(m)
                            m.BarButtonItem23.PerformClick()
                            m.btnexit.PerformClick()
                            open = m.Visible
-                       End Sub)
+                       End Sub, Function(d)
+                                    shown = CType(d, frmAboutUs).lblProduct.Text
+                                    Click(d, "OK")
+                                    Return True
+                                End Function)
         Assert.Equal(New String() {"About"}, seen.ToArray())
+        Assert.Equal("ZallaVo 1.0.0.0", shown)
         Assert.False(open)
     End Sub
 

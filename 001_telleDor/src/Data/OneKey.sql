@@ -10,6 +10,9 @@
 -- when a command builder's WHERE compares it on the next update (DATETIME would drop the
 -- fraction and the update would match no row). Identity columns are AUTO_INCREMENT.
 -- Non-key columns allow NULL, since the code inserts whole rows through a command builder.
+-- A NOT NULL column with a DEFAULT (RptColumn.ColPreview) is one the report writer leaves unset
+-- and the viewers read as a value: as on SQL Server, a command builder leaves it out of an INSERT
+-- whose row holds NULL there, so the default fills it.
 
 CREATE DATABASE OneKey CHARACTER SET utf8mb4;
 USE OneKey;
@@ -291,7 +294,7 @@ CREATE TABLE RptColumn (
   GroupInterval INT NULL,
   IsDefault BOOL NULL,
   ImageIndex INT NULL,
-  ColPreview BOOL NULL DEFAULT 0,
+  ColPreview BOOL NOT NULL DEFAULT 0,
   PRIMARY KEY (RptId, RptLevelId, RptColId, DomainID)
 );
 

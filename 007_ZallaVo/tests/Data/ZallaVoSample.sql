@@ -61,9 +61,10 @@ INSERT INTO query_info_master (qi_id, qi_name, qi_query, ServerId, DomainId) VAL
 -- A style of our own for the even rows of the Customers level (BackColor is a COLORREF).
 INSERT INTO RptStyles (StyleID, StyleName, BackColor) VALUES (9001, 'ZallaVoEvenRow', 15790320);
 
-INSERT INTO RptMain (RptID, DomainID, RptHead, RptGroup, RptType, IsPublic, Owner, OwnerUser, RecStat) VALUES
-  ('900001', 1, 'Customer Orders', 'Samples', 0, 0, 1, 1, 0),
-  ('900002', 1, 'Customer List', 'Samples', 0, 0, 1, 1, 0);
+-- The values the report writer gives a report it saves (AppName, RptPath, the flags, dates and users).
+INSERT INTO RptMain (RptID, DomainID, RptHead, RptGroup, RptType, AppName, DateRange, RptPath, ExcelChk, IsPublic, Owner, OwnerUser, RecStat, CreatedDateTime, LastModifiedUserID, LastModifiedDateTime) VALUES
+  ('900001', 1, 'Customer Orders', 'Samples', 0, '', 0, '', 0, 0, 1, 1, 0, '2026-01-02 10:00:00', 1, '2026-01-02 10:00:00'),
+  ('900002', 1, 'Customer List', 'Samples', 0, '', 0, '', 0, 0, 1, 1, 0, '2026-01-02 10:00:00', 1, '2026-01-02 10:00:00');
 
 INSERT INTO RptLevel (RptID, RptLevelId, DomainID, RptLevelNm, LevelHead, QueryID, ParentLevelId, ParentKeys, ChildKeys, ViewType, GrpPnlText, DetailTab, EvenRow) VALUES
   ('900001', '000001', 1, 'Customers', 'Customers', 9001, '000001', NULL, NULL, 0, 'Customers by city', 1, 9001),
