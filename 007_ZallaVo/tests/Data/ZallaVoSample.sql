@@ -87,6 +87,12 @@ INSERT INTO RptBand (RptID, RptLevelId, RptBandId, DomainID, RptBandCap, RptBand
   ('900001', '000002', 1, 1, 'Order', 'bndOrder', 1, 1, 1, 30, 0, 1),
   ('900001', '000002', 2, 1, 'Values', 'bndValues', 1, 1, 1, 30, 0, 2);
 
+-- What the report writer gives a new level, column and band, which its panel reads without a null check.
+UPDATE RptLevel SET IsTopRows = 0, TopColumnId = 0, TopRows = 0 WHERE RptID IN ('900001', '900002');
+UPDATE RptColumn SET AutoFillDn = 1, BestFit = 0, ShowBtnMod = 0, SortOrder = COALESCE(SortOrder, 'N'), HeaderStyle = 1, Style = 1,
+  PivotArea = 1, SummaryCatg = 1, SummaryType = 1, SummaryVariationType = 1, GroupInterval = 1 WHERE RptId IN ('900001', '900002');
+UPDATE RptBand SET BndOwnCols = 1, HeaderStyle = 1 WHERE RptID IN ('900001', '900002');
+
 INSERT INTO RptComments (RptID, DomainID, Comments, IsActive, CommentOrder) VALUES
   ('900001', 1, 'Sample orders of three customers', 1, 1);
 

@@ -24,7 +24,13 @@ namespace DevExpress.Utils.Controls {
 		}
 		public virtual void CancelUpdate() { lockUpdate--; }
 		protected internal bool IsLockUpdate { get { return lockUpdate != 0; } }
-		public virtual void Assign(BaseOptions options) { }
+		// Copies the serializable options of one of the same kind (a detail view takes its template's).
+		public virtual void Assign(BaseOptions options) {
+			if(options == null || options.GetType() != GetType()) return;
+			foreach(System.Reflection.PropertyInfo p in GetType().GetProperties())
+				if(p.CanRead && p.CanWrite && p.GetIndexParameters().Length == 0 && p.IsDefined(typeof(Serializing.XtraSerializablePropertyAttribute), true))
+					p.SetValue(this, p.GetValue(options, null), null);
+		}
 		protected virtual void OnChanged(BaseOptionChangedEventArgs e) {
 			if(IsLockUpdate) return;
 			if(Changed != null) Changed(this, e);
