@@ -508,7 +508,7 @@ namespace Cube
 			// Arguments are passed as bracketed [Key=Value] pairs in one command line. A value
 			// containing a bracket or space would change how it is read.
 			// The viewer is started from this program's folder (a bare name is not looked up there under Mono).
-			Interaction.Shell(System.IO.Path.GetDirectoryName(Application.ExecutablePath) + "\\" + sPath + " " + "[BackEnd=9]" + "[Path=" + Constant.goSvr.dboSystem + "]" + "[ExSvrName=" + Constant.goSvr.ExSvrName + "]" + "[RptId=" + Constant.goSvr.RptId + "]" + "[UserName=" + Constant.goSvr.UserName + "]" + "[DomainId=" + Constant.goSvr.DomainID + "]" + "[instance=true]", AppWinStyle.MinimizedFocus);
+			Interaction.Shell(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Application.ExecutablePath), sPath) + " " + "[BackEnd=9]" + "[Path=" + Constant.goSvr.dboSystem + "]" + "[ExSvrName=" + Constant.goSvr.ExSvrName + "]" + "[RptId=" + Constant.goSvr.RptId + "]" + "[UserName=" + Constant.goSvr.UserName + "]" + "[DomainId=" + Constant.goSvr.DomainID + "]" + "[instance=true]", AppWinStyle.MinimizedFocus);
 		}
 
 		private void btnEmailExcel_ItemClick(System.Object sender, DevExpress.XtraBars.ItemClickEventArgs e)

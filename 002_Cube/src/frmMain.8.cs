@@ -64,8 +64,8 @@ namespace Cube
 		}
 
 		/// <summary>
-		/// Reads the report definition (header, levels, stored queries, servers, domain and
-		/// columns) and binds the pivot grid to the first level's rows.
+		/// Reads the report definition (header, levels, stored queries, servers, domain, style
+		/// conditions and columns) and binds the pivot grid to the first level's rows.
 		/// </summary>
 		private void CreateGrid()
 		{
@@ -77,6 +77,7 @@ namespace Cube
 			FillTable(dsRpt, "SELECT * FROM " + tboQueryStore + " WHERE DomainId = ?", tboQueryStore, domainId);
 			FillTable(dsRpt, "SELECT * FROM " + tboDataServer + " WHERE DomainID = ?", tboDataServer, domainId);
 			FillTable(dsRpt, "SELECT * FROM " + tboDomainMast + " WHERE DomainID = ?", tboDomainMast, domainId);
+			FillTable(dsRpt, "SELECT * FROM " + tboRptStyleConditions + " WHERE RptId = ? AND DomainID = ? ORDER BY StyleId", tboRptStyleConditions, Constant.goSvr.RptId, domainId);
 			dsColdata = new DataSet();
 			FillTable(dsColdata, "SELECT * FROM " + tboRptCol + " WHERE RptId = ? AND DomainID = ? ORDER BY colorder", tboRptCol, Constant.goSvr.RptId, domainId);
 			if (dsRpt.Tables[tborptlevel].Rows.Count == 0)
@@ -110,6 +111,13 @@ namespace Cube
 			foreach (DataRow dr in dsPivotColumns.Tables[tboRptCol].Rows)
 			{
 				id = Math.Max(id, Conversions.ToInteger(dr["RptColId"]));
+				// A formula column that Save stored (IsDefault false, the formula as its name) is
+				// computed again, as btnFormula_Click made it.
+				if (object.Equals(dr["IsDefault"], false) && !dsleveldata.Tables[0].Columns.Contains(Strings.Trim(Conversions.ToString(dr["ColName"]))))
+				{
+					string type = Strings.Trim(Convert.ToString(dr["ColumnType"]));
+					dsleveldata.Tables[0].Columns.Add(Strings.Trim(Conversions.ToString(dr["ColName"])), type == "C" ? typeof(string) : type == "D" ? typeof(DateTime) : typeof(decimal), Strings.Trim(Conversions.ToString(dr["smyfieldnm"])));
+				}
 				if (Information.IsDBNull(dr["IsPivot"]) || !Conversions.ToBoolean(dr["IsPivot"]) || Information.IsDBNull(dr["PivotArea"]) || Conversions.ToInteger(dr["PivotArea"]) <= 0)
 					continue;
 				PivotGridField field = NewField(dr);
@@ -151,6 +159,8 @@ namespace Cube
 					field.CustomTotals.Add(PivotSummaryType.Count);
 				}
 				PivotGridControl1.Fields.Add(field);
+				foreach (DataRow style in dsRpt.Tables[tboRptStyleConditions].Select("RptColId = " + field.Name + " AND RptLevelId = '" + levelId.Replace("'", "''") + "'"))
+					PivotGridControl1.FormatConditions.Add(NewCondition(style, field));
 				if (field.Area == PivotArea.DataArea && firstData == null)
 					firstData = field;
 				if (!Information.IsDBNull(level["IsTopRows"]) && Conversions.ToBoolean(level["IsTopRows"]) && !Information.IsDBNull(level["TopColumnId"]) && Conversions.ToInteger(level["TopColumnId"]) == Conversions.ToInteger(field.Name))
@@ -173,6 +183,7 @@ namespace Cube
 				topField.TopValueCount = Conversions.ToInteger(level["TopRows"]);
 			}
 			PivotGridControl1.EndUpdate();
+			ShowStyleInfo();
 			FillAvailableColumns();
 		}
 
@@ -184,6 +195,23 @@ namespace Cube
 			field.FieldName = Information.IsDBNull(dr["smyfieldnm"]) ? Strings.Trim(Conversions.ToString(dr["ColName"])) : Strings.Trim(Conversions.ToString(dr["smyfieldnm"]));
 			field.Caption = Information.IsDBNull(dr["ColCaption"]) ? field.FieldName : Strings.Trim(Conversions.ToString(dr["ColCaption"]));
 			return field;
+		}
+
+		/// <summary>A style condition for one RptStyleConditions row as Save writes it: the condition as its number, colours as ARGB.</summary>
+		private static PivotGridStyleFormatCondition NewCondition(DataRow dr, PivotGridField field)
+		{
+			PivotGridStyleFormatCondition condition = new PivotGridStyleFormatCondition();
+			condition.Field = field;
+			condition.Condition = (DevExpress.XtraGrid.FormatConditionEnum)Conversions.ToInteger(dr["Condition"]);
+			condition.Value1 = dr["Value1"];
+			condition.Value2 = dr["Value2"];
+			condition.ApplyToCell = Conversions.ToBoolean(dr["IsCell"]);
+			condition.ApplyToGrandTotalCell = Conversions.ToBoolean(dr["IsGrandTotalCell"]);
+			condition.ApplyToTotalCell = Conversions.ToBoolean(dr["IsTotalCell"]);
+			condition.ApplyToCustomTotalCell = Conversions.ToBoolean(dr["IsCustomTotalCell"]);
+			condition.Appearance.BackColor = System.Drawing.Color.FromArgb(Conversions.ToInteger(dr["BackColor"]));
+			condition.Appearance.ForeColor = System.Drawing.Color.FromArgb(Conversions.ToInteger(dr["ForeColor"]));
+			return condition;
 		}
 
 		/// <summary>Offers a field that is in the cube in the pickers of its area, as btnAddToCube_Click does.</summary>

@@ -1,9 +1,13 @@
 using System;
+using System.Diagnostics;
+using System.Drawing;
 using System.IO;
 using System.Linq;
 using System.Reflection;
+using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using DevExpress.Data.PivotGrid;
+using DevExpress.XtraGrid;
 using DevExpress.XtraPivotGrid;
 using Xunit;
 using ZallaVo;
@@ -93,6 +97,22 @@ namespace Cube.Tests
             int col = view.Headers.IndexOf(header);
             var row = view.Rows.First(r => r.Texts[0] == rowLabel);
             return row.Cells[col].Value;
+        }
+
+        /// <summary>Save Layout; a "dbCmd Error" box it shows is closed and its title returned.</summary>
+        string SaveLayout()
+        {
+            string error = null;
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var box = Application.OpenForms.Cast<Form>().FirstOrDefault(f => f.Text == "dbCmd Error");
+                if (box != null) { error = box.Text; box.Close(); }
+            };
+            timer.Start();
+            Call(form, "btnSaveLayout_ItemClick");
+            timer.Stop();
+            return error;
         }
 
         static object Db(string sql) => Constant.goCn.dbVal(sql, Constant.mCn);
@@ -263,6 +283,86 @@ namespace Cube.Tests
             Assert.Contains("<td>North</td><td>30.00</td>", html);
             Assert.Contains("<td>South</td><td>70.00</td>", html);
             Assert.DoesNotContain("West", html);
+        }
+
+        [Fact]
+        public void SaveLayout_TwoStyleConditionsOnOneField_AreSavedAsTwoRows()
+        {
+            foreach (var value in new[] { 50m, 10m })
+                Pivot.FormatConditions.Add(new PivotGridStyleFormatCondition { Field = Pivot.Fields.FieldByName("Amount"), Condition = FormatConditionEnum.Greater, Value1 = value });
+            Assert.Null(SaveLayout());
+            Assert.Equal(2, Convert.ToInt32(Db("SELECT COUNT(DISTINCT StyleId) FROM RptStyleConditions WHERE RptId = 'CT0001' AND RptColId = 4 AND IsCell = 1")));
+        }
+
+        [Fact]
+        public void Reopen_ShowsTheSavedStyleConditionAndFormulaColumn()
+        {
+            Get<DevExpress.XtraEditors.TextEdit>(form, "txtName").Text = "Double";
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboType").EditValue = "System.Decimal";
+            Get<DevExpress.XtraEditors.ButtonEdit>(form, "txtbtnFormula").Text = "[Amount] * 2";
+            Call(form, "btnFormula_Click");
+            var condition = new PivotGridStyleFormatCondition { Field = Pivot.Fields.FieldByName("Amount"), Condition = FormatConditionEnum.Greater, Value1 = 50m };
+            condition.Appearance.BackColor = Color.Yellow;
+            Pivot.FormatConditions.Add(condition);
+            Assert.Null(SaveLayout());
+            form.Close();
+            form.Dispose();
+            form = Open();
+            Assert.Equal(140m, Convert.ToDecimal(Cell("South", "Double")));
+            var south = Pivot.ViewInfo.Rows.First(r => r.Texts[0] == "South").Cells[Pivot.ViewInfo.Headers.IndexOf("Amount")];
+            Assert.Equal(Color.Yellow.ToArgb(), south.Style.BackColor.ToArgb());
+        }
+
+        [Fact]
+        public void ToggleToGridView_StartsZallaVoBesideCube()
+        {
+            form.Close();
+            var exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Cube.exe");
+            var viewerExe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ZallaVo.exe");
+            using (var cube = Process.Start(new ProcessStartInfo("mono", "\"" + exe + "\" \"[BackEnd=9][Path=OneKey][ExSvrName=localhost][RptID=CT0002][UserName=Admin][DomainID=1]\"") { UseShellExecute = false }))
+            {
+                Process viewer = null;
+                try
+                {
+                    // Alt+T (the item's "&Toggle To Grid View") once the window is up.
+                    for (int i = 0; i < 60 && viewer == null; i++)
+                    {
+                        AltKey("t");
+                        System.Threading.Thread.Sleep(1000);
+                        viewer = Process.GetProcesses().FirstOrDefault(p => Runs(p, viewerExe));
+                    }
+                    Assert.NotNull(viewer);
+                    Assert.False(viewer.WaitForExit(3000), "the viewer ended");
+                }
+                finally
+                {
+                    if (viewer != null && !viewer.HasExited) viewer.Kill();
+                    if (!cube.HasExited) cube.Kill();
+                }
+            }
+        }
+
+        [DllImport("libX11.so.6")] static extern IntPtr XOpenDisplay(IntPtr name);
+        [DllImport("libX11.so.6")] static extern int XCloseDisplay(IntPtr display);
+        [DllImport("libX11.so.6")] static extern IntPtr XStringToKeysym(string name);
+        [DllImport("libX11.so.6")] static extern int XKeysymToKeycode(IntPtr display, IntPtr keysym);
+        [DllImport("libXtst.so.6")] static extern int XTestFakeKeyEvent(IntPtr display, int keycode, bool press, IntPtr delay);
+
+        /// <summary>Whether a process runs the given program (its command line names it as one argument).</summary>
+        static bool Runs(Process p, string exe)
+        {
+            try { return File.ReadAllText("/proc/" + p.Id + "/cmdline").Contains(exe + "\0"); }
+            catch (IOException) { return false; }
+        }
+
+        /// <summary>Presses Alt with a key on the X display, as XDisplay.XKey does for single keys.</summary>
+        static void AltKey(string key)
+        {
+            var display = XOpenDisplay(IntPtr.Zero);
+            int alt = XKeysymToKeycode(display, XStringToKeysym("Alt_L")), code = XKeysymToKeycode(display, XStringToKeysym(key));
+            foreach (var (k, press) in new[] { (alt, true), (code, true), (code, false), (alt, false) })
+                XTestFakeKeyEvent(display, k, press, IntPtr.Zero);
+            XCloseDisplay(display);
         }
 
         static System.Collections.Generic.IEnumerable<Control> Flatten(Control c) =>

@@ -126,7 +126,8 @@ namespace System.Data.OleDb
             return cmd;
         }
 
-        // Replaces each `?` outside quotes and comments with @pN, bound to the N-th parameter.
+        // Replaces each `?` outside quotes and comments with @pN, bound to the N-th parameter; words and text
+        // that MariaDB reads otherwise than SQL Server are written as SQL Server reads them.
         private string Positional(string sql, MySqlCommand cmd)
         {
             StringBuilder sb = new StringBuilder(sql.Length + 16);
@@ -138,9 +139,22 @@ namespace System.Data.OleDb
                 {
                     char end = c == '[' ? ']' : c;
                     int j = sql.IndexOf(end, i + 1);
+                    while (c != '[' && j >= 0 && j + 1 < sql.Length && sql[j + 1] == end) j = sql.IndexOf(end, j + 2);
                     if (j < 0) j = sql.Length - 1;
-                    sb.Append(sql, i, j - i + 1);
+                    string quoted = sql.Substring(i, j - i + 1);
+                    // SQL Server turns the text 'True' or 'False' into a bit where a bit column takes it; MariaDB would store 0.
+                    bool bit = c == '\'' && (quoted.Equals("'true'", StringComparison.OrdinalIgnoreCase) || quoted.Equals("'false'", StringComparison.OrdinalIgnoreCase));
+                    sb.Append(bit ? quoted.Trim('\'') : quoted);
                     i = j;
+                }
+                else if (char.IsLetter(c) || c == '_')
+                {
+                    int j = i;
+                    while (j < sql.Length && (char.IsLetterOrDigit(sql[j]) || sql[j] == '_')) j++;
+                    string word = sql.Substring(i, j - i);
+                    // CONDITION is reserved in MariaDB only; SQL Server takes it as a name (RptStyleConditions.Condition).
+                    sb.Append(word.Equals("Condition", StringComparison.OrdinalIgnoreCase) ? "`" + word + "`" : word);
+                    i = j - 1;
                 }
                 else if (c == '-' && i + 1 < sql.Length && sql[i + 1] == '-')
                 {

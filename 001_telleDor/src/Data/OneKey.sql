@@ -348,11 +348,11 @@ CREATE TABLE RptMIS_Summary (
   PRIMARY KEY (SummaryID, RptID, DomainID)
 );
 
--- StyleId is not given by the cube's INSERT, so it defaults to 1.
+-- StyleId is not given by the cube's INSERT: the server numbers it, as an identity column.
 CREATE TABLE RptStyleConditions (
   RptId VARCHAR(20) NOT NULL,
   RptColId INT NOT NULL,
-  StyleId INT NOT NULL DEFAULT 1,
+  StyleId INT NOT NULL AUTO_INCREMENT,
   DomainID INT NOT NULL,
   RptLevelId VARCHAR(20) NOT NULL,
   `Condition` VARCHAR(50) NULL,
@@ -364,7 +364,8 @@ CREATE TABLE RptStyleConditions (
   IsCustomTotalCell BOOL NULL,
   BackColor VARCHAR(20) NULL,
   ForeColor VARCHAR(20) NULL,
-  PRIMARY KEY (RptId, RptColId, StyleId, DomainID, RptLevelId)
+  PRIMARY KEY (RptId, RptColId, StyleId, DomainID, RptLevelId),
+  KEY (StyleId)
 );
 
 -- The style catalogue, read as RptStyles by the report writer and as RptStyle by the grid
