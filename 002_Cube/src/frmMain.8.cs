@@ -101,7 +101,7 @@ namespace Cube
 			if (!dsPivotColumns.Tables.Contains(tboRptCol))
 				dsPivotColumns.Tables.Add(dsColdata.Tables[tboRptCol].Clone());
 			if (!dsPivotColumns.Tables.Contains("TempColumn"))
-				new OleDbDataAdapter("select * from rptcolumn where 1 = 0", Constant.mCn).FillSchema(dsPivotColumns, SchemaType.Source, "TempColumn");
+				new OleDbDataAdapter("select * from rptcolumn where 1 = 0", Constant.mCn).Fill(dsPivotColumns, "TempColumn");
 			foreach (DataRow dr in dsColdata.Tables[tboRptCol].Select("RptLevelId = '" + levelId.Replace("'", "''") + "'"))
 				dsPivotColumns.Tables[tboRptCol].ImportRow(dr);
 
