@@ -252,12 +252,12 @@ Partial Public Class frmReports
                 ' Merging with preserveChanges keeps the local edits as the current values and
                 ' takes the database values as the originals, so the update that follows passes
                 ' the concurrency check and overwrites the database record.
-                Ds.Merge(dsdb, True)
-                goCn.DSUpdate(Ds, mCn, "Select * from " & row.Table.TableName, row.Table.TableName)
+                ds1.Merge(dsdb, True)
+                goCn.DSUpdate(ds1, mCn, "Select * from " & row.Table.TableName, row.Table.TableName)
             Case DialogResult.No
                 ' Without preserveChanges the database values replace the local edits, so the row
                 ' ends up holding what is now stored.
-                Ds.Merge(dsdb)
+                ds1.Merge(dsdb)
             Case DialogResult.Cancel
                 ' RejectChanges puts the row back to its original values, dropping the local edit
                 ' without fetching the database copy.

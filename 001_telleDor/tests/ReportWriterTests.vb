@@ -117,7 +117,7 @@ Public Class ReportWriterTests
     End Sub
 
     <Fact>
-    Public Sub GenerateColumns_RunsLevelQueryWithParameter_AddsItsColumns()
+    Public Sub GenerateColumns_RunsLevelQueryWithParameter_AddsItsColumns_ThatASecondSaveUpdates()
         Dim f = Writer()
         f.miReport.PerformClick()
         f.txtRptHead.Text = "Sales"
@@ -126,6 +126,13 @@ Public Class ReportWriterTests
         f.btnSave.PerformClick()
         Assert.Equal("Columns Created Successfully", Messages(0))
         Assert.Equal("Region C|SaleDate D|Amount N|Paid L", Db("SELECT GROUP_CONCAT(CONCAT(FieldName, ' ', ColumnType) ORDER BY RptColId SEPARATOR '|') FROM RptColumn"))
+        ' In the same session: the rows the first save inserted hold what the server stored (ColPreview's default).
+        Pick(f, "RptColumn")
+        f.txtColCaption.Text = "Sales Region"
+        f.btnColApply.PerformClick()
+        f.btnSave.PerformClick()
+        Assert.Contains("Columns : 1" & vbCrLf, Messages.Last)
+        Assert.Equal("Sales Region", Db("SELECT ColCaption FROM RptColumn WHERE FieldName = 'Region'"))
         Shut(f)
     End Sub
 
@@ -282,18 +289,23 @@ Public Class ReportWriterTests
         Assert.Empty(Messages)
     End Sub
 
-    <Fact>
-    Public Sub Save_ReportChangedUnderneath_ShowsConcurrencyDialog()
+    ' The dialog closed (Cancel) keeps the stored row; Yes writes the proposed change over it.
+    <Theory>
+    <InlineData(Nothing, "Theirs")>
+    <InlineData("Yes", "Mine")>
+    Public Sub Save_ReportChangedUnderneath_ShowsConcurrencyDialog(ByVal button As String, ByVal stored As String)
         SeedReport()
         Dim f = Writer()
         Pick(f, "RptMain")
         f.txtRptHead.Text = "Mine"
         f.btnRepApply.PerformClick()
         Db("UPDATE RptMain SET RptHead = 'Theirs'")
+        Reply = button
         f.btnSave.PerformClick()
         Assert.StartsWith("Original record in DataSet:", Messages(0))
         Assert.Contains("Theirs", Messages(0))
-        Assert.Equal("Theirs", Db("SELECT RptHead FROM RptMain"))
+        Assert.Equal(stored, Db("SELECT RptHead FROM RptMain"))
+        Assert.False(f.IsDisposed)
         Shut(f)
     End Sub
 

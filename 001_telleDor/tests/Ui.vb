@@ -4,6 +4,8 @@ Imports System.Reflection
 Module Ui
     Public Messages As New List(Of String)
     Public Answer As Func(Of Form, Boolean)
+    ' The button a message box is answered with; closed without one otherwise.
+    Public Reply As String
     Private WithEvents Watch As Timer
 
     Function Root() As String
@@ -38,6 +40,7 @@ Module Ui
         frmMain = New frmMainWindow
         Messages.Clear()
         Answer = Nothing
+        Reply = Nothing
         If Watch Is Nothing Then Watch = New Timer With {.Interval = 50}
         Watch.Start()
     End Sub
@@ -47,7 +50,8 @@ Module Ui
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
-                f.Close()
+                Dim button = f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = Reply)
+                If button IsNot Nothing Then button.PerformClick() Else f.Close()
             ElseIf f.Modal AndAlso Answer IsNot Nothing Then
                 Answer(f)
             End If

@@ -1,7 +1,9 @@
 // Stand-in for System.Data.OleDb.OleDbDataAdapter: System.Data's DbDataAdapter does Fill and Update over the stand-in command.
 using System;
+using System.Collections.Generic;
 using System.Data;
 using System.Data.Common;
+using System.Text.RegularExpressions;
 
 namespace System.Data.OleDb
 {
@@ -24,6 +26,41 @@ namespace System.Data.OleDb
         protected override void OnRowUpdating(RowUpdatingEventArgs value)
         {
             RowUpdatingInternal?.Invoke(this, value);
+        }
+
+        // After an INSERT that the command builder wrote, the row takes what the server stored in the columns that the
+        // INSERT left out (a NOT NULL column left to its default, an identity), so that the next UPDATE's original values
+        // match the stored row.
+        protected override void OnRowUpdated(RowUpdatedEventArgs value)
+        {
+            OleDbCommand insert = value.Command as OleDbCommand;
+            Match table = Regex.Match(insert != null ? insert.CommandText : "", @"^INSERT INTO `?(\w+)`?");
+            if (value.StatementType != StatementType.Insert || value.Status != UpdateStatus.Continue || value.Row == null || !table.Success) return;
+            DataRow row = value.Row;
+            HashSet<string> sent = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            foreach (OleDbParameter p in insert.Parameters) sent.Add(p.SourceColumn);
+            OleDbCommand columns = new OleDbCommand("SELECT COLUMN_NAME, COLUMN_KEY = 'PRI', EXTRA LIKE '%auto_increment%' FROM information_schema.COLUMNS " +
+                "WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = ?", insert.Connection);
+            columns.Parameters.Add("t", OleDbType.VarChar).Value = table.Groups[1].Value;
+            OleDbCommand read = new OleDbCommand("", insert.Connection);
+            List<string> left = new List<string>(), where = new List<string>();
+            using (OleDbDataReader r = columns.ExecuteReader())
+                while (r.Read())
+                {
+                    string c = r.GetString(0);
+                    bool leftOut = !sent.Contains(c) && row.Table.Columns.Contains(c);
+                    if (leftOut) left.Add("`" + c + "`");
+                    if (!r.GetBoolean(1)) continue;
+                    if (r.GetBoolean(2) && !sent.Contains(c)) { where.Add("`" + c + "` = LAST_INSERT_ID()"); continue; }
+                    if (!row.Table.Columns.Contains(c)) return;
+                    where.Add("`" + c + "` = ?");
+                    read.Parameters.AddWithValue(c, row[c]);
+                }
+            if (left.Count == 0 || where.Count == 0) return;
+            read.CommandText = "SELECT " + string.Join(", ", left) + " FROM `" + table.Groups[1].Value + "` WHERE " + string.Join(" AND ", where);
+            using (OleDbDataReader r = read.ExecuteReader())
+                if (r.Read())
+                    for (int i = 0; i < r.FieldCount; i++) row[r.GetName(i)] = r.GetValue(i);
         }
     }
 }
