@@ -5,7 +5,8 @@
 --
 -- Types: Boolean (SQL Server bit) columns are BOOL, i.e. TINYINT(1), which MySqlConnector
 -- returns as System.Boolean with its default settings (BIT(1) comes back as UInt64, so it is
--- not used). Int keys and counters are INT (Int32), back-end numbers and RptType are
+-- not used). Int keys and counters are INT (Int32), BIGINT (Int64) where telleDor's typed dataset
+-- `ds` declares Long (the report tables), so that rows read back merge into it; back-end numbers and RptType are
 -- TINYINT UNSIGNED (Byte). Dates are DATETIME(6): a date the program wrote comes back equal
 -- when a command builder's WHERE compares it on the next update (DATETIME would drop the
 -- fraction and the update would match no row). Identity columns are AUTO_INCREMENT.
