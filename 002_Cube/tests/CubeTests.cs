@@ -151,6 +151,22 @@ namespace Cube.Tests
         }
 
         [Fact]
+        public void ShowTop_CountTypedIntoTheSpin_KeepsTheTwoLargestRegions()
+        {
+            Get<DevExpress.XtraNavBar.NavBarGroup>(form, "TopValues").Expanded = true;
+            var spin = Get<DevExpress.XtraEditors.SpinEdit>(form, "spinShowTop");
+            form.Activate();
+            spin.Focus();
+            Application.DoEvents();
+            // Ctrl+A and 2 on the X display, as a user types them into the focused spin.
+            XKeys("Control_L", "a");
+            XKeys("2");
+            for (int i = 0; i < 20; i++) { System.Threading.Thread.Sleep(50); Application.DoEvents(); }
+            Get<DevExpress.XtraEditors.SimpleButton>(form, "btnShowTop").PerformClick();
+            Assert.Equal(new[] { "South", "North", "Grand Total" }, Pivot.ViewInfo.Rows.Select(r => r.Texts[0]).ToArray());
+        }
+
+        [Fact]
         public void MovingRegionToColumns_ChangesTheTotalsAndThePickers()
         {
             Pivot.Fields.FieldByName("Region").Area = PivotArea.ColumnArea;
@@ -327,7 +343,7 @@ namespace Cube.Tests
                     // Alt+T (the item's "&Toggle To Grid View") once the window is up.
                     for (int i = 0; i < 60 && viewer == null; i++)
                     {
-                        AltKey("t");
+                        XKeys("Alt_L", "t");
                         System.Threading.Thread.Sleep(1000);
                         viewer = Process.GetProcesses().FirstOrDefault(p => Runs(p, viewerExe));
                     }
@@ -355,13 +371,13 @@ namespace Cube.Tests
             catch (IOException) { return false; }
         }
 
-        /// <summary>Presses Alt with a key on the X display, as XDisplay.XKey does for single keys.</summary>
-        static void AltKey(string key)
+        /// <summary>Presses keys together on the X display (e.g. Alt_L with t) and lets them go in reverse order.</summary>
+        static void XKeys(params string[] keys)
         {
             var display = XOpenDisplay(IntPtr.Zero);
-            int alt = XKeysymToKeycode(display, XStringToKeysym("Alt_L")), code = XKeysymToKeycode(display, XStringToKeysym(key));
-            foreach (var (k, press) in new[] { (alt, true), (code, true), (code, false), (alt, false) })
-                XTestFakeKeyEvent(display, k, press, IntPtr.Zero);
+            var codes = keys.Select(k => XKeysymToKeycode(display, XStringToKeysym(k))).ToArray();
+            foreach (var code in codes) XTestFakeKeyEvent(display, code, true, IntPtr.Zero);
+            foreach (var code in codes.Reverse()) XTestFakeKeyEvent(display, code, false, IntPtr.Zero);
             XCloseDisplay(display);
         }
 

@@ -102,7 +102,10 @@ namespace DevExpress.XtraEditors {
 	}
 
 	public class SpinEdit : ButtonEdit {
-		readonly NumericUpDown spin = new NumericUpDown();
+		// Mono's NumericUpDown leaves typed digits out of Value (a click elsewhere or Tab need not parse them);
+		// .NET Framework's Value parses them first, and reading the editor's value does so here.
+		sealed class Spin : NumericUpDown { internal void TakeText() { ValidateEditText(); } }
+		readonly Spin spin = new Spin();
 		public SpinEdit() : base(new RepositoryItemSpinEdit()) {
 			Button.Visible = false;
 			textBox.Visible = false;
@@ -119,7 +122,7 @@ namespace DevExpress.XtraEditors {
 		public decimal Value { get { return Convert.ToDecimal(EditValue ?? 0m); } set { EditValue = value; } }
 		public override string Text { get { return Convert.ToString(EditValue); } set { decimal d; EditValue = decimal.TryParse(value, out d) ? d : 0m; } }
 		public override object EditValue {
-			get { return base.EditValue; }
+			get { spin.TakeText(); return base.EditValue; }
 			set {
 				decimal d = 0m;
 				if(value != null && !(value is DBNull)) try { d = Convert.ToDecimal(value); } catch(FormatException) { }
