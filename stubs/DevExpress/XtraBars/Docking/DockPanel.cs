@@ -35,17 +35,23 @@ namespace DevExpress.XtraBars.Docking {
 			closeButton.Width = 20;
 			closeButton.Text = "x";
 			closeButton.FlatStyle = FlatStyle.Flat;
-			closeButton.Click += (s, e) => Close();
+			closeButton.Click += (s, e) => CloseFront();
 			caption.Controls.Add(captionLabel);
 			caption.Controls.Add(closeButton);
 			Controls.Add(caption);
 		}
 		// The caption stays last in the controls, so it is docked first and the content fills what is below it.
-		protected override void OnControlAdded(ControlEventArgs e) { base.OnControlAdded(e); if(e.Control != caption) caption.SendToBack(); }
-		public override string Text { get { return base.Text; } set { base.Text = value; captionLabel.Text = value; } }
+		protected override void OnControlAdded(ControlEventArgs e) { base.OnControlAdded(e); if(e.Control != caption) caption.SendToBack(); if(e.Control is DockPanel) ((DockPanel)e.Control).caption.Visible = false; }
+		// A tabbed container (a panel holding panels) shows the caption of its front visible panel in its one strip;
+		// its close button closes that panel, and the container with its last one.
+		DockPanel FrontPanel { get { foreach(Control c in Controls) if(c is DockPanel && c.Visible) return (DockPanel)c; return null; } }
+		protected override void OnLayout(LayoutEventArgs e) { base.OnLayout(e); captionLabel.Text = FrontPanel != null ? FrontPanel.Text : Text; }
+		void CloseFront() { DockPanel front = FrontPanel; (front ?? this).Close(); if(front != null && FrontPanel == null) Close(); }
+		public override string Text { get { return base.Text; } set { base.Text = value; captionLabel.Text = value; if(Parent is DockPanel) Parent.PerformLayout(); } }
 		public new DockingStyle Dock {
 			get { return dock; }
 			set {
+				if(Parent is DockPanel) value = DockingStyle.Fill; // a tab of a container fills it, whatever edge the code names
 				dock = value;
 				base.Dock = value == DockingStyle.Left ? System.Windows.Forms.DockStyle.Left : value == DockingStyle.Right ? System.Windows.Forms.DockStyle.Right
 					: value == DockingStyle.Top ? System.Windows.Forms.DockStyle.Top : value == DockingStyle.Bottom ? System.Windows.Forms.DockStyle.Bottom
@@ -69,7 +75,7 @@ namespace DevExpress.XtraBars.Docking {
 		public event DockPanelEventHandler ClosedPanel;
 		public event DockPanelEventHandler ClosingPanel;
 		// A tab (Fill) or floating panel comes on top; one docked to an edge keeps its place in the docking order.
-		public new void Show() { Visible = true; if(dock == DockingStyle.Fill || dock == DockingStyle.Float) BringToFront(); }
+		public new void Show() { Visible = true; if(Parent is DockPanel) Parent.Visible = true; if(dock == DockingStyle.Fill || dock == DockingStyle.Float) BringToFront(); }
 		public new void Hide() { Visible = false; }
 		public void Close() {
 			if(ClosingPanel != null) ClosingPanel(this, new DockPanelEventArgs(this));
