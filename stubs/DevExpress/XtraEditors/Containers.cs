@@ -18,6 +18,10 @@ namespace DevExpress.XtraEditors {
 		public bool ShowCaption { get; set; } = true;
 		public void BeginInit() { }
 		public void EndInit() { }
+		// With no border it paints neither frame nor caption, and its children may take all of it.
+		bool Bare { get { return BorderStyle == DevExpress.XtraEditors.Controls.BorderStyles.NoBorder; } }
+		protected override void OnPaint(PaintEventArgs e) { if(!Bare) base.OnPaint(e); }
+		public override Rectangle DisplayRectangle { get { return Bare ? ClientRectangle : base.DisplayRectangle; } }
 	}
 	public class SplitContainerControl : SplitContainer, ISupportLookAndFeel, ISupportInitialize {
 		void ISupportInitialize.BeginInit() { }
