@@ -10,6 +10,8 @@ namespace System.Data.OleDb
     public sealed class OleDbDataAdapter : DbDataAdapter
     {
         internal event EventHandler<RowUpdatingEventArgs> RowUpdatingInternal;
+        // Per table that an Update inserts into: its columns on the server, whether each is in the primary key and an identity.
+        private readonly Dictionary<string, DataTable> serverColumns = new Dictionary<string, DataTable>(StringComparer.OrdinalIgnoreCase);
 
         public OleDbDataAdapter() { }
         public OleDbDataAdapter(OleDbCommand selectCommand) { SelectCommand = selectCommand; }
@@ -39,25 +41,30 @@ namespace System.Data.OleDb
             DataRow row = value.Row;
             HashSet<string> sent = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
             foreach (OleDbParameter p in insert.Parameters) sent.Add(p.SourceColumn);
-            OleDbCommand columns = new OleDbCommand("SELECT COLUMN_NAME, COLUMN_KEY = 'PRI', EXTRA LIKE '%auto_increment%' FROM information_schema.COLUMNS " +
-                "WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = ?", insert.Connection);
-            columns.Parameters.Add("t", OleDbType.VarChar).Value = table.Groups[1].Value;
+            string name = table.Groups[1].Value;
+            DataTable schema;
+            if (!serverColumns.TryGetValue(name, out schema))
+            {
+                OleDbCommand columns = new OleDbCommand("SELECT COLUMN_NAME, COLUMN_KEY = 'PRI', EXTRA LIKE '%auto_increment%' FROM information_schema.COLUMNS " +
+                    "WHERE TABLE_SCHEMA = DATABASE() AND TABLE_NAME = ?", insert.Connection);
+                columns.Parameters.Add("t", OleDbType.VarChar).Value = name;
+                serverColumns[name] = schema = new DataTable();
+                new OleDbDataAdapter(columns).Fill(schema);
+            }
             OleDbCommand read = new OleDbCommand("", insert.Connection);
             List<string> left = new List<string>(), where = new List<string>();
-            using (OleDbDataReader r = columns.ExecuteReader())
-                while (r.Read())
-                {
-                    string c = r.GetString(0);
-                    bool leftOut = !sent.Contains(c) && row.Table.Columns.Contains(c);
-                    if (leftOut) left.Add("`" + c + "`");
-                    if (!r.GetBoolean(1)) continue;
-                    if (r.GetBoolean(2) && !sent.Contains(c)) { where.Add("`" + c + "` = LAST_INSERT_ID()"); continue; }
-                    if (!row.Table.Columns.Contains(c)) return;
-                    where.Add("`" + c + "` = ?");
-                    read.Parameters.AddWithValue(c, row[c]);
-                }
+            foreach (DataRow s in schema.Rows)
+            {
+                string c = (string)s[0];
+                if (!sent.Contains(c) && row.Table.Columns.Contains(c)) left.Add("`" + c + "`");
+                if (!Convert.ToBoolean(s[1])) continue;
+                if (Convert.ToBoolean(s[2]) && !sent.Contains(c)) { where.Add("`" + c + "` = LAST_INSERT_ID()"); continue; }
+                if (!row.Table.Columns.Contains(c)) return;
+                where.Add("`" + c + "` = ?");
+                read.Parameters.AddWithValue(c, row[c]);
+            }
             if (left.Count == 0 || where.Count == 0) return;
-            read.CommandText = "SELECT " + string.Join(", ", left) + " FROM `" + table.Groups[1].Value + "` WHERE " + string.Join(" AND ", where);
+            read.CommandText = "SELECT " + string.Join(", ", left) + " FROM `" + name + "` WHERE " + string.Join(" AND ", where);
             using (OleDbDataReader r = read.ExecuteReader())
                 if (r.Read())
                     for (int i = 0; i < r.FieldCount; i++) row[r.GetName(i)] = r.GetValue(i);
