@@ -186,10 +186,9 @@ namespace Cube
                             else if (!Constant.goCn.FieldFound(dsrpt.Tables[tborptlevel], "UseCo_Path"))
                             {
                                 contmp[j] = new OleDbConnection();
-                                // This branch indexes the domain table by the level index j,
-                                // unlike the other branches that always use row 0, so it needs a
-                                // domain row per level.
-                                Constant.goCn.SetConnectionProperties(ref contmp[j], Strings.Trim(Conversions.ToString(dsrpt.Tables[tboDomainMast].Rows[j]["dir_nm"])), (clsServer.svrServerName)Conversions.ToByte(Strings.Trim(Conversions.ToString(dsrpt.Tables[tborptlevel].Rows[j]["LBackEnd"]))), "Admin", "<password>", null, null);
+                                // This branch takes the folder from the first domain row, like the
+                                // other branches.
+                                Constant.goCn.SetConnectionProperties(ref contmp[j], Strings.Trim(Conversions.ToString(dsrpt.Tables[tboDomainMast].Rows[0]["dir_nm"])), (clsServer.svrServerName)Conversions.ToByte(Strings.Trim(Conversions.ToString(dsrpt.Tables[tborptlevel].Rows[j]["LBackEnd"]))), "Admin", "<password>", null, null);
                             }
                             else
                             {
@@ -260,9 +259,8 @@ namespace Cube
 							}
 							if (bRetVal)
 							{
-								// The values are converted to trimmed strings before the check, so
-								// a null key column passes as an empty string.
-								if (!Information.IsDBNull(Strings.Trim(Conversions.ToString(dsRpt.Tables[tborptlevel].Rows[I]["ParentKeys"]))) & !Information.IsDBNull(Strings.Trim(Conversions.ToString(dsRpt.Tables[tborptlevel].Rows[I]["ChildKeys"]))))
+								// Levels whose key columns are null or blank are skipped.
+								if (!Information.IsDBNull(RuntimeHelpers.GetObjectValue(dsRpt.Tables[tborptlevel].Rows[I]["ParentKeys"])) && !Information.IsDBNull(RuntimeHelpers.GetObjectValue(dsRpt.Tables[tborptlevel].Rows[I]["ChildKeys"])) && Strings.Trim(Conversions.ToString(dsRpt.Tables[tborptlevel].Rows[I]["ParentKeys"])) != "" && Strings.Trim(Conversions.ToString(dsRpt.Tables[tborptlevel].Rows[I]["ChildKeys"])) != "")
 								{
 									RelationNames[j - 1, 0] = Strings.Trim(Conversions.ToString(dsRpt.Tables[tborptlevel].Rows[I]["LevelHead"]));
 									strschema = (string[])KeyMaker(Strings.Trim(Conversions.ToString(dsRpt.Tables[tborptlevel].Rows[I]["ParentKeys"])));
@@ -331,9 +329,8 @@ namespace Cube
 				startindex = cutlength;
 			}
 			// The last key is taken with no trailing comma, so a single-key string yields one key;
-			// e.g. "a, b" gives "a" and " b" with Keycnt 2, and only keys before a comma are
-			// trimmed here.
-			schema[ctr] = Strings.Mid(ParentKey, startindex + 1, Strings.Len(Strings.Trim(ParentKey)) - startindex);
+			// e.g. "a, b" gives "a" and "b" with Keycnt 2.
+			schema[ctr] = Strings.Trim(Strings.Mid(ParentKey, startindex + 1));
 			Keycnt = (short)(Keycnt + 1);
 			ctr = (short)(ctr + 1);
 			return schema;
