@@ -339,8 +339,9 @@ namespace Cube
             // Every field in the unit-conversion list is changed, not just the selected one. Each
             // gets a Custom summary and "00.00" formatting, which gives at least two integer
             // digits; 5.5 shows as "05.50".
-            foreach (PivotGridField item in this.cboFieldUnitConversion.Properties.Items)
+            foreach (DevExpress.XtraEditors.Controls.ImageComboBoxItem comboItem in this.cboFieldUnitConversion.Properties.Items)
             {
+                PivotGridField item = (PivotGridField)comboItem.Value;
                 item.SummaryType = PivotSummaryType.Sum;
                 if (item == null)
                     return;

@@ -239,9 +239,9 @@ namespace Cube
 			// btnMultipalTotal_Click.
 			if ((PST == PivotSummaryType.StdDevp) | (PST == PivotSummaryType.Var))
 			{
-				foreach (PivotGridField  fldCurrnet_loopVariable in cboField.Properties.Items)
+				foreach (ImageComboBoxItem fldCurrnet_loopVariable in cboField.Properties.Items)
 				{
-					fldCurrnet = fldCurrnet_loopVariable;
+					fldCurrnet = (PivotGridField)fldCurrnet_loopVariable.Value;
 					if (fldCurrnet.Area == fld.Area)
 					{
 						if (fldCurrnet.AreaIndex > fld.AreaIndex)
@@ -274,9 +274,9 @@ namespace Cube
 				Interaction.MsgBox("This function is not applicable for Hidden field",MsgBoxStyle.OkOnly);
 			else 
 			{
-				foreach (DevExpress.XtraPivotGrid.PivotGridField fldCurrnet_loopVariable in cboFieldMultipalTotal.Properties.Items)
+				foreach (ImageComboBoxItem fldCurrnet_loopVariable in cboFieldMultipalTotal.Properties.Items)
 				{
-					fldCurrnet = fldCurrnet_loopVariable;
+					fldCurrnet = (DevExpress.XtraPivotGrid.PivotGridField)fldCurrnet_loopVariable.Value;
 					if (fldCurrnet.Area == fld.Area)
 					{
 						if (fldCurrnet.AreaIndex > fld.AreaIndex)

@@ -75,9 +75,8 @@ namespace DevExpress.XtraEditors.Repository {
 			return -1;
 		}
 		public bool Contains(object item) { return IndexOf(item) >= 0; }
-		// An ImageComboBoxItem stands for its Value; other items are their own value.
+		// An ImageComboBoxItem is found by its Value too; enumerating gives the items themselves.
 		internal static object ValueOf(object item) { return item is ImageComboBoxItem ? ((ImageComboBoxItem)item).Value : item; }
-		public new IEnumerator GetEnumerator() { foreach(object i in InnerList) yield return ValueOf(i); }
 		public void BeginUpdate() { }
 		public void EndUpdate() { }
 		internal ArrayList InnerListCopy() { return new ArrayList(InnerList); }
