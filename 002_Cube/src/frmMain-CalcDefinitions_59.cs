@@ -106,8 +106,8 @@ namespace Cube
                 {
                     X = Strings.InStr(Strings.UCase(xtmp), " ", CompareMethod.Binary);
                     btmp = xtmp.Substring(0, Conversions.ToInteger(X));
-                    btmp = Strings.Mid(xtmp, Conversions.ToInteger(X));
-                    c = a + Constant.goSvr.top + " " + btmp;
+                    ctmp = Strings.Mid(xtmp, Conversions.ToInteger(X));
+                    c = btmp + Constant.goSvr.top + ctmp;
                     Query = c;
                 }
             }
@@ -269,7 +269,7 @@ namespace Cube
                         if (Information.IsDBNull(rrows[0]["qi_query"]) == false)
                         {
                             SQLtmp = Strings.Trim(Conversions.ToString(rrows[0]["qi_query"]));
-                            SQLtmp = FormatQuery(SQLtmp, Conversions.ToByte(rows[0]["ServerBackend"]));
+                            SQLtmp = FormatQuery(SQLtmp, rows.Length > 0 ? Conversions.ToByte(rows[0]["ServerBackend"]) : (byte)0);
                             LevelQry[i] = SQLtmp;
                         }
                         Constant.goCn.OpenRecordsetEditable(xds, SQLtmp, contmp[i], strid[i]);
