@@ -248,7 +248,9 @@ namespace Cube
 		private void chkMultipalTotal_CheckedChanged(System.Object sender, DevExpress.XtraBars.ItemClickEventArgs e)
 		{
 			DevExpress.XtraPivotGrid.PivotGridField g = new DevExpress.XtraPivotGrid.PivotGridField();
-			g = PivotGridControl1.Fields[9];
+			g = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldMultipalTotal.EditValue;
+			if (g == null)
+				return;
 			if (chkMultipalTotal.Checked) {
 				// The count check keeps a second click from adding the same five totals again.
 				if ((g.CustomTotals.Count < 5)) {
@@ -294,16 +296,15 @@ namespace Cube
 				for (j = 0; j <= PivotGridControl1.Fields.Count - 1; j++) {
 					ds = new System.Data.DataSet();
 					fld = PivotGridControl1.Fields[j];
-					// Fields with no summary variation are written in full here. Fields with a
-					// variation only update SummaryVariationType, or get a new TempColumn row if
-					// none exists yet.
-					if (fld.SummaryVariation == DevExpress.Data.PivotGrid.PivotSummaryVariation.None) {
+					// Saved fields with no summary variation are written in full here. Fields with a
+					// variation only update SummaryVariationType, and a field with no saved row gets
+					// a new TempColumn row.
 						// RptColId is the field's Name converted to an integer, so every pivot
 						// field's Name must parse as a whole number. Quotes in the id and field
 						// name are doubled so they stay inside the SQL string literal.
 						sStr = "SELECT * FROM " + tboRptCol + " WHERE RptID = '" + rptid.Replace("'", "''") + "' AND DomainID = " + Constant.goSvr.DomainID + " and RptColId = " + Conversions.ToString(Conversions.ToInteger(fld.Name)) + " and smyfieldnm='" + fld.FieldName.Replace("'", "''") + "'";
 						Constant.goCn.OpenRecordsetEditable(ds, sStr, Constant.mCn, tboRptCol);
-						if (!(ds.Tables[0].Rows.Count == 0)) {
+						if (!(ds.Tables[0].Rows.Count == 0) && fld.SummaryVariation == DevExpress.Data.PivotGrid.PivotSummaryVariation.None) {
 							ds.Tables[0].Rows[0]["IsPivot"] = true;
 							// Areas are stored as codes: row 1, column 2, filter 3, data 4.
 							if (fld.Area == DevExpress.XtraPivotGrid.PivotArea.RowArea) 
@@ -418,14 +419,13 @@ namespace Cube
 								ds.Clear();
 							}
 						}
-					}
 				}
 				System.Data.DataSet dsTopRows = new System.Data.DataSet();
+				string sSQLLevel = "SELECT * FROM " + tborptlevel + " WHERE RptID = '" + rptid.Replace("'", "''") + "'";
+				Constant.goCn.OpenRecordsetEditable(dsTopRows, sSQLLevel, Constant.mCn, tborptlevel);
 				// When no field has top values, the level row is reset to no top rows. This keeps
 				// an earlier top-value setting from coming back on reload.
 				if (!isComplete) {
-					string sSQLLevel = "SELECT * FROM " + tborptlevel + " WHERE RptID = '" + rptid.Replace("'", "''") + "'";
-					Constant.goCn.OpenRecordsetEditable(dsTopRows, sSQLLevel, Constant.mCn, tborptlevel);
 					dsTopRows.Tables["RptLevel"].Rows[0]["IsTopRows"] = false;
 					dsTopRows.Tables["RptLevel"].Rows[0]["TopColumnId"] = false;
 					dsTopRows.Tables["RptLevel"].Rows[0]["TopRows"] = 0;
