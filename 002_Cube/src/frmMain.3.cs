@@ -200,7 +200,10 @@ namespace Cube
                     // Only the first column of the first row of the result is shown, appended
                     // after the caption, so a caption of "Sales" and a value of 1200 give "Sales =
                     // 1200".
-                    qry = Conversions.ToString(Operators.ConcatenateObject(qry, dsQuery.Tables[0].Rows[0][0]));
+                    if ((dsQuery.Tables.Count > 0) && (dsQuery.Tables[0].Rows.Count > 0))
+                    {
+                        qry = Conversions.ToString(Operators.ConcatenateObject(qry, dsQuery.Tables[0].Rows[0][0]));
+                    }
                     // Clear only removes rows. Tables.Clear below also drops the table, so the
                     // next pass's ReadXml or query builds its schema afresh.
                     dsQuery.Clear();
