@@ -48,17 +48,16 @@ namespace Cube
                 // in the text values are doubled, so a field name of O'Brien is sent as O''Brien.
                 sStr = "SELECT * FROM " + tboRptCol + " WHERE RptID = '" + Strings.Replace(Constant.goSvr.RptId, "'", "''") + "' AND DomainID = " + Constant.goSvr.DomainID + " and RptColId = " + Conversions.ToString(Conversions.ToInteger(Fielditem.Name)) + " and smyfieldnm='" + Strings.Replace(Fielditem.FieldName, "'", "''") + "'";
                 Constant.goCn.OpenRecordsetEditable(rsColumn, sStr, Constant.mCn, tboRptCol);
-                // With no matching saved row the method stops here, so none of the list updates
-                // below run.
-                if (rsColumn.Tables[0].Rows.Count <= 0)
+                // With no matching saved row nothing is saved, but the list updates below still
+                // run.
+                if (rsColumn.Tables[0].Rows.Count > 0)
                 {
-                    return; ;
+                    // These are the values that record the column as removed from the pivot layout:
+                    // IsPivot set to 1 and PivotArea set to 0.
+                    rsColumn.Tables[0].Rows[0]["IsPivot"] = 1;
+                    rsColumn.Tables[0].Rows[0]["PivotArea"] = 0;
+                    Constant.goCn.DSUpdate(rsColumn, Constant.mCn, sStr, tboRptCol);
                 }
-                // These are the values that record the column as removed from the pivot layout:
-                // IsPivot set to 1 and PivotArea set to 0.
-                rsColumn.Tables[0].Rows[0]["IsPivot"] = 1;
-                rsColumn.Tables[0].Rows[0]["PivotArea"] = 0;
-                Constant.goCn.DSUpdate(rsColumn, Constant.mCn, sStr, tboRptCol);
 
                 rsColumn.Clear();
 
@@ -275,6 +274,7 @@ namespace Cube
             string dType;
             DataView dview;
             PivotGridField pivotfield; ;
+            bool columnAdded = false;
 
             // The checks run in this order: name entered, formula entered, caption not already
             // used, formula not already a field name. The first one that fails shows its message,
@@ -296,6 +296,7 @@ namespace Cube
                     // because it is resolved with Type.GetType. The formula text is used as both
                     // the column name and its expression.
                     this.dsleveldata.Tables[0].Columns.Add(txtbtnFormula.Text, System.Type.GetType(Conversions.ToString(cboType.EditValue)), txtbtnFormula.Text);
+                    columnAdded = true;
                     dType = Conversions.ToString(cboType.EditValue);
                     // The grid is bound to a new view over the changed table, so the new column is
                     // visible to it before the pivot field refers to it.
@@ -339,8 +340,8 @@ namespace Cube
                 catch (Exception ex)
                 {
                     Interaction.MsgBox(ex.Message, Microsoft.VisualBasic.MsgBoxStyle.OkOnly, null);
-                    if (dsleveldata.Tables[0].Columns.Contains(txtName.Text))
-                        dsleveldata.Tables[0].Columns.Remove(txtName.Text);
+                    if (columnAdded && dsleveldata.Tables[0].Columns.Contains(txtbtnFormula.Text))
+                        dsleveldata.Tables[0].Columns.Remove(txtbtnFormula.Text);
                 }
             }
 
