@@ -65,10 +65,9 @@ namespace DevExpress.XtraGrid.Views.Grid {
             get { return GetSmartDetailExpandButtonMode() != DetailExpandButtonMode.AlwaysEnabled; }
             set {
                 if(SmartDetailExpandButton == value) return;
-                // Setting true restores Default and setting false picks CheckAllDetails. Both give
-                // a getter value that is not AlwaysEnabled, so a false assignment still reads back
-                // as true.
-                SmartDetailExpandButtonMode = value ? DetailExpandButtonMode.Default : DetailExpandButtonMode.CheckAllDetails;
+                // Setting true restores Default and setting false picks AlwaysEnabled, the one
+                // mode the getter reports as false, so a false assignment reads back as false.
+                SmartDetailExpandButtonMode = value ? DetailExpandButtonMode.Default : DetailExpandButtonMode.AlwaysEnabled;
             }
         }
 
