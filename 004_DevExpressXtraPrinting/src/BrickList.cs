@@ -76,6 +76,9 @@ namespace DevExpress.XtraPrinting {
 		protected override void OnRemoveComplete(int index, object value) {
 			InvalidateBounds();
 		}
+		protected override void OnSetComplete(int index, object oldValue, object newValue) {
+			InvalidateBounds();
+		}
 		protected override void OnClear() {
 			InvalidateBounds();
 		}
