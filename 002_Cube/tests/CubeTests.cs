@@ -311,6 +311,47 @@ namespace Cube.Tests
         }
 
         [Fact]
+        public void SaveLayout_TopValuesBesideAStyleCondition_SavesBoth()
+        {
+            Pivot.Fields.FieldByName("Region").TopValueCount = 2;
+            Pivot.FormatConditions.Add(new PivotGridStyleFormatCondition { Field = Pivot.Fields.FieldByName("Amount"), Condition = FormatConditionEnum.Greater, Value1 = 50m });
+            Assert.Null(SaveLayout());
+            Assert.Equal(2, Convert.ToInt32(Db("SELECT TopRows FROM RptLevel WHERE RptID = 'CT0001'")));
+            Assert.Equal(1, Convert.ToInt32(Db("SELECT COUNT(*) FROM RptStyleConditions WHERE RptId = 'CT0001'")));
+        }
+
+        [Fact]
+        public void Reopen_ShowsTheSavedSummaryVariation()
+        {
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboFieldForSummaryVariation").EditValue = Pivot.Fields.FieldByName("Amount");
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboSummaryVariationType").EditValue = (int)PivotSummaryVariation.Percent;
+            Call(form, "btnSummaryVariationType_Click");
+            Assert.Null(SaveLayout());
+            form.Close();
+            form.Dispose();
+            form = Open();
+            Assert.Contains(Pivot.Fields.Cast<PivotGridField>(), f => f.Caption == "(Amount)Percent Variation");
+        }
+
+        [Fact]
+        public void MultipleTotals_TickedForTheChosenField_AddsItsFiveTotals()
+        {
+            var region = Pivot.Fields.FieldByName("Region");
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboFieldMultipalTotal").EditValue = region;
+            Get<DevExpress.XtraBars.BarCheckItem>(form, "chkMultipalTotal").Checked = true;
+            Call(form, "chkMultipalTotal_CheckedChanged");
+            Assert.Equal(5, region.CustomTotals.Count);
+        }
+
+        [Fact]
+        public void UnitConversion_PutsTheUnitInTheNumericFieldsCaption()
+        {
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboUnitConversion").EditValue = "lakhs";
+            Call(form, "btnUnitConversion_Click");
+            Assert.Equal("Amount In LAKHS", Pivot.Fields.FieldByName("Amount").Caption);
+        }
+
+        [Fact]
         public void Reopen_ShowsTheSavedStyleConditionAndFormulaColumn()
         {
             Get<DevExpress.XtraEditors.TextEdit>(form, "txtName").Text = "Double";
