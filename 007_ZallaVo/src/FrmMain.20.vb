@@ -266,9 +266,9 @@ Partial Public Class FrmMain
                     hasdatapath = True
                 End If
 AddSummaryValue:
-                ' The query must return at least one row, and its first column is taken as the
-                ' summary value.
-                colField = colField & AdRs.Tables(0).Rows(0)(0)
+                ' The first column of the first row is taken as the summary value; with no row
+                ' the caption stands alone.
+                If AdRs.Tables.Count > 0 AndAlso AdRs.Tables(0).Rows.Count > 0 Then colField = colField & AdRs.Tables(0).Rows(0)(0)
                 AdRs.Clear()
                 SummaryList(colField)
                 ' Removing the tables makes the next summary's fill or ReadXml result become

@@ -98,7 +98,7 @@ Partial Public Class FrmMain
             ctr = ctr + 1
             startindex = cutlength
         Loop
-        schema(ctr) = Mid(ParentKey, startindex + 1, Len(Trim(ParentKey)) - startindex)
+        schema(ctr) = Trim(Mid(ParentKey, startindex + 1))
         Keycnt = Keycnt + 1
         Return schema
     End Function
@@ -187,7 +187,7 @@ Partial Public Class FrmMain
 
             If Not IsDBNull(rrows(0)("qi_query")) Then
                 SQLtmp = Trim(rrows(0)("qi_query"))
-                SQLtmp = FormatQuery(SQLtmp, CByte(rows(0)("ServerBackend")))
+                SQLtmp = FormatQuery(SQLtmp, If(rows.Length > 0, CByte(rows(0)("ServerBackend")), 0))
                 LevelQry(i) = SQLtmp
             End If
             goCn.OpenRecordsetEditable(xds, SQLtmp, contmp(i), strid(i))
@@ -266,8 +266,9 @@ Partial Public Class FrmMain
                 Query = c
             Else
                 X = InStr(UCase(xtmp), " ", CompareMethod.Binary)
-                btmp = Mid(xtmp, CInt(X))
-                c = a & goSvr.top & " " & btmp
+                btmp = xtmp.Substring(0, CInt(X))
+                ctmp = Mid(xtmp, CInt(X))
+                c = btmp & goSvr.top & ctmp
                 Query = c
             End If
         End If
