@@ -23,8 +23,7 @@ namespace Cube
         private void btnRemovefromCube_Click(object sender, System.EventArgs e)
         {
             DataSet rsColumn = new DataSet();
-            DevExpress.XtraPivotGrid.PivotGridField Fielditem = new DevExpress.XtraPivotGrid.PivotGridField();
-            Fielditem = (PivotGridField)cboAvailableFields1.EditValue;
+            DevExpress.XtraPivotGrid.PivotGridField Fielditem = (PivotGridField)cboAvailableFields1.EditValue;
 
             if (Fielditem == null)
             {

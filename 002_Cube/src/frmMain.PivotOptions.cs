@@ -202,7 +202,7 @@ namespace Cube
 		private void btnSubmit_Click(object sender, EventArgs e)
 		{
 			
-			DevExpress.XtraPivotGrid.PivotGridField fldCurrnet;
+			DevExpress.XtraPivotGrid.PivotGridField fldCurrent;
 			PivotGridField fld = (cboField.EditValue is PivotGridField ? (PivotGridField)cboField.EditValue: null);
 			int fldCount = 0;
 			string str;
@@ -239,12 +239,12 @@ namespace Cube
 			// btnMultipalTotal_Click.
 			if ((PST == PivotSummaryType.StdDevp) | (PST == PivotSummaryType.Var))
 			{
-				foreach (ImageComboBoxItem fldCurrnet_loopVariable in cboField.Properties.Items)
+				foreach (ImageComboBoxItem item in cboField.Properties.Items)
 				{
-					fldCurrnet = (PivotGridField)fldCurrnet_loopVariable.Value;
-					if (fldCurrnet.Area == fld.Area)
+					fldCurrent = (PivotGridField)item.Value;
+					if (fldCurrent.Area == fld.Area)
 					{
-						if (fldCurrnet.AreaIndex > fld.AreaIndex)
+						if (fldCurrent.AreaIndex > fld.AreaIndex)
 							fldCount = fldCount+1;
 					}
 				}
@@ -262,10 +262,9 @@ namespace Cube
     
 		private void btnMultipalTotal_Click(object sender, System.EventArgs e)
 		{
-			DevExpress.XtraPivotGrid.PivotGridField fldCurrnet = new DevExpress.XtraPivotGrid.PivotGridField();
-			DevExpress.XtraPivotGrid.PivotGridField fld = new DevExpress.XtraPivotGrid.PivotGridField();
+			DevExpress.XtraPivotGrid.PivotGridField fldCurrent;
 			int fldCount = 0;
-			fld = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldMultipalTotal.EditValue;
+			DevExpress.XtraPivotGrid.PivotGridField fld = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldMultipalTotal.EditValue;
 
 			if (fld==null)
 			{
@@ -274,12 +273,12 @@ namespace Cube
 				Interaction.MsgBox("This function is not applicable for Hidden field",MsgBoxStyle.OkOnly);
 			else 
 			{
-				foreach (ImageComboBoxItem fldCurrnet_loopVariable in cboFieldMultipalTotal.Properties.Items)
+				foreach (ImageComboBoxItem item in cboFieldMultipalTotal.Properties.Items)
 				{
-					fldCurrnet = (DevExpress.XtraPivotGrid.PivotGridField)fldCurrnet_loopVariable.Value;
-					if (fldCurrnet.Area == fld.Area)
+					fldCurrent = (DevExpress.XtraPivotGrid.PivotGridField)item.Value;
+					if (fldCurrent.Area == fld.Area)
 					{
-						if (fldCurrnet.AreaIndex > fld.AreaIndex)
+						if (fldCurrent.AreaIndex > fld.AreaIndex)
 							fldCount = fldCount+1;
 					}
 				}
@@ -323,8 +322,7 @@ namespace Cube
 		
 		private void btnHideMultipalTotal_Click(object sender, EventArgs e)
 		{
-			DevExpress.XtraPivotGrid.PivotGridField fld = new DevExpress.XtraPivotGrid.PivotGridField();
-			fld = (DevExpress.XtraPivotGrid.PivotGridField)(cboFieldHideMultipal.EditValue);
+			DevExpress.XtraPivotGrid.PivotGridField fld = (DevExpress.XtraPivotGrid.PivotGridField)(cboFieldHideMultipal.EditValue);
 
 			if (fld==null)
 			{
@@ -436,18 +434,17 @@ namespace Cube
 
 		private void btnSortbySummary_Click(object sender, System.EventArgs e)
 		{
-			DevExpress.XtraPivotGrid.PivotGridField fldCurrnet = new DevExpress.XtraPivotGrid.PivotGridField();
-			fldCurrnet = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldSortFor.EditValue;
+			DevExpress.XtraPivotGrid.PivotGridField fldCurrent = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldSortFor.EditValue;
 
-			if (fldCurrnet==null)
+			if (fldCurrent==null)
 			{
 			}
-			else if (!fldCurrnet.Visible)
+			else if (!fldCurrent.Visible)
 				Interaction.MsgBox("This function is not applicable for Hidden field",MsgBoxStyle.OkOnly);
 			
 			else
 			{
-				fldCurrnet.SortBySummaryInfo.Field = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldSortBy.EditValue;
+				fldCurrent.SortBySummaryInfo.Field = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldSortBy.EditValue;
 			}
 		} 
     

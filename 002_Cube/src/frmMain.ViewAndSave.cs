@@ -247,8 +247,7 @@ namespace Cube
 		/// </summary>
 		private void chkMultipalTotal_CheckedChanged(System.Object sender, DevExpress.XtraBars.ItemClickEventArgs e)
 		{
-			DevExpress.XtraPivotGrid.PivotGridField g = new DevExpress.XtraPivotGrid.PivotGridField();
-			g = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldMultipalTotal.EditValue;
+			DevExpress.XtraPivotGrid.PivotGridField g = (DevExpress.XtraPivotGrid.PivotGridField)cboFieldMultipalTotal.EditValue;
 			if (g == null)
 				return;
 			if (chkMultipalTotal.Checked) {
@@ -263,11 +262,10 @@ namespace Cube
 				}
 			}
 			else {
-				var _with1 = g;
 				// Totals are removed from the end backwards, so the indexes still to visit do not
 				// shift.
-				for (int i = _with1.CustomTotals.Count - 1; i >= 0; i += -1) {
-					_with1.CustomTotals.RemoveAt(i);
+				for (int i = g.CustomTotals.Count - 1; i >= 0; i += -1) {
+					g.CustomTotals.RemoveAt(i);
 				}
 			}
 		}
