@@ -351,8 +351,6 @@ namespace Cube
 							if (cboAvailableFields.Properties.Items.Contains(fld))
 								cboAvailableFields.Properties.Items.Remove(fld);
 						} else {
-							sStr = "SELECT * FROM " + tboRptCol + " WHERE RptID = '" + rptid.Replace("'", "''") + "' AND DomainID = " + Constant.goSvr.DomainID + " and RptColId = " + Conversions.ToString(Conversions.ToInteger(fld.Name)) + " and smyfieldnm='" + fld.FieldName.Replace("'", "''") + "'";
-							Constant.goCn.OpenRecordsetEditable(ds, sStr, Constant.mCn, tboRptCol);
 							if (!(ds.Tables[0].Rows.Count == 0)) {
 								ds.Tables[0].Rows[0]["SummaryVariationType"] = fld.SummaryVariation;
 								Constant.goCn.DSUpdate(ds, Constant.mCn, sStr, tboRptCol);
