@@ -111,10 +111,10 @@ Public Module Start
 
             ElseIf UCase(Left(sDisplayDateFormat, 2)) = "MM" Then
                 If UCase(Left(sDisplayDateFormat, 3)) = "MMM" Then
-                    sFldFormat = 101
-                    sDateLen = 10
-                Else
                     sFldFormat = 107
+                    sDateLen = 12
+                Else
+                    sFldFormat = 101
                     sDateLen = 10
                 End If
             Else
@@ -280,9 +280,9 @@ ErrHndl:
         ' The fields are read by position: "D" expects day, month and year at characters 1, 4 and
         ' 7. Any other format expects month first.
         If sFormat = "D" Then
-            dDate = Mid(sDateStr, 1, 2) & "-" & Format("20/" & Mid(sDateStr, 4, 2), "mmmm") & "-" & Mid(sDateStr, 7, 4)
+            dDate = Mid(sDateStr, 1, 2) & "-" & MonthName(CInt(Mid(sDateStr, 4, 2))) & "-" & Mid(sDateStr, 7, 4)
         Else
-            dDate = Mid(sDateStr, 4, 2) & "-" & Format("20/" & Mid(sDateStr, 1, 2), "mmmm") & "-" & Mid(sDateStr, 7, 4)
+            dDate = Mid(sDateStr, 4, 2) & "-" & MonthName(CInt(Mid(sDateStr, 1, 2))) & "-" & Mid(sDateStr, 7, 4)
         End If
 
         ConvertCTOD = dDate
@@ -342,7 +342,7 @@ ErrHndl:
     Public Sub StartTimer()
         StartTime = GetTickCount()
     End Sub
-    Public Sub StringToArray(ByVal sStr As String, ByVal aA() As String, Optional ByVal Delimiter As Object = Nothing)
+    Public Sub StringToArray(ByVal sStr As String, ByRef aA() As String, Optional ByVal Delimiter As Object = Nothing)
         Dim sTemp As String
         Dim intN1 As Integer
         Dim intN2 As Integer
@@ -399,7 +399,7 @@ ErrHndl:
         Dim tempText As String
 
         StrLen = Text1.SelectionStart
-        tempText = String.Format(Text1, sFormat)
+        tempText = Format(Text1.Text, sFormat)
         Text1.Text = tempText
         Text1.SelectionStart = StrLen
         gcTextDate = False
@@ -416,7 +416,7 @@ ErrHndl:
 
 
         StrLen = Text1.SelectionStart
-        tempText = String.Format(Text1, sFormat)
+        tempText = Format(Text1.Text, sFormat)
         Text1.Text = tempText
         Text1.SelectionStart = StrLen
         gcTextCurrency = False
@@ -428,7 +428,7 @@ ErrHndl:
     ' this function marks all the text in supplied control through ctl
     Public Sub MarkAllText(ByVal Ctl As Object)
         Ctl.SelectionStart = 0
-        Ctl.SelLength() = Len(Ctl.Text)
+        Ctl.SelectionLength = Len(Ctl.Text)
 
     End Sub
     'This Returns Max Value between two given values
@@ -453,7 +453,7 @@ ErrHndl:
         If Trim(s) <> "" And (Right("0000000000" & Val(s), MaxLen) = Right("0000000000" & Trim(s), MaxLen)) Then
             s = Val(s)
         End If
-        PadSpace = UCase(SZ)
+        PadSpace = UCase(s)
     End Function
     Public Function Replicate(ByVal PF As String, ByVal PL As Integer) As String
         Dim i As Integer
@@ -521,7 +521,7 @@ ErrHndl:
         Dim sTemp(5) As String
         Dim jj As Byte
 
-        If rs.Columns.Count - 1 <> 0 Then 'to go out of this 
+        If rs.Rows.Count = 0 Then 'to go out of this 
             MsgBox("End Of File", MsgBoxStyle.OkOnly, sTitle)
             Exit Sub
         End If
@@ -529,7 +529,7 @@ ErrHndl:
         With rs
             For Each fld In .Columns
                 I = I + 1
-                sTemp(jj) = sTemp(jj) & fld.ColumnName & "    " & fld.ToString & vbCrLf
+                sTemp(jj) = sTemp(jj) & fld.ColumnName & "    " & .Rows(0)(fld).ToString & vbCrLf
                 If I > 20 Then
                     jj = jj + 1
                     I = 0
@@ -586,7 +586,7 @@ ErrTrap:
         Dim dMyDate As Date
 
         If IsDate(GCol.Text) Then
-            dMyDate = ConvertCTOD(Format(DateValue(GCol.Text), "dd/mm/yyyy"))
+            dMyDate = ConvertCTOD(Format(DateValue(GCol.Text), "dd/MM/yyyy"))
 
         Else
 
