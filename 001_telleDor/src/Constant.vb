@@ -14,24 +14,24 @@ Module Constant
     Public Const i = 0
     Public gclnFile As New Collection
 
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
     ''' <summary>
     ''' GetTickCount and timeGetTime count milliseconds since boot and wrap after about 49.7 days,
     ''' so compare differences.
     ''' </summary>
-    Public Declare Function GetTickCount Lib "kernel32" () As Long
-    Public Declare Function OSTimeGetTime Lib "WINMM.DLL" Alias "timeGetTime" () As Long
+    Public Declare Function GetTickCount Lib "kernel32" () As Integer
+    Public Declare Function OSTimeGetTime Lib "WINMM.DLL" Alias "timeGetTime" () As Integer
     Public Declare Function GetComputerName Lib "kernel32" Alias "GetComputerNameA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
     ''' <summary>
     ''' High bit set means the key is down; GetAsyncKeyState reads the physical state at call time.
     ''' </summary>
     Public Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Long) As Integer
     Public Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Long) As Integer
-    Public Declare Function SetKeyboardState Lib "user32" (ByVal lppbKeyState As Byte) As Long
+    Public Declare Function SetKeyboardState Lib "user32" (<MarshalAs(UnmanagedType.LPArray)> ByVal lppbKeyState() As Byte) As Long
     Public Declare Function GetInputState Lib "user32" () As Long
     Public Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
     Public Declare Function GetWindowsDirectory Lib "kernel32" Alias "GetWindowsDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
-    Public Declare Sub GlobalMemoryStatus Lib "kernel32" (ByVal lpBuffer As MEMORYSTATUS)
+    Public Declare Sub GlobalMemoryStatus Lib "kernel32" (ByRef lpBuffer As MEMORYSTATUS)
     Public Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal hMem As Long)
     Public Declare Function lstrcat Lib "kernel32" Alias "lstrcatA" (ByVal lpString1 As String, ByVal lpString2 As String) As Long
     ''' <summary>
@@ -39,34 +39,34 @@ Module Constant
     ''' the dialog was cancelled.
     ''' </summary>
     Public Declare Function SHGetPathFromIDList Lib "shell32" Alias "SHGetPathFromIDList" (ByVal pidList As Long, ByVal lpBuffer As String) As Long
-    Public Declare Function SHBrowseForFolder Lib "shell32" Alias "SHBrowseForFolder" (ByVal lpbi As BrowseInfo) As Long
+    Public Declare Function SHBrowseForFolder Lib "shell32" Alias "SHBrowseForFolder" (ByRef lpbi As BrowseInfo) As Long
 
     ''' <summary>
     ''' Field order follows the Win32 layout; reordering breaks marshalling.
     ''' </summary>
     Public Structure BrowseInfo
-        Private hwndOwner As Long
-        Private pIDLRoot As Long
-        Private pszDisplayName As Long
-        Private lpszTitle As Long
-        Private ulFlags As Long
-        Private lpfnCallback As Long
-        Private lParam As Long
-        Private iImage As Long
+        Public hwndOwner As IntPtr
+        Public pIDLRoot As IntPtr
+        Public pszDisplayName As IntPtr
+        Public lpszTitle As IntPtr
+        Public ulFlags As Integer
+        Public lpfnCallback As IntPtr
+        Public lParam As IntPtr
+        Public iImage As Integer
     End Structure
 
     ''' <summary>
     ''' Field order follows the Win32 layout; reordering breaks marshalling.
     ''' </summary>
     Public Structure MEMORYSTATUS
-        Private dwLength As Long
-        Private dwMemoryLoad As Long
-        Private dwTotalPhys As Long
-        Private dwAvailPhys As Long
-        Private dwTotalPageFile As Long
-        Private dwAvailPageFile As Long
-        Private dwTotalVirtual As Long
-        Private dwAvailVirtual As Long
+        Public dwLength As UInteger
+        Public dwMemoryLoad As UInteger
+        Public dwTotalPhys As UIntPtr
+        Public dwAvailPhys As UIntPtr
+        Public dwTotalPageFile As UIntPtr
+        Public dwAvailPageFile As UIntPtr
+        Public dwTotalVirtual As UIntPtr
+        Public dwAvailVirtual As UIntPtr
     End Structure
 
 
@@ -226,5 +226,5 @@ Module Constant
     ''' With flags, X, Y, cx and cy are ignored, so only the z-order from HWND_TOPMOST or
     ''' HWND_NOTOPMOST changes.
     ''' </summary>
-    Public Declare Sub SetWindowPos Lib "user32" (ByVal hwnd As Long, ByVal hWndInsertAfter As Long, ByVal X As Long, ByVal Y As Long, ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long)
+    Public Declare Sub SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer)
 End Module
