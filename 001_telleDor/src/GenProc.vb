@@ -290,7 +290,7 @@ errL1:
 
         If Form.ActiveForm IsNot Nothing Then
             ' Forms are matched by Name, not by reference.
-            If Form.ActiveForm.Name = frm.Name Then
+            If Form.ActiveForm.Name <> frm.Name Then
                 frm.Focus()
             End If
         Else
