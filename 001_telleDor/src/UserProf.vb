@@ -59,6 +59,13 @@ Module UserProf
                 sStr = "SELECT * FROM ARights WHERE UserID = " & u_UserID & " AND DomainID = " & u_dDomainId
                 goCn.OpenRecordsetEditable(dsToolstrip, sStr, odbInd, "ARights")
             End If
+            If dsToolstrip.Tables("ARights").Rows.Count = 0 Then
+                Dim drNoRights As DataRow = dsToolstrip.Tables("ARights").NewRow()
+                drNoRights.Item("DomainID") = u_dDomainId
+                drNoRights.Item("UserID") = u_UserID
+                drNoRights.Item("Rights") = ""
+                dsToolstrip.Tables("ARights").Rows.Add(drNoRights)
+            End If
             For Each drRightMaster In dsToolstrip.Tables("UserRightsMaster").Rows
 
                 sFlag = Trim(drRightMaster("RightFlag"))
@@ -221,8 +228,8 @@ Module UserProf
                                                   "][RptID=" & Trim(u_CurrentReportID) _
                                                   & "][UserName=" & u_UserName & _
                                                   "][DomainID=" & u_dDomainId & "]" & sPara & sNPara & sDPara
+                        Shell(Para, AppWinStyle.MaximizedFocus, False)
                     End If
-                    Shell(Para, AppWinStyle.MaximizedFocus, False)
 
                 Case 1
                     FindParam()
@@ -338,8 +345,8 @@ Module UserProf
                                          "][RptID=" & Trim(u_CurrentReportID) & "][FormatTyp=" & goSvr.FormatTyp _
                                          & "][ExName=" & goSvr.ExName & _
                                          "][UserName=" & u_UserName & "][DomainID=" & u_dDomainId & "]" & sPara & sNPara & sDPara
+                        Shell(Para, AppWinStyle.MaximizedFocus, False)
                     End If
-                    Shell(Para, AppWinStyle.MaximizedFocus, False)
                 Case 1
                     FindParam()
                     If IsParam = False Then
