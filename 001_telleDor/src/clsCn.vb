@@ -363,9 +363,9 @@ L0:
 
             conn.Close()
         Catch eV1 As Exception
-            ' On error the message is shown and the function returns the placeholder Object
-            ' created at the start.
+            ' On error the message is shown and the exception is passed on to the caller.
             System.Windows.Forms.MessageBox.Show(eV1.Message.ToString, "dbVal Error")
+            Throw
         Finally
             ' The connection is always closed on exit, whether it was opened here or by the
             ' caller.
