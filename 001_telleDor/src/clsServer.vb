@@ -961,7 +961,7 @@ Errhand:
             ' Outside collection mode the collection is dropped after each call. The Static
             ' variables keep it per instance only while bCollectErrors is True.
             If Not bCollectErrors Then
-                For strLine = 1 To glErrors.Count
+                For strLine = 1 To If(glErrors Is Nothing, 0, glErrors.Count)
                 Next
                 glErrors = Nothing
             End If
