@@ -127,7 +127,12 @@ Public Class frmDataServer
             End If
             RefreshData()
         Catch ex As OleDbException
-            MessageBox.Show("This server is associated with Queries, so can not be deleted...!", "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            CloseConnection(mCn)
+            If ex.Errors.Count > 0 AndAlso ex.Errors(0).SQLState IsNot Nothing AndAlso ex.Errors(0).SQLState.StartsWith("23") Then
+                MessageBox.Show("This server is associated with Queries, so can not be deleted...!", "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                MessageBox.Show(ex.Message, "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End Try
     End Sub
 
