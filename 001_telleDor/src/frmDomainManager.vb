@@ -99,20 +99,27 @@ Public Class frmDomainManager
                         goCn.SetConnectionProperties(mCn, goSvr.DataPath, clsServer.svrServerName.svrSQLExpress, "Admin", "YOUR_DB_PASSWORD", Nothing, Nothing)
 
                         'Delete all 3 assosiated tables
-                        sStr = "DELETE FROM ARights WHERE DomainID = ?"
-                        Dim mCmd As New OleDb.OleDbCommand(sStr, mCn)
-                        mCmd.Parameters.AddWithValue("@DomainID", CInt(lstDomains.SelectedItems(0).SubItems(1).Text))
-                        mCmd.ExecuteNonQuery()
+                        Dim mTrans As OleDb.OleDbTransaction = mCn.BeginTransaction()
+                        Try
+                            sStr = "DELETE FROM ARights WHERE DomainID = ?"
+                            Dim mCmd As New OleDb.OleDbCommand(sStr, mCn, mTrans)
+                            mCmd.Parameters.AddWithValue("@DomainID", CInt(lstDomains.SelectedItems(0).SubItems(1).Text))
+                            mCmd.ExecuteNonQuery()
 
-                        sStr = "DELETE FROM Users WHERE DomainID = ?"
-                        Dim mCmd1 As New OleDb.OleDbCommand(sStr, mCn)
-                        mCmd1.Parameters.AddWithValue("@DomainID", CInt(lstDomains.SelectedItems(0).SubItems(1).Text))
-                        mCmd1.ExecuteNonQuery()
+                            sStr = "DELETE FROM Users WHERE DomainID = ?"
+                            Dim mCmd1 As New OleDb.OleDbCommand(sStr, mCn, mTrans)
+                            mCmd1.Parameters.AddWithValue("@DomainID", CInt(lstDomains.SelectedItems(0).SubItems(1).Text))
+                            mCmd1.ExecuteNonQuery()
 
-                        sStr = "DELETE FROM DomainMaster WHERE DomainID = ?"
-                        Dim mCmd2 As New OleDb.OleDbCommand(sStr, mCn)
-                        mCmd2.Parameters.AddWithValue("@DomainID", CInt(lstDomains.SelectedItems(0).SubItems(1).Text))
-                        mCmd2.ExecuteNonQuery()
+                            sStr = "DELETE FROM DomainMaster WHERE DomainID = ?"
+                            Dim mCmd2 As New OleDb.OleDbCommand(sStr, mCn, mTrans)
+                            mCmd2.Parameters.AddWithValue("@DomainID", CInt(lstDomains.SelectedItems(0).SubItems(1).Text))
+                            mCmd2.ExecuteNonQuery()
+                            mTrans.Commit()
+                        Catch
+                            mTrans.Rollback()
+                            Throw
+                        End Try
 
                         RefreshData()
                         CloseConnection(mCn)
