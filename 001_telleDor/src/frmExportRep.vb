@@ -127,14 +127,21 @@ Public Class frmExportRep
             settings.XmlResolver = Nothing
             ' In import mode the combo has no items, and its text editor is hidden. The path
             ' therefore comes only from the file dialog in cboReports_ButtonClick.
-            Using reader As System.Xml.XmlReader = System.Xml.XmlReader.Create(cboReports.Text, settings)
-                ds.ReadXml(reader, XmlReadMode.ReadSchema)
-            End Using
+            Try
+                Using reader As System.Xml.XmlReader = System.Xml.XmlReader.Create(cboReports.Text, settings)
+                    ds.ReadXml(reader, XmlReadMode.ReadSchema)
+                End Using
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                MyMain.CloseConnection(mCn)
+                Exit Sub
+            End Try
 
             ' Only the first RptMain row supplies the RptID and DomainID that identify the report.
             If ds.Tables("RptMain").Rows.Count > 0 Then
                 If Constant.goCn.dbFind("Select RptId from RptMain where rptID = '" & SqlText(ds.Tables("RptMain").Rows(0)("RptID")) & "' And DomainID = " & SqlNumber(ds.Tables("RptMain").Rows(0)("DomainID")), mCn) Then
                     If MessageBox.Show("Report with the same Report ID already exist" & ControlChars.CrLf & "Do you want to Overwrite ?", "Import Report Alert", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
+                        MyMain.CloseConnection(mCn)
                         Exit Sub
                     Else
                         ' On overwrite, only the child tables are cleared here. The RptMain row is
@@ -165,8 +172,8 @@ Public Class frmExportRep
                     Dim x As Integer
                     ' Reads the existing report's URights before its RptMain row is deleted. This
                     ' lets the imported row keep the access rights already in the database. The
-                    ' lookup matches on RptID only. x is the number of rows found.
-                    x = goCn.OpenRecordsetEditable(dsUrights, "Select URights From RptMain where RptId = '" & SqlText(ds.Tables("RptMain").Rows(0)("RptID")) & "'", mCn, "RptMain")
+                    ' lookup matches on RptID and DomainID. x is the number of rows found.
+                    x = goCn.OpenRecordsetEditable(dsUrights, "Select URights From RptMain where RptId = '" & SqlText(ds.Tables("RptMain").Rows(0)("RptID")) & "' And DomainID = " & SqlNumber(ds.Tables("RptMain").Rows(0)("DomainID")), mCn, "RptMain")
                     If x > 0 Then
                         ' Must run before DSUpdate at the end of this block, so the inserted row
                         ' carries the old rights instead of the rights in the file.
@@ -241,7 +248,8 @@ Public Class frmExportRep
                 MyMain.CloseConnection(mCn)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            MyMain.CloseConnection(mCn)
         End Try
     End Sub
 
