@@ -49,7 +49,7 @@ Public Class frmLogin
                     dRow(0)("IsShutDown") = False
 
                     If dsUser.Tables.Contains("DomainMaster") Then dsUser.Tables("DomainMaster").Clear()
-                    If u_UserName = "Guest" Then
+                    If u_UserName = "Guest" Or dsUser.Tables("Users").Rows(0).RowState = DataRowState.Added Then
                         goCn.OpenRecordsetEditable(dsUser, "SELECT D.* from DomainMaster AS D", mCn, "DomainMaster")
                     Else
                         goCn.OpenRecordsetEditable(dsUser, "SELECT D.* from DomainMaster AS D INNER JOIN Users AS U ON D.DomainID=U.DomainID AND UserID=" & u_UserID, mCn, "DomainMaster")
