@@ -60,7 +60,7 @@ Public Class frmMainForm
     End Sub
 
     Private Sub item_LinkClicked(ByVal sender As Object, ByVal e As DevExpress.XtraNavBar.NavBarLinkEventArgs) Handles item.LinkClicked
-        Dim dr() As DataRow = UserProf.dsUser.Tables("DomainMaster").Select("DomainName='" & sender.Caption & "'")
+        Dim dr() As DataRow = UserProf.dsUser.Tables("DomainMaster").Select("DomainName='" & Replace(sender.Caption, "'", "''") & "'")
         UserProf.u_dDomainId = dr(0).Item("DomainID")
         UserProf.u_dDomainName = dr(0).Item("DomainName")
         Dim dr1() As DataRow = UserProf.dsUser.Tables("Users").Select("DomainID=" & UserProf.u_dDomainId)
@@ -127,6 +127,7 @@ Public Class frmMainForm
                     UserProf.u_CurrentRptType = 1
                 ElseIf lstView1.SelectedItems(0).SubItems.Item(1).Text = "KPI Report" Then
                     UserProf.u_CurrentRptType = 3
+                    UserProf.u_RptPath = lstView1.SelectedItems(0).SubItems.Item(5).Text
                 End If
 
                 'showing context menu
