@@ -40,7 +40,7 @@ Partial Class frmNewRequest
         Me.cboReqstStatus = New DevExpress.XtraEditors.ComboBoxEdit()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.cboRqstType = New DevExpress.XtraEditors.ComboBoxEdit()
-        Me.BarManager1 = New DevExpress.XtraBars.BarManager()
+        Me.BarManager1 = New DevExpress.XtraBars.BarManager(Me.components)
         Me.Bar1 = New DevExpress.XtraBars.Bar()
         Me.btnSave = New DevExpress.XtraBars.BarButtonItem()
         Me.btnCancel = New DevExpress.XtraBars.BarButtonItem()
