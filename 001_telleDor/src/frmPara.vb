@@ -151,7 +151,7 @@ Public Class frmPara
 			If Not rows = -1 Then
 				Me.Close()
 			Else
-				dsD.Tables("DomainMaster").Clear()
+				dsD.Tables("Para_Master").RejectChanges()
 			End If
 
 		Catch ex As Exception
@@ -162,7 +162,6 @@ Public Class frmPara
 	Private Sub btnSave_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnSave.ItemClick
 		If Trim(txtParameterName.Text) <> "" Then
 			SaveDetails()
-			Me.Close()
 		Else
 			MessageBox.Show("Paramter name should not be empty...!", "TELLEDOR")
 		End If
@@ -196,7 +195,7 @@ Public Class frmPara
 
 	Private Sub txtParameterName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtParameterName.Validating
 		'Test the name against the allowed characters
-		Dim sStr As String = "^[a-zA-Z0-9()-_\s]{0,255}$"
+		Dim sStr As String = "^[a-zA-Z0-9()\-_\s]{0,255}$"
 		Dim nameRegex As New Regex(sStr)
 		
 		If Not nameRegex.IsMatch(Me.txtParameterName.Text.Trim()) Then
