@@ -197,8 +197,11 @@ Public Class frmParamManager
                     ' OleDb binds "?" placeholders by position, not by name, so the order of added
                     ' parameters must match the SQL.
                     mCmd.Parameters.AddWithValue("ParameterID", Result)
-                    mCmd.ExecuteNonQuery()
-                    CloseConnection(mCn)
+                    Try
+                        mCmd.ExecuteNonQuery()
+                    Finally
+                        CloseConnection(mCn)
+                    End Try
                     ' retract it from the Listbox
                     lstViewPara.SelectedItems(0).Remove()
                 End If
