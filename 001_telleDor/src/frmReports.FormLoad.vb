@@ -87,15 +87,15 @@ Partial Public Class frmReports
         cboQueryID.DisplayMember = "qi_name"
         cboQueryID.DataSource = ds1.Tables("QueryStore")
 
-        ' The three query pickers share one table. On the form's binding context they therefore
-        ' share one position, so moving one picker moves the others.
+        ' The three query pickers share one table. Each is bound through its own view, so each
+        ' keeps its own position on the form's binding context.
         cboParaQueryID.ValueMember = "qi_id"
         cboParaQueryID.DisplayMember = "qi_name"
-        cboParaQueryID.DataSource = ds1.Tables("QueryStore")
+        cboParaQueryID.DataSource = New DataView(ds1.Tables("QueryStore"))
 
         cboMISQueryID.ValueMember = "qi_id"
         cboMISQueryID.DisplayMember = "qi_name"
-        cboMISQueryID.DataSource = ds1.Tables("QueryStore")
+        cboMISQueryID.DataSource = New DataView(ds1.Tables("QueryStore"))
 
         Dim dtr As DataRow
         cboHeaderStyle.Properties.Items.Clear()
@@ -163,9 +163,9 @@ Partial Public Class frmReports
         ' The first automatic focus of row 0, coming from the invalid handle -999999, is skipped
         ' unless loading is set. Every other focus change refreshes the side panel.
         If Not (e.FocusedRowHandle = 0 And e.PrevFocusedRowHandle = -999999) Or loading Then
-            ' The row is read from the focused view, not from sender, so a detail row is edited
-            ' when a detail view has focus.
-            CurrentDataRow = CType(GridControl1.FocusedView, DevExpress.XtraGrid.Views.Grid.GridView).GetDataRow(e.FocusedRowHandle)
+            ' The row is read from sender, the view whose handle this is, so a detail row is edited
+            ' when a detail view raises the change.
+            CurrentDataRow = CType(sender, DevExpress.XtraGrid.Views.Grid.GridView).GetDataRow(e.FocusedRowHandle)
             If Not IsNothing(CurrentDataRow) Then
                 ShowDataInPanel()
             Else
