@@ -76,9 +76,9 @@ Partial Public Class frmReports
             txtRptID.Focus()
             Exit Sub
         End If
-        If txtRptHead.Text.Length = 0 Then
+        If txtRptHead.Text.Trim.Length = 0 Then
             MessageBox.Show("Report Head can not be Empty", "Grid Wizard", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            txtRptID.Focus()
+            txtRptHead.Focus()
             Exit Sub
         End If
         Try
@@ -93,11 +93,14 @@ Partial Public Class frmReports
                 .Item("DateRange") = chkDateRange.Checked
                 .Item("IsPublic") = chkIsPublic.Checked
                 .Item("ExcelChk") = chkExcelChk.Checked
-                ' Every apply sets the current user as owner and resets CreatedDateTime, not only
-                ' when adding.
-                .Item("OwnerUser") = UserProf.u_UserID
+                ' The current user is set as owner and CreatedDateTime is set only when adding.
+                If mViewMode = ViewMode.Adding Then
+                    .Item("OwnerUser") = UserProf.u_UserID
+                End If
                 .Item("RecStat") = False
-                .Item("CreatedDateTime") = Now()
+                If mViewMode = ViewMode.Adding Then
+                    .Item("CreatedDateTime") = Now()
+                End If
                 .Item("LastModifiedUserID") = UserProf.u_UserID
                 .Item("LastModifiedDateTime") = Now()
                 .Item("RptPath") = txtRptPath.Text
@@ -136,7 +139,7 @@ Partial Public Class frmReports
         Me.Cursor = Cursors.WaitCursor
         If txtRptLevelID.Text.Trim.Length = 0 Then
             MessageBox.Show("Level ID can not be Empty", "Grid Wizard", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            txtRptID.Focus()
+            txtRptLevelID.Focus()
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
@@ -149,12 +152,11 @@ Partial Public Class frmReports
         Dim ParentKeys() As String
         Dim ChildKeys() As String
         ' The key counts are compared only when either box has text. "A,B" against "X" is rejected
-        ' as 2 against 1. An empty box splits into one empty entry, so a single key against an
-        ' empty box passes.
+        ' as 2 against 1. An empty box against a non-empty box is rejected as well.
         If txtParentKeys.Text.Length > 0 Or txtChildKeys.Text.Length > 0 Then
             ParentKeys = txtParentKeys.Text.Split(","c)
             ChildKeys = txtChildKeys.Text.Split(","c)
-            If ParentKeys.Length <> ChildKeys.Length Then
+            If ParentKeys.Length <> ChildKeys.Length OrElse txtParentKeys.Text.Length = 0 OrElse txtChildKeys.Text.Length = 0 Then
                 MessageBox.Show("Parent and Child Keys should be Equal", "Grid Wizard", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtParentKeys.Focus()
                 Me.Cursor = Cursors.Default
@@ -180,9 +182,9 @@ Partial Public Class frmReports
                 .Item("QueryID") = cboQueryID.SelectedValue
             End With
         Catch ex As Exception
-            ' When QueryID on the row is still null after the failure, the message names the
-            ' missing query. Otherwise the exception text is shown.
-            If IsDBNull(CurrentDataRow.Item("QueryID")) Then
+            ' When no query is selected, the message names the missing query. Otherwise the
+            ' exception text is shown.
+            If cboQueryID.SelectedValue Is Nothing OrElse IsDBNull(cboQueryID.SelectedValue) Then
                 MessageBox.Show("Level Query Can't be Blank", "Report Apply Changes", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
                 MessageBox.Show(ex.Message, "Report Apply Changes", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -203,6 +205,11 @@ Partial Public Class frmReports
         Try
             ApplyStat = True
             ApplyButton()
+            DR2 = ds1.Tables("RptStyles").Select("StyleName = '" & cboHeaderStyle1.Text & "'", "")
+            If DR2.Length = 0 Then
+                MessageBox.Show("Header Style Not Found", "Column Apply Changes", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             With CurrentDataRow
                 .Item("RptBandId") = txtRptBandIDc.Text
                 .Item("RptColId") = txtRptColId.Text
@@ -235,9 +242,8 @@ Partial Public Class frmReports
                         .Item("ColumnType") = "C"
                 End Select
                 .Item("DisplayFmt") = txtDisplayFmt.Text
-                ' The header style name must match a StyleName in RptStyles. With no match, DR2(0)
-                ' throws, and fields assigned above this line stay changed on the row.
-                DR2 = ds1.Tables("RptStyles").Select("StyleName = '" & cboHeaderStyle1.Text & "'", "")
+                ' The header style name must match a StyleName in RptStyles. With no match, the
+                ' apply stops before any field is written.
                 .Item("HeaderStyle") = CStr(DR2(0).Item("StyleID"))
                 .Item("MinWidth") = txtMinWidth.Text
                 .Item("Width") = txtWidth.Text
