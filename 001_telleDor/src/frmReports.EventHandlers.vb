@@ -336,7 +336,7 @@ Partial Public Class frmReports
         Try
             With CurrentDataRow
                 .Item("ParaName") = Trim(txtParaName.Text)
-                .Item("ParaType") = Trim(cboParaType.SelectedText)
+                .Item("ParaType") = Trim(cboParaType.Text)
             End With
 
         Catch ex As Exception
