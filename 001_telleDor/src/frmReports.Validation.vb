@@ -81,7 +81,7 @@ Partial Public Class frmReports
     Private Sub txtColCaption_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtColCaption.Validating
         Dim regex As Regex
         Dim RegexPattern As String
-        RegexPattern = "^[a-zA-Z0-9()-_\s]{0,255}$"
+        RegexPattern = "^[a-zA-Z0-9()\-_\s]{0,255}$"
         regex = New Regex(RegexPattern)
         If Not regex.IsMatch(txtColCaption.Text.Trim()) Then
             MessageBox.Show("Please enter a valid Column Caption!!", "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -92,7 +92,7 @@ Partial Public Class frmReports
     Private Sub txtFieldName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtFieldName.Validating
         Dim regex As Regex
         Dim RegexPattern As String
-        RegexPattern = "^[a-zA-Z0-9()-_\s]{0,255}$"
+        RegexPattern = "^[a-zA-Z0-9()\-_\s]{0,255}$"
         regex = New Regex(RegexPattern)
         If Not regex.IsMatch(txtFieldName.Text.Trim()) Then
             MessageBox.Show("Please enter a valid Field Name!!", "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -115,8 +115,7 @@ Partial Public Class frmReports
             strSQL = "SELECT * FROM Main_RptID"
             goCn.OpenRecordsetEditable(ds1, strSQL, tmpcnExe, "Main_RptID")
             ' The next number is the stored maximum plus one, padded to six digits, so a maximum
-            ' of "000041" yields "000042". Any failure shows a message and returns whatever was
-            ' assigned by then, which is "" if it fails before this line.
+            ' of "000041" yields "000042". Any failure shows a message and returns "".
             GenRptID = CStr(CLng(TCN(ds1.Tables("Main_RptID").Compute("Max(RptID)", ""), True)) + 1).Trim.PadLeft(6, "0"c)
             ' The new number is written back into the first row's first column, so the counter
             ' table is expected to hold a row.
@@ -124,6 +123,7 @@ Partial Public Class frmReports
             goCn.DSUpdate(ds1, tmpcnExe, strSQL, "Main_RptID")
             CloseConnection(tmpcnExe)
         Catch ex As Exception
+            GenRptID = ""
             MessageBox.Show(ex.Message, "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
