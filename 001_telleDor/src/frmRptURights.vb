@@ -109,6 +109,7 @@ Public Class frmRptURights
         Me.GridControl1.EmbeddedNavigator.Buttons.EndEdit.DoClick()
         goCn.SetConnectionProperties(mCn1, goSvr.DataPath, clsServer.svrServerName.svrSQLExpress, "Admin", "YOUR_DB_PASSWORD", Nothing, Nothing)
         Dim mCommand As IDbCommand = mCn1.CreateCommand
+        Try
         For Each drNew As DataRow In dsRptURights.Tables("MainTable").Rows
             sRightsArray = ""
             ' A non-null HasEntry means a RptURights row already exists for this user and report,
@@ -155,6 +156,10 @@ Public Class frmRptURights
                 drNew.Item("HasEntry") = True
             End If
         Next
+        Finally
+            mCommand.Dispose()
+            mCn1.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
