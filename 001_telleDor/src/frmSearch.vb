@@ -31,6 +31,7 @@ Public Class frmSearch
     End Sub
 
     Private Sub InitData()
+        Dim cn As New System.Data.OleDb.OleDbConnection
         Try
             goCn.SetConnectionProperties(mCn, goSvr.DataPath, clsServer.svrServerName.svrSQLExpress, "Admin", "<db-password>")
             sStr = "SELECT * FROM Para_Master WHERE ParameterID=" & sTag
@@ -43,6 +44,7 @@ Public Class frmSearch
             goCn.OpenRecordsetEditable(ds1, sStr, mCn, "query_info_master")
             ' A parameter with no query record closes the dialog as Cancel.
             If ds1.Tables("query_info_master").Rows.Count = 0 Then
+                CloseConnection(mCn)
                 Me.DialogResult = DialogResult.Cancel
                 Me.Close()
                 Exit Sub
@@ -59,7 +61,6 @@ Public Class frmSearch
             CloseConnection(mCn)
             'DataServer Server Connection
             Dim query As String
-            Dim cn As New System.Data.OleDb.OleDbConnection
             ' With no ServerUser, the server is reached by ServerPath and ServerBackEnd alone.
             If IsDBNull(ds1.Tables("DataServer").Rows(0)("ServerUser")) Then
                 goCn.SetConnectionProperties(cn, ds1.Tables("DataServer").Rows(0)("ServerPath"), ds1.Tables("DataServer").Rows(0)("ServerBackEnd"), "Admin", "<db-password>")
@@ -99,6 +100,7 @@ Public Class frmSearch
         Catch ex As Exception
             MessageBox.Show(ex.Message)
             CloseConnection(mCn)
+            CloseConnection(cn)
         End Try
     End Sub
 
@@ -107,7 +109,7 @@ Public Class frmSearch
         If GridView1.FocusedRowHandle >= 0 Or GridView1.FocusedRowHandle = 0 Then
             Dim dr As DataRow = GridView1.GetDataRow(GridView1.FocusedRowHandle)
             ' The first column of the query is the value offered for selection.
-            txtValue.Text = dr(0)
+            txtValue.Text = If(IsDBNull(dr(0)), "", dr(0))
         Else
             txtValue.Text = ""
         End If
