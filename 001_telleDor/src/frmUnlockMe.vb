@@ -11,7 +11,13 @@ Public Class frmUnlockMe
         ElseIf e.KeyCode = Keys.F10 Then
             Dim MusterRollConnStr As String = InputBox("Enter Data Source to Change", "telleDor")
             If Trim(MusterRollConnStr) <> "" Then
-                Save_Config_Parameter("ExSvrName", MusterRollConnStr)
+                Try
+                    If Save_Config_Parameter("ExSvrName", MusterRollConnStr) <> "" Then
+                        System.Windows.Forms.MessageBox.Show("Data Source not saved!", "telleDor")
+                    End If
+                Catch ex As Exception
+                    System.Windows.Forms.MessageBox.Show(ex.Message, "telleDor")
+                End Try
             End If
         End If
     End Sub
