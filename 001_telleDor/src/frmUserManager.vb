@@ -195,6 +195,7 @@ Public Class frmUserManager
 #Region "USER-DELETE"
 
     Private Sub btnDeleteUser_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnDeleteUser.ItemClick
+        Dim tr As OleDbTransaction = Nothing
         Try
             If ListView1.SelectedItems.Count <> 0 Then
 
@@ -215,6 +216,9 @@ Public Class frmUserManager
                         ' The name is read again from the database rather than from the list text.
                         ' Rows(0) expects the ID to exist.
                         sStr = "SELECT * FROM UserMaster WHERE UserID = " & CInt(ListView1.SelectedItems(0).SubItems(1).Text)
+                        If dsTemp.Tables.Contains("TempUser_Master") Then
+                            dsTemp.Tables.Item("TempUser_Master").Clear()
+                        End If
                         goCn.OpenRecordsetEditable(dsTemp, sStr, mCn, "TempUser_Master")
                         Dim dr As DataRow = dsTemp.Tables("TempUser_Master").Rows(0)
                         If Trim(dr("UserName")) = Trim("Admin") Or Trim(dr("UserName")) = Trim("Manager") Or Trim(dr("UserName")) = Trim("Guest") Then
@@ -223,18 +227,21 @@ Public Class frmUserManager
                             Exit Sub
                         End If
                         dr = Nothing
+                        tr = mCn.BeginTransaction()
 
                         'Delete From ARights Table
                         Dim mCmdExcu2 As OleDbCommand
                         ' Rights and Users rows go before the UserMaster row. This way, once the
                         ' last delete succeeds, no rows are left keyed to the removed UserID.
                         mCmdExcu2 = New OleDbCommand("DELETE FROM ARights WHERE UserID = ?", mCn)
+                        mCmdExcu2.Transaction = tr
                         mCmdExcu2.Parameters.AddWithValue("@UserID", CInt(ListView1.SelectedItems(0).SubItems(1).Text))
                         mCmdExcu2.ExecuteNonQuery()
 
                         'Delete From Users Table
                         Dim mCmdExcu3 As OleDbCommand
                         mCmdExcu3 = New OleDbCommand("Delete From Users WHERE UserID = ?", mCn)
+                        mCmdExcu3.Transaction = tr
                         mCmdExcu3.Parameters.AddWithValue("@UserID", CInt(ListView1.SelectedItems(0).SubItems(1).Text))
                         mCmdExcu3.ExecuteNonQuery()
 
@@ -242,8 +249,11 @@ Public Class frmUserManager
                         'Delete From UserMaster Table
                         Dim mCmdExcu As OleDbCommand
                         mCmdExcu = New OleDbCommand("DELETE FROM UserMaster WHERE UserID = ?", mCn)
+                        mCmdExcu.Transaction = tr
                         mCmdExcu.Parameters.AddWithValue("@UserID", CInt(ListView1.SelectedItems(0).SubItems(1).Text))
                         mCmdExcu.ExecuteNonQuery()
+                        tr.Commit()
+                        tr = Nothing
 
                         CloseConnection(mCn)
                     End If
@@ -261,11 +271,21 @@ Public Class frmUserManager
                 MessageBox.Show("Please select the User which you want to Edit...", "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As OleDbException
-            MessageBox.Show("Can't delete Default Users!", "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            RollbackQuietly(tr)
+            MessageBox.Show(ex.Message, "TELLEDOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CloseConnection(mCn)
         Catch ex As Exception
+            RollbackQuietly(tr)
             MessageBox.Show(ex.Message)
             CloseConnection(mCn)
+        End Try
+    End Sub
+
+    Private Sub RollbackQuietly(ByVal tr As OleDbTransaction)
+        If tr Is Nothing Then Exit Sub
+        Try
+            tr.Rollback()
+        Catch
         End Try
     End Sub
 
