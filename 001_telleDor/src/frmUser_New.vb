@@ -240,7 +240,6 @@ Public Class frmUser_New
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         If lstAvilableDomain.SelectedIndex <> -1 Then
             adrm = True
-            ClearChkList()
             If Not lstAvilableDomain.Items.Count = 0 Then
                 Dim domainID As Integer = lstAvilableDomain.SelectedValue
                 dr = dsUser.Tables("AvlDomains").Select("DomainID=" & lstAvilableDomain.SelectedValue)(0)
@@ -262,6 +261,7 @@ Public Class frmUser_New
                         role += "," & Trim(drRole.Item("RightFlag"))
                     End If
                 Next
+                ClearChkList()
                 With drArights
                     .Item("DomainID") = domainID
                     .Item("UserID") = UserID
@@ -411,7 +411,7 @@ Public Class frmUser_New
 
 #Region " Validation "
     Private Sub txtUserName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtUserName.Validating
-        Dim sPattern As String = "^[a-zA-Z0-9()-_\s]{0,255}$"
+        Dim sPattern As String = "^[a-zA-Z0-9()\-_\s]{0,255}$"
         Dim oRegex As New System.Text.RegularExpressions.Regex(sPattern)
 
         If (Not oRegex.IsMatch(txtUserName.Text.Trim)) Then
@@ -443,7 +443,7 @@ Public Class frmUser_New
     End Sub
 
     Private Sub txtNewPassword_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtNewPassword.Validating
-        Dim sPattern As String = "^[a-zA-Z0-9()-_\s]{0,255}$"
+        Dim sPattern As String = "^[a-zA-Z0-9()\-_\s]{0,255}$"
         Dim oRegex As New System.Text.RegularExpressions.Regex(sPattern)
 
         If (Not oRegex.IsMatch(txtNewPassword.Text.Trim)) Then
@@ -459,7 +459,7 @@ Public Class frmUser_New
     End Sub
 
     Private Sub txtConfirmPassword_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtConfirmPassword.Validating
-        Dim sPattern As String = "^[a-zA-Z0-9()-_\s]{0,255}$"
+        Dim sPattern As String = "^[a-zA-Z0-9()\-_\s]{0,255}$"
         Dim oRegex As New System.Text.RegularExpressions.Regex(sPattern)
 
         If (Not oRegex.IsMatch(txtConfirmPassword.Text.Trim)) Then
