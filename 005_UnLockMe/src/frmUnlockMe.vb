@@ -43,7 +43,7 @@ Public Class frmUnlockMe
             ' "PC01\SQLEXPRESS".
             myConn.ConnectionString = "Provider=sqloledb;Data Source=" & Trim(SourceSvrName) & "\SQLEXPRESS;" & _
                                            "Initial Catalog=OneKey;User Id=sa;" & _
-                                           "Password=YOUR_PASSWORD"
+                                           "Password=" & DirectCast(System.Configuration.ConfigurationSettings.AppSettings("ExDbPassword"), String)
 
             myConn.Open()
             myCommand.Connection = myConn
