@@ -207,7 +207,7 @@ ErrLine:
 
         ' Split does not trim, so the prefix rebuilt above has exactly the stored length. Example:
         ' a prefix of 40 characters in a 100-character setting leaves the last 60 as the list.
-        DatabaseNameList = Microsoft.VisualBasic.Right(sYearSetting, Len(sYearSetting) - Len(DatabaseNameList))
+        DatabaseNameList = Microsoft.VisualBasic.Right(sYearSetting, Math.Max(0, Len(sYearSetting) - Len(DatabaseNameList)))
 
         AssignDefaultDatabases()
 
@@ -298,11 +298,11 @@ ErrLine:
                 ' A null code or one above 255 cannot fit the Byte and goes to ErrLine.
                 CompanyCode = rs.Rows(0)("CompanyCode")
                 CompanyName = Trim(rs.Rows(0)("CompanyName") & "")
-                CompanyShortName = Trim(rs.Rows(0)("CompanyShortName ") & "")
+                CompanyShortName = Trim(rs.Rows(0)("CompanyShortName") & "")
                 ' A null colour gives CLng(""), which raises an error. Fields assigned before that
                 ' point keep their new values and later ones keep their old values.
-                CompanyHiliteForeColor = CLng(rs.Rows(0)("CompanyHiliteForeColor ") & "")
-                CompanyForeColor = CLng(rs.Rows(0)("CompanyForeColor ") & "")
+                CompanyHiliteForeColor = CLng(rs.Rows(0)("CompanyHiliteForeColor") & "")
+                CompanyForeColor = CLng(rs.Rows(0)("CompanyForeColor") & "")
                 CompanyBackColor = CLng(rs.Rows(0)("CompanyBackColor") & "")
 
         End Select
@@ -518,8 +518,8 @@ ErrLine:
             .dboStockMIS = dboStockMIS
 
             .AccountingYear = AccountingYear
-            .YearStartDate = "01/04/2003"
-            .YearEndDate = "31/03/2004"
+            .YearStartDate = YearStartDate
+            .YearEndDate = YearEndDate
             .YearName = YearName
 
             .YearLockDate = YearLockDate
@@ -555,7 +555,9 @@ ErrLine:
         Dim mCVars As New CVars
         With mCVars
             .Mode = mMode
+            .dboUser = dboUser
             .dboSystem = dboSystem
+            .dboLog = dboLog
             .dboTemp = dboTemp
             .dboMaster = dboMaster
             .dboCustomer = dboCustomer
@@ -564,7 +566,10 @@ ErrLine:
             .dboStockMIS = dboStockMIS
             .dboReport = dboReport
             .dboTempReport = dboTempReport
+            .dboTempProcess = dboTempProcess
+            .dboStock = dboStock
             .AccountingYear = AccountingYear
+            .YearName = YearName
             .YearStartDate = YearStartDate
             .YearEndDate = YearEndDate
             .YearLockDate = YearLockDate
@@ -572,6 +577,7 @@ ErrLine:
             .CompanyCode = CompanyCode
             .CompanyName = CompanyName
             .CompanyShortName = CompanyShortName
+            .CompanyLockDate = CompanyLockDate
             .CompanyHiliteForeColor = CompanyHiliteForeColor
             .CompanyForeColor = CompanyForeColor
             .CompanyBackColor = CompanyBackColor
@@ -596,8 +602,11 @@ ErrLine:
             dboStockMIS = .dboStockMIS
             dboReport = .dboReport
             dboTempReport = .dboTempReport
+            dboTempProcess = .dboTempProcess
+            dboStock = .dboStock
 
             AccountingYear = .AccountingYear
+            YearName = .YearName
             YearStartDate = .YearStartDate
             YearEndDate = .YearEndDate
             YearLockDate = .YearLockDate
@@ -605,6 +614,7 @@ ErrLine:
             CompanyCode = .CompanyCode
             CompanyName = .CompanyName
             CompanyShortName = .CompanyShortName
+            CompanyLockDate = .CompanyLockDate
             CompanyHiliteForeColor = .CompanyHiliteForeColor
             CompanyForeColor = .CompanyForeColor
             CompanyBackColor = .CompanyBackColor
