@@ -7,7 +7,7 @@ Partial Public Class ConditionsEditor
         MyBase.New()
         ' gridView stays Nothing when the column's view is not a GridView. FillData, Add and
         ' Remove then return without doing anything.
-        gridView = IIf(TypeOf column.View Is DevExpress.XtraGrid.Views.Grid.GridView, CType(column.View, DevExpress.XtraGrid.Views.Grid.GridView), Nothing)
+        gridView = TryCast(column.View, DevExpress.XtraGrid.Views.Grid.GridView)
         Me.column = column
         InitializeComponent()
         ' The combo items must exist before FillData, because selecting the first entry pushes
@@ -305,7 +305,7 @@ Partial Public Class ConditionsEditor
 
     Private Sub seValue1_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles seValue1.EditValueChanged
         ' Any non-zero item count converts to True here.
-        If Me.FormatItemList.Items.Count Then
+        If Me.FormatItemList.Items.Count AndAlso CInt(icbCondition.EditValue) <> 0 Then
             btnApply.Enabled = True
         Else
             btnApply.Enabled = False
