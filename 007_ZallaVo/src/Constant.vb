@@ -25,7 +25,7 @@ Public Module Constant
 
     Public Declare Function GetKeyState Lib "user32" Alias "GetKeyState" (ByVal nVirtKey As Long) As Integer
     Public Declare Function GetAsyncKeyState Lib "user32" Alias "GetAsyncKeyState" (ByVal vKey As Long) As Integer
-    Public Declare Function SetKeyboardState Lib "user32" Alias "SetKeyboardState" (ByVal lppbKeyState As Byte) As Long
+    Public Declare Function SetKeyboardState Lib "user32" Alias "SetKeyboardState" (ByVal lppbKeyState() As Byte) As Long
     Public Declare Sub SetWindowPos Lib "user32" (ByVal hwnd As Long, ByVal hWndInsertAfter As Long, ByVal X As Long, ByVal Y As Long, ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long)
     ''' <summary>
     ''' This blocks the calling thread, so on the UI thread the forms stop repainting for the whole
@@ -36,9 +36,9 @@ Public Module Constant
     ''' lpBuffer must already hold nSize characters, and the return value says how many of them to
     ''' keep.
     ''' </summary>
-    Public Declare Function GetComputerName Lib "kernel32" Alias "GetComputerNameA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
+    Public Declare Function GetComputerName Lib "kernel32" Alias "GetComputerNameA" (ByVal lpBuffer As String, ByRef nSize As Integer) As Long
     Public Declare Function GetInputState Lib "user32" Alias "GetInputState" () As Long
-    Public Declare Sub GlobalMemoryStatus Lib "kernel32" Alias "GlobalMemoryStatus" (ByVal lpBuffer As MEMORYSTATUS)
+    Public Declare Sub GlobalMemoryStatus Lib "kernel32" Alias "GlobalMemoryStatus" (ByRef lpBuffer As MEMORYSTATUS)
     Public Declare Function GetSystemDirectory Lib "kernel32" Alias "GetSystemDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
     Public Declare Function GetWindowsDirectory Lib "kernel32" Alias "GetWindowsDirectoryA" (ByVal lpBuffer As String, ByVal nSize As Long) As Long
     ''' <summary>
@@ -281,14 +281,14 @@ Public Module Constant
 
     ' ****************************************************
     Public Structure MEMORYSTATUS
-        Private dwLength As Long
-        Private dwMemoryLoad As Long
-        Private dwTotalPhys As Long
-        Private dwAvailPhys As Long
-        Private dwTotalPageFile As Long
-        Private dwAvailPageFile As Long
-        Private dwTotalVirtual As Long
-        Private dwAvailVirtual As Long
+        Public dwLength As Integer
+        Public dwMemoryLoad As Integer
+        Public dwTotalPhys As UIntPtr
+        Public dwAvailPhys As UIntPtr
+        Public dwTotalPageFile As UIntPtr
+        Public dwAvailPageFile As UIntPtr
+        Public dwTotalVirtual As UIntPtr
+        Public dwAvailVirtual As UIntPtr
     End Structure
 
     Public ColName As String
