@@ -11,7 +11,7 @@ Partial Public Class FrmMain
         ' Progress text for this level; i is shown as the raw zero-based index.
         dlg.Caption = "Creating " & i & "th Structure"
         With view
-            If Not IsDBNull(dsRpt.Tables(tborptlevel).Rows(i).Item("RptLevelNm")) Then
+            If Not IsDBNull(dsRpt.Tables(tborptlevel).Rows(i).Item("RptLevelId")) Then
                 .Name = CStr(dsRpt.Tables(tborptlevel).Rows(i).Item("RptLevelId"))
             End If
             If Not IsDBNull(dsRpt.Tables(tborptlevel).Rows(i).Item("BorderStyle")) Then
