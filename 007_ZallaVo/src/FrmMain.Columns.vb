@@ -234,7 +234,7 @@ Partial Public Class FrmMain
                         End If
 
                         If Not IsDBNull(rs.Tables(tboRptCol).Rows(0).Item("ImageIndex")) Then
-                            .ImageIndex = CInt(Trim(rs.Tables(tboRptCol).Rows(0).Item("ImgIndex")))
+                            .ImageIndex = CInt(Trim(rs.Tables(tboRptCol).Rows(0).Item("ImageIndex")))
                         End If
                     End If
                     If Not IsDBNull(rs.Tables(tboRptCol).Rows(0).Item("MinWidth")) Then
@@ -367,8 +367,16 @@ Partial Public Class FrmMain
                         End If
                     End If
                     If goCn.FieldFound(rs.Tables(tboRptCol), "ColPreview") Then
-                        If Trim(rs.Tables(tboRptCol).Rows(0).Item("ColPreview")) Then
-                            ReDim Preserve ColPreview(colcntedit, 1)
+                        If Not IsDBNull(rs.Tables(tboRptCol).Rows(0).Item("ColPreview")) AndAlso Trim(rs.Tables(tboRptCol).Rows(0).Item("ColPreview")) Then
+                            Dim prevOld As Array = ColPreview
+                            ReDim ColPreview(colPreCnt, 1)
+                            If prevOld IsNot Nothing Then
+                                Dim r As Integer
+                                For r = 0 To Math.Min(prevOld.GetUpperBound(0), colPreCnt)
+                                    ColPreview(r, 0) = prevOld.GetValue(r, 0)
+                                    ColPreview(r, 1) = prevOld.GetValue(r, 1)
+                                Next
+                            End If
                             ' colPreCnt counts the preview columns recorded so far and gives the
                             ' row for this one.
                             ColPreview(colPreCnt, 0) = GridCol.Caption 'Array to store those column captions 
