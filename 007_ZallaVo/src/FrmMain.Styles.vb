@@ -36,7 +36,7 @@ Partial Public Class FrmMain
                 ' FontType "1" adds Bold, "2" adds Italic and "3" adds both; the strikeout and
                 ' underline flags OR in their own bits. For example, "3" with FontStrikeout true
                 ' gives Bold Or Italic Or Strikeout.
-                Dim FontType As FontStyle = IIf(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "1" Or CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "3", FontStyle.Bold, 0) Or IIf(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "2" Or CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "3", FontStyle.Italic, 0) Or IIf(CBool(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontStrikeout")) = True, FontStyle.Strikeout, 0) Or IIf(CBool(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontUnderline")) = True, FontStyle.Underline, 0)
+                Dim FontType As FontStyle = IIf(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "1" Or CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "3", FontStyle.Bold, 0) Or IIf(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "2" Or CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontType")).Trim = "3", FontStyle.Italic, 0) Or IIf(CBool(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontStrikeout")) = True, FontStyle.Strikeout, 0) Or IIf(IsDBNull(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontUnderline")) = False AndAlso CBool(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontUnderline")) = True, FontStyle.Underline, 0)
                 If FontType <> FontStyle.Regular And FontType <> FontStyle.Regular Then
                     MyStyles.Font = New Font(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontName")), CType(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("FontSize")), Single), FontType)
                 Else
@@ -62,7 +62,7 @@ Partial Public Class FrmMain
             If IsDBNull(dsRpt.Tables(tboRptStyle).Rows(i).Item("ParentStyleName")) = False Then
                 MyStyles.ParentStyleName = CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("ParentStyleName"))
             End If
-            If IsDBNull(Trim(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("StyleName")))) = False Then
+            If IsDBNull(dsRpt.Tables(tboRptStyle).Rows(i).Item("StyleName")) = False Then
                 ' An existing name is replaced instead of added again, so running this twice, or
                 ' having repeated StyleName rows, leaves one style per name and the last row wins.
                 If MyGrid.Styles.Contains(Trim(CStr(dsRpt.Tables(tboRptStyle).Rows(i).Item("StyleName")))) = True Then
@@ -85,7 +85,7 @@ Partial Public Class FrmMain
         sStr = "Select * From " & tboRptStyle & " Where StyleId = " & styleid & " "
         goCn.OpenRecordsetEditable(dsNewStyle, sStr, mCn, tboRptStyle)
         If dsNewStyle.Tables(tboRptStyle).Rows.Count > 0 Then
-            If IsDBNull(Trim(CStr(dsNewStyle.Tables(tboRptStyle).Rows(0).Item("StyleName")))) = False Then
+            If IsDBNull(dsNewStyle.Tables(tboRptStyle).Rows(0).Item("StyleName")) = False Then
                 StyleName = Trim(CStr(dsNewStyle.Tables(tboRptStyle).Rows(0).Item("StyleName")))
                 Return StyleName
             End If
@@ -167,7 +167,7 @@ Partial Public Class FrmMain
                     If i = colPreCnt - 1 Then
                         PrevText = PrevText & ColPreview(i, 0) & ": " & CurrentView.GetRowCellValue(e.RowHandle, CurrentView.Columns(ColPre)).ToString
                     Else
-                        PrevText = PrevText & ColPreview(i, 0) & ": " + CurrentView.GetRowCellValue(e.RowHandle, CurrentView.Columns(ColPre).ToString) + vbNewLine
+                        PrevText = PrevText & ColPreview(i, 0) & ": " + CurrentView.GetRowCellValue(e.RowHandle, CurrentView.Columns(ColPre)).ToString + vbNewLine
                     End If
                     Exit For
                 End If
@@ -190,6 +190,7 @@ Partial Public Class FrmMain
             Dim brush As Brush
             brush = New System.Drawing.Drawing2D.LinearGradientBrush(e.Bounds, myStyleEx.BackColor, myStyleEx.BackColor2, 1.0F)
             e.Graphics.FillRectangle(brush, e.Bounds)
+            brush.Dispose()
             With GroupPanelImage 'Draws Image at the right end of the Group Panel, vertically centred
                 ' With bounds X=0, Y=0, W=400, H=30 and a 16x16 image, the image goes at x = 400 -
                 ' 16 - 5 = 379 and y = (30 - 16) / 2 = 7.
