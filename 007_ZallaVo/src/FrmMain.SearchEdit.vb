@@ -52,13 +52,13 @@ Partial Public Class FrmMain
             Count = CType(View, DevExpress.XtraGrid.Views.Grid.GridView).DataRowCount
         End If
         j = 0 : Found = False
-        ' The column is matched by caption against ColName. If none matches, ColPos stays 0 and
-        ' the first column is searched.
+        ' The column is matched by field name or caption against ColumnName. If none matches,
+        ' ColPos stays 0 and the first column is searched.
         For i = 0 To View.Columns.Count - 1
-            If View.Columns(i).Caption = ColName Then ColPos = i : Exit For
+            If View.Columns(i).FieldName = ColumnName Or View.Columns(i).Caption = ColumnName Then ColPos = i : Exit For
         Next
         For i = StartRowHandle To Count - 1
-            s = View.GetRowCellValue(i, View.Columns(ColPos))
+            s = Convert.ToString(View.GetRowCellValue(i, View.Columns(ColPos)))
             ' CompareMethod.Text already ignores case, so each of the three tests matches the same
             ' rows.
             If InStr(s, Value, CompareMethod.Text) > 0 Or InStr(s, UCase(Value), CompareMethod.Text) > 0 Or InStr(s, LCase(Value), CompareMethod.Text) > 0 Then
@@ -77,11 +77,11 @@ Partial Public Class FrmMain
         End If
         j = 0 : Found = False
         For i = 0 To View.Columns.Count - 1
-            If View.Columns(i).Caption = ColName Then ColPos = i : Exit For
+            If View.Columns(i).FieldName = ColumnName Or View.Columns(i).Caption = ColumnName Then ColPos = i : Exit For
         Next
         ' Scans from StartRowHandle back to row 0. It returns -1 when nothing matches.
         For i = StartRowHandle To 0 Step -1
-            s = View.GetRowCellValue(i, View.Columns(ColPos))
+            s = Convert.ToString(View.GetRowCellValue(i, View.Columns(ColPos)))
             If InStr(s, Value, CompareMethod.Text) > 0 Or InStr(s, UCase(Value), CompareMethod.Text) > 0 Or InStr(s, LCase(Value), CompareMethod.Text) > 0 Then
                 Found = True : Return i
             End If
@@ -107,8 +107,11 @@ Partial Public Class FrmMain
                 If Not Dtch Is Nothing Then
                     For j = 0 To Dtch.Rows.Count - 1
                         Cmd = New OleDb.OleDbCommand
-                        ' Only the first key column is used to pick the row to update.
-                        WhereCond = UpdateKey(0) & " = ?"
+                        ' Every key column is used to pick the row to update.
+                        WhereCond = ""
+                        For Each KeyCol As String In UpdateKey
+                            If Trim(KeyCol) <> "" Then WhereCond = WhereCond + If(WhereCond = "", "", " and ") + KeyCol + " = ?"
+                        Next
                         sqlstr = "Update " + DsUp.Tables(0).TableName + " Set "
                         ' Only String, Decimal, Boolean and DateTime columns go into SET. Other
                         ' types are skipped in both the SQL and the parameters, so placeholders
@@ -117,7 +120,7 @@ Partial Public Class FrmMain
                             If DsUp.Tables(0).Columns(k).DataType.ToString = "System.String" Then
                                 sqlstr = sqlstr + DsUp.Tables(0).Columns(k).ColumnName + " = ? ,"
                                 ' String values are trimmed before saving.
-                                Cmd.Parameters.AddWithValue(DsUp.Tables(0).Columns(k).ColumnName, Dtch.Rows(j)(DsUp.Tables(0).Columns(k).ColumnName).trim)
+                                Cmd.Parameters.AddWithValue(DsUp.Tables(0).Columns(k).ColumnName, If(TypeOf Dtch.Rows(j)(DsUp.Tables(0).Columns(k).ColumnName) Is String, CStr(Dtch.Rows(j)(DsUp.Tables(0).Columns(k).ColumnName)).Trim, Dtch.Rows(j)(DsUp.Tables(0).Columns(k).ColumnName)))
                             ElseIf DsUp.Tables(0).Columns(k).DataType.ToString = "System.Decimal" Then
                                 sqlstr = sqlstr + DsUp.Tables(0).Columns(k).ColumnName + " = ? ,"
                                 Cmd.Parameters.AddWithValue(DsUp.Tables(0).Columns(k).ColumnName, Dtch.Rows(j)(DsUp.Tables(0).Columns(k).ColumnName))
@@ -134,17 +137,18 @@ Partial Public Class FrmMain
                         ' added.
                         sqlstr = sqlstr.Remove(sqlstr.Length - 1, 1)
                         sqlstr = sqlstr + " where " + WhereCond
-                        ' The key value is added last because its placeholder closes the
+                        ' The key values are added last because their placeholders close the
                         ' statement, and OleDb binds "?" parameters by position, not by name.
-                        Cmd.Parameters.AddWithValue(UpdateKey(0), Dtch.Rows(j)(UpdateKey(0)))
+                        For Each KeyCol As String In UpdateKey
+                            If Trim(KeyCol) <> "" Then Cmd.Parameters.AddWithValue(KeyCol, Dtch.Rows(j)(KeyCol))
+                        Next
                         Cmd.CommandText = sqlstr
                         Cmd.Connection = TmpCon
                         Cmd.ExecuteNonQuery()
                     Next
                 Else
-                    ' A table with no changes ends the save here, so later tables are not written
-                    ' and AcceptChanges is not reached.
-                    Exit Sub
+                    ' A table with no changes is skipped, and the save goes on to the next table.
+                    Continue For
                 End If
             Next
             ' Clears change tracking after all rows are written, so the next save does not send
