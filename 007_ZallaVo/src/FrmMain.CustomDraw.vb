@@ -63,7 +63,7 @@ Partial Public Class FrmMain
                         Case Is = "="
 
                             ' Both sides are trimmed, so "5 " and "5" count as equal.
-                            If Trim(e.CellValue) = CStr(dstemp.Tables(tboRptCustCol).Rows(rowCount)("ConditionValue")).Trim Then
+                            If Not IsDBNull(e.CellValue) AndAlso Trim(e.CellValue) = CStr(dstemp.Tables(tboRptCustCol).Rows(rowCount)("ConditionValue")).Trim Then
                                 ' A null shape means the rule paints nothing. Shape 0 draws an
                                 ' ellipse, and any other value draws a rectangle.
                                 If Not IsDBNull(dstemp.Tables(tboRptCustCol).Rows(rowCount)("shape")) Then
@@ -73,6 +73,7 @@ Partial Public Class FrmMain
                                         ' pure blue.
                                         Dim myBrush As New SolidBrush(ColorTranslator.FromWin32(dstemp.Tables(tboRptCustCol).Rows(rowCount)("Color")))
                                         e.Graphics.FillEllipse(myBrush, Bounds)
+                                        myBrush.Dispose()
                                         ' Rectangle is a structure, so Bounds is a copy of
                                         ' e.Bounds and only the text area narrows. A 100 px cell
                                         ' draws its text in 88 px.
@@ -83,6 +84,7 @@ Partial Public Class FrmMain
                                     Else
                                         Dim myBrush As New SolidBrush(ColorTranslator.FromWin32(dstemp.Tables(tboRptCustCol).Rows(rowCount)("Color")))
                                         e.Graphics.FillRectangle(myBrush, Bounds)
+                                        myBrush.Dispose()
                                         Bounds.Width -= 12
                                         e.Appearance.DrawString(cache, e.DisplayText, Bounds)
                                         e.Handled = True
@@ -93,12 +95,16 @@ Partial Public Class FrmMain
                             If e.CellValue > CStr(dstemp.Tables(tboRptCustCol).Rows(rowCount)("ConditionValue")) Then
                                 If Not IsDBNull(dstemp.Tables(tboRptCustCol).Rows(rowCount)("shape")) Then
                                     If CInt(dstemp.Tables(tboRptCustCol).Rows(rowCount)("shape")) = 0 Then
-                                        e.Graphics.FillEllipse(Brushes.LightSkyBlue, Bounds)
+                                        Dim myBrush As SolidBrush = If(IsDBNull(dstemp.Tables(tboRptCustCol).Rows(rowCount)("Color")), New SolidBrush(Color.LightSkyBlue), New SolidBrush(ColorTranslator.FromWin32(dstemp.Tables(tboRptCustCol).Rows(rowCount)("Color"))))
+                                        e.Graphics.FillEllipse(myBrush, Bounds)
+                                        myBrush.Dispose()
                                         Bounds.Width -= 12
                                         e.Appearance.DrawString(cache, e.DisplayText, Bounds)
                                         e.Handled = True
                                     Else
-                                        e.Graphics.FillRectangle(Brushes.LightSkyBlue, Bounds)
+                                        Dim myBrush As SolidBrush = If(IsDBNull(dstemp.Tables(tboRptCustCol).Rows(rowCount)("Color")), New SolidBrush(Color.LightSkyBlue), New SolidBrush(ColorTranslator.FromWin32(dstemp.Tables(tboRptCustCol).Rows(rowCount)("Color"))))
+                                        e.Graphics.FillRectangle(myBrush, Bounds)
+                                        myBrush.Dispose()
                                         Bounds.Width -= 12
                                         e.Appearance.DrawString(cache, e.DisplayText, Bounds)
                                         e.Handled = True
@@ -114,7 +120,7 @@ Partial Public Class FrmMain
         ' operator is handled.
         If UCase(e.Column.Caption) = UCase(ColName) Then
             If ColOp = "Equal" Then
-                If Trim(e.CellValue) = Trim(ColValue) Then
+                If Not IsDBNull(e.CellValue) AndAlso Trim(e.CellValue) = Trim(ColValue) Then
                     e.Graphics.FillEllipse(Brushes.LightPink, Bounds)
                     Bounds.Width -= 12
                     e.Appearance.DrawString(cache, e.DisplayText, Bounds)
@@ -122,6 +128,8 @@ Partial Public Class FrmMain
                 End If
             End If
         End If
+        cache.Dispose()
+        cn.Dispose()
 
     End Sub
 
