@@ -79,6 +79,10 @@ INSERTQRY:      goCn.OpenRecordsetEditable(DsIRpt, "Select * From " & tboRptMain
                             ' anything.
                             If MessageBox.Show("You want to change the Report Id ?", "Change ReportId", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                                 NewRpId = InputBox("Enter the New ReportId you Want.", "Enter ReportID")
+                                If NewRpId = "" Then
+                                    MsgBox("The Report Will not Imported Properlly", MsgBoxStyle.Critical, "Import Error")
+                                    Exit Sub
+                                End If
                                 ' The new id is written into every child row too, so the level,
                                 ' band and column rows stay linked to the renamed main row.
                                 dsImport.Tables(tboRptMain).Rows(0).Item("RptId") = NewRpId
@@ -181,6 +185,7 @@ INSERTQRY:      goCn.OpenRecordsetEditable(DsIRpt, "Select * From " & tboRptMain
         Dim StrSqlMain As String
         Dim rowedit As DataRow
         Dim RadId, IdCnt, ColId As Int16
+        Dim GridIdx, AdvIdx, CardIdx, StartRad As Int16
         Dim PRow As DataRow()
         ' Loads only the current report's columns. The same query is passed to DSUpdate when
         ' saving.
@@ -189,10 +194,12 @@ INSERTQRY:      goCn.OpenRecordsetEditable(DsIRpt, "Select * From " & tboRptMain
         ' LevelSerial(n, 0) holds the level id and LevelSerial(n, 1) the view kind: 0 for a grid,
         ' 2 or 3 for a banded grid, 1 for a card. It needs RelationCnt + 1 rows.
         For RadId = 0 To RelationCnt
+            StartRad = RadId
             ' Levels are paired with views by position. Each view that matches consumes the next
             ' level, so the order of LevelSerial must follow the order of the view arrays.
-            For IdCnt = 0 To GridCnt - 1
+            For IdCnt = GridIdx To GridCnt - 1
                 If LevelSerial(RadId, 1) = 0 And RadId <= RelationCnt Then
+                    GridIdx = IdCnt + 1
                     For ColId = 0 To GridViews(IdCnt).Columns.Count - 1
 
                         ' Rows are matched on the column's Name, not its FieldName. Every matching
@@ -256,8 +263,9 @@ INSERTQRY:      goCn.OpenRecordsetEditable(DsIRpt, "Select * From " & tboRptMain
                 End If
             Next
 
-            For IdCnt = 0 To AdvGridCnt - 1
+            For IdCnt = AdvIdx To AdvGridCnt - 1
                 If LevelSerial(RadId, 1) = 2 Or LevelSerial(RadId, 1) = 3 Then
+                    AdvIdx = IdCnt + 1
                     For ColId = 0 To AdGridViews(IdCnt).Columns.Count - 1
                         For Each rowedit In dsUpd.Tables(tboRptCol).Select("RptlevelId='" & LevelSerial(RadId, 0) & "' and ColName ='" & AdGridViews(IdCnt).Columns(ColId).Name & "'")
                             rowedit("Width") = AdGridViews(IdCnt).Columns(ColId).Width
@@ -270,9 +278,8 @@ INSERTQRY:      goCn.OpenRecordsetEditable(DsIRpt, "Select * From " & tboRptMain
                                 rowedit("colvisible") = True
                             End If
 
-                            ' Here the test is > 0, so a banded column at visible index 0 keeps
-                            ' its stored colorder.
-                            If AdGridViews(IdCnt).Columns(ColId).VisibleIndex > 0 Then
+                            ' Hidden banded columns keep their stored colorder.
+                            If AdGridViews(IdCnt).Columns(ColId).VisibleIndex >= 0 Then
                                 rowedit("colvisible") = True
                                 rowedit("colorder") = AdGridViews(IdCnt).Columns(ColId).VisibleIndex
                             End If
@@ -313,8 +320,9 @@ INSERTQRY:      goCn.OpenRecordsetEditable(DsIRpt, "Select * From " & tboRptMain
                 End If
             Next
 
-            For IdCnt = 0 To CardCnt - 1
+            For IdCnt = CardIdx To CardCnt - 1
                 If LevelSerial(RadId, 1) = 1 Then
+                    CardIdx = IdCnt + 1
                     For ColId = 0 To CardViews(IdCnt).Columns.Count - 1
                         PRow = dsUpd.Tables(tboRptCol).Select("RptlevelId='" & LevelSerial(RadId, 0) & "' and ColName ='" & CardViews(IdCnt).Columns(ColId).Name & "'")
                     Next
@@ -324,6 +332,8 @@ INSERTQRY:      goCn.OpenRecordsetEditable(DsIRpt, "Select * From " & tboRptMain
                     End If
                 End If
             Next
+            ' A pass that consumed levels has already moved RadId on.
+            If RadId > StartRad Then RadId = RadId - 1
         Next
 SaveChanges:
         ' Writes only when some row changed. AcceptChanges then clears the pending state, so a
