@@ -105,7 +105,7 @@ Partial Public Class FrmMain
                                     relation.Item("columntype") = "C"
                                     relation.Item("smytype") = "C"
                                     relation.Item("grpsmytype") = "C"
-                                ElseIf drColunm.DataType.ToString = "System.Date" Then
+                                ElseIf drColunm.DataType.ToString = "System.DateTime" Then
                                     relation.Item("columntype") = "D"
                                     relation.Item("smytype") = "D"
                                     relation.Item("grpsmytype") = "D"
@@ -131,6 +131,8 @@ Partial Public Class FrmMain
                                 ' Each row is written back at once, so a later column that fails
                                 ' does not undo earlier inserts.
                                 goCn.DSUpdate(oRec, mCn, sqlstring, tboRptCol)
+                                oRec.Tables.Clear()
+                            Else
                                 oRec.Tables.Clear()
                             End If
                         End If
