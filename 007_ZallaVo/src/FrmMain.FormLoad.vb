@@ -135,7 +135,7 @@ Partial Public Class FrmMain
             Me.Close()
             Exit Sub
         End If
-        Dim Rightrows As DataRow = dsRpt.Tables(tboUserRights).Select("RptId = " & goSvr.RptId)(0)
+        Dim Rightrows As DataRow = dsRpt.Tables(tboUserRights).Select("RptId = '" & Replace(goSvr.RptId, "'", "''") & "'")(0)
         ' InStr returns 1 only when the trimmed Rights value begins with "ERP". Any other value,
         ' including "ERP" later in the string, hides the report and export menus.
         If InStr(Trim(Rightrows("Rights")), "ERP") <> 1 Then
@@ -328,11 +328,15 @@ Partial Public Class FrmMain
         ' below does not run.
         If cboLevel.SelectedIndex = 0 Then
             Dim j As DevExpress.XtraGrid.Views.Grid.GridView
-            j = CType(MyGrid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            j = TryCast(MyGrid.MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            If j Is Nothing Then
+                MsgBox("This feature is not applicable for Card View")
+                Exit Sub
+            End If
             Dim colname As String
             colname = Trim(j.Name)
             Dim rotlevel() As DataRow
-            rotlevel = dsRpt.Tables(tborptlevel).Select("LevelHead='" & Trim(cboLevel.EditValue) & "'")
+            rotlevel = dsRpt.Tables(tborptlevel).Select("LevelHead='" & Replace(Trim(cboLevel.EditValue), "'", "''") & "'")
             If colname = Trim(rotlevel(0)("RptLevelId")) Then
                 If IsNothing(j) = True Then Exit Sub
                 sStr = "Select * from " & tboRptCol & " where Rptid ='" & Replace(goSvr.RptId, "'", "''") & "' and rptlevelid='" & rotlevel(0)("RptLevelId") & "'"
@@ -340,9 +344,9 @@ Partial Public Class FrmMain
                 Dim gridColumn As GridColumn
                 Dim curRows As DataRow()
                 For Each gridColumn In j.Columns
-                    curRows = adds2.Tables(tboRptCol).Select("smyfieldNm='" & gridColumn.FieldName & "'")
+                    curRows = adds2.Tables(tboRptCol).Select("smyfieldNm='" & Replace(gridColumn.FieldName, "'", "''") & "'")
                     If curRows.Length = 0 Then
-                        curRows = adds2.Tables(tboRptCol).Select("colName='" & gridColumn.Caption & "'")
+                        curRows = adds2.Tables(tboRptCol).Select("colName='" & Replace(gridColumn.Caption, "'", "''") & "'")
                     End If
                     If curRows.Length <> 0 Then
                         ' Unlike levelchange, this fills only numeric columns, and date fields are
