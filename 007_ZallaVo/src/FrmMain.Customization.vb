@@ -96,6 +96,11 @@ Partial Public Class FrmMain
         End If
         Dim SelectLevelColumnName() As DataRow
         SelectLevelColumnName = dsRpt.Tables(tborptlevel).Select("LevelHead='" & Trim(CType(cboLevelIntervalGrouping.EditValue, String)) & "'")
+        If SelectLevelColumnName.Length = 0 Then
+            cboDateField.Properties.Items.Clear()
+            EnableDisable()
+            Exit Sub
+        End If
         Dim str2 As String
         str2 = "Select * from " + tboRptCol + " where Rptid ='" + Constant.goSvr.RptId + "' and rptlevelid='" & SelectLevelColumnName(0)("RptLevelId") & "'"
 
@@ -296,6 +301,7 @@ Partial Public Class FrmMain
                     If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                         txtbtnFormula.Text = frm.formulaString
                     End If
+                    frm.Dispose()
                     Exit Sub
                 ElseIf OlViewName = Trim(CType(rw(0)("RptLevelId"), String)) Then
                     Dim frm As New frmFormulaColumn(Olview, txtbtnFormula.Text, Trim(CType(cboType.EditValue, String)), dsleveldata.Tables(Trim(Olview.Name)))
@@ -303,6 +309,7 @@ Partial Public Class FrmMain
                     If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                         txtbtnFormula.Text = frm.formulaString
                     End If
+                    frm.Dispose()
                     Exit Sub
                 End If
             Else
