@@ -167,6 +167,7 @@ Partial Public Class FrmMain
         r.Inflate(1, 1)
         Dim b As New LinearGradientBrush(r, C1, C2, -90)
         e.Graphics.FillRectangle(b, e.Bounds)
+        b.Dispose()
         r = CaptionTransform(e.Graphics, e.Bounds)
 
         Dim f As Font = New Font("Verdana", 9, FontStyle.Bold)
@@ -176,6 +177,7 @@ Partial Public Class FrmMain
         r.X = r.X - 1
         r.Y = r.Y - 1
         e.Graphics.DrawString(Caption, f, Brushes.White, r)
+        f.Dispose()
         ' Undoes the rotation applied by CaptionTransform; otherwise later painting on this
         ' Graphics would stay rotated.
         e.Graphics.ResetTransform()
