@@ -58,7 +58,7 @@ Partial Public Class FrmMain
                 If value = True Then
                     Gridview.GroupFooterShowMode = DevExpress.XtraGrid.Views.Grid.GroupFooterShowMode.VisibleAlways
                 Else
-                    Gridview.GroupFooterShowMode = True
+                    Gridview.GroupFooterShowMode = DevExpress.XtraGrid.Views.Grid.GroupFooterShowMode.Hidden
                 End If
                 If value = True Then
                     tlbgrpsummary.Hint = "Hide Group Summary Footer"
@@ -330,6 +330,7 @@ Partial Public Class FrmMain
         wait = Cursor.Current
         Cursor.Current = Cursors.WaitCursor
         dlg = New DevExpress.Utils.WaitDialogForm("Generating Preview...", "telleDor Reporting")
+        Try
         ' With "All", every registered view gets print options, so detail views and groups print
         ' fully expanded. Otherwise only the focused view is changed.
         If GridDisplayTbName = "All" Then
@@ -359,11 +360,13 @@ Partial Public Class FrmMain
             Me.PrintableComponentLink1.Component = MyGrid
             Me.PrintableComponentLink1.CreateDocument()
             Me.PrintableComponentLink1.ShowPreview()
-            dlg.Close()
-            Cursor.Current = wait
         Else
             MessageBox.Show(Me, "XtraPrinting Library is not found...", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+        Finally
+            dlg.Close()
+            Cursor.Current = wait
+        End Try
     End Sub
 #End Region
 End Class
