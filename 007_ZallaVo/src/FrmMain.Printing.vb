@@ -126,6 +126,8 @@ Partial Public Class FrmMain
             Cursor.Current = acursor
 
         Else
+            dlg.Close()
+            Cursor.Current = acursor
             MessageBox.Show(Me, "XtraPrinting Library is not found...", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
@@ -229,6 +231,8 @@ Partial Public Class FrmMain
             dlg.Close()
             Cursor.Current = acursor
         Else
+            dlg.Close()
+            Cursor.Current = acursor
             MessageBox.Show(Me, "XtraPrinting Library is not found...", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
