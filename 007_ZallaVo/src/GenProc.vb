@@ -97,6 +97,7 @@ Module GenProc
 
         ' A zero ID list means the dialog was cancelled, and "" is returned.
         If lpIDList Then
+            sPath = Space$(260)
             lResult = SHGetPathFromIDList(lpIDList, sPath)
             ' The shell allocates the ID list, so it is freed here once the path has been read
             ' from it.
@@ -131,7 +132,8 @@ Module GenProc
                 sSqlCommand = "SELECT A.ScripCode, " & DateSQL(vP2) & " AS TrxDate, MAX(A.TrxDate) AS LastTrxDate, " & _
                     "CAST(RIGHT(MAX(A.e_MaxDateRate),12) AS money) AS ClosingMarketRate" & _
                     " FROM " & tbo & " AS A" & _
-                    " WHERE A.TrxDate = " & DateSQL(vP2)
+                    " WHERE A.TrxDate = " & DateSQL(vP2) & _
+                    " GROUP BY A.ScripCode"
         End Select
         Return (sSqlCommand)
     End Function
@@ -236,7 +238,7 @@ Module GenProc
             Case "LASE"
         End Select
 L1:
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
     End Function 'dataScroller
 
