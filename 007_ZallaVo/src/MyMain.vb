@@ -61,11 +61,11 @@ L0:
         End If
         intCnt = intCnt + 1
         If blnSystem Then
-            intChk = Shell("regsvr32 /s " & strSysDir & "\" & Left$(strprgcls, InStr(strprgcls, ".") - 1) & ".dll")
+            intChk = Shell("regsvr32 /s " & strSysDir & "\" & Left$(strprgcls, InStr(strprgcls, ".") - 1) & ".dll", AppWinStyle.Hide, True)
         Else
-            intChk = Shell("regsvr32 /s " & Application.ExecutablePath & "\dll\" & Left$(strprgcls, InStr(strprgcls, ".") - 1) & ".dll")
+            intChk = Shell("regsvr32 /s " & Application.StartupPath & "\dll\" & Left$(strprgcls, InStr(strprgcls, ".") - 1) & ".dll", AppWinStyle.Hide, True)
         End If
-        ' Shell does not wait for regsvr32 to finish before Resume retries CreateObject.
+        ' Shell waits for regsvr32 to finish before Resume retries CreateObject.
         Resume
     End Function
 
@@ -171,30 +171,38 @@ L0:
         ' Refresh repaints the control before drawing. Lines drawn through CreateGraphics are not
         ' kept and disappear on the next repaint.
         picFrm.Refresh()
+        Dim g As System.Drawing.Graphics = picFrm.CreateGraphics()
         ' One line is drawn at every x from 2 to Width+1, and one at every y below, with both
         ' branches the same.
         For i = 2 To iHE
             If Right$(i, 1) = 1 Then
-                picFrm.CreateGraphics().DrawLine(System.Drawing.Pens.Black, i - iVS, 1, i - iVS, iVE)
+                g.DrawLine(System.Drawing.Pens.Black, i - iVS, 1, i - iVS, iVE)
             Else
-                picFrm.CreateGraphics().DrawLine(System.Drawing.Pens.Black, i - iVS, 1, i - iVS, iVE)
+                g.DrawLine(System.Drawing.Pens.Black, i - iVS, 1, i - iVS, iVE)
             End If
         Next
         ' Y axis
 
         For i = 2 To iVE
-            picFrm.CreateGraphics().DrawLine(System.Drawing.Pens.Black, 1, i - iHS, iHE, i - iHS)
+            g.DrawLine(System.Drawing.Pens.Black, 1, i - iHS, iHE, i - iHS)
         Next
+        g.Dispose()
 
     End Sub
 
     'Function added for drawing rectangle without fill
     Public Sub DrawRectangle(ByVal picFrm As PictureBox, ByVal X As Single, ByVal Y As Single, ByVal w As Single, ByVal h As Single, ByVal lngClr As Long, Optional ByVal bNoFill As Boolean = False)
-        If bNoFill Then
-            picFrm.CreateGraphics().DrawRectangle(System.Drawing.Pens.Black, X, Y, w, h)
-        Else
-            picFrm.CreateGraphics().FillRectangle(System.Drawing.Brushes.Black, X, Y, w, h)
-        End If
+        Using g As System.Drawing.Graphics = picFrm.CreateGraphics()
+            If bNoFill Then
+                Using p As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(CInt(lngClr)))
+                    g.DrawRectangle(p, X, Y, w, h)
+                End Using
+            Else
+                Using b As New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(CInt(lngClr)))
+                    g.FillRectangle(b, X, Y, w, h)
+                End Using
+            End If
+        End Using
     End Sub
 
 
@@ -364,13 +372,13 @@ ExitProc:
         Dim sFilePath As String
 
         ' check local folder
-        sFilePath = System.Windows.Forms.Application.ExecutablePath
+        sFilePath = System.Windows.Forms.Application.StartupPath
         sCifName = sFilePath & "\" & currMyFile
         If Start.FileExists(sCifName, "File Error", False) Then Return True
         strName = strName & vbCrLf & sCifName
 
         'check reports  folder
-        sFilePath = System.Windows.Forms.Application.ExecutablePath & "\Data"
+        sFilePath = System.Windows.Forms.Application.StartupPath & "\Data"
         sCifName = sFilePath & "\" & currMyFile
         If Start.FileExists(sCifName, "File Error", False) Then Return True
         strName = strName & vbCrLf & sCifName
