@@ -30,9 +30,9 @@ Module Start
         ' A server type other than SQL Server or Access yields an empty string.
         DateSQL = ""
         If gSvr = SvrType.sMSSQL Then
-            DateSQL = "'" & Format(dDate, "dd/mmm/yyyy") & "'"
+            DateSQL = "'" & Format(dDate, "dd/MMM/yyyy") & "'"
         ElseIf gSvr = SvrType.sAccess Then
-            DateSQL = "#" & Format(dDate, "mmm/dd/yyyy") & "#"
+            DateSQL = "#" & Format(dDate, "MMM/dd/yyyy") & "#"
         End If
     End Function
 
@@ -46,9 +46,9 @@ Module Start
     Public Function LongDateSQL(ByVal dDate As Date) As String
         LongDateSQL = ""
         If gSvr = SvrType.sMSSQL Then
-            LongDateSQL = "'" & Format(dDate, "dd mmm yyyy hh:mm:ss") & "'"
+            LongDateSQL = "'" & Format(dDate, "dd MMM yyyy HH:mm:ss") & "'"
         ElseIf gSvr = SvrType.sAccess Then
-            LongDateSQL = "#" & Format(dDate, "mmm/dd/yyyy hh:mm:ss") & "#"
+            LongDateSQL = "#" & Format(dDate, "MMM/dd/yyyy HH:mm:ss") & "#"
         End If
     End Function
 
@@ -73,10 +73,10 @@ Module Start
             Else
                 If UCase(Microsoft.VisualBasic.Left(sFormat, 2)) = "MM" Then
                     If UCase(Microsoft.VisualBasic.Left(sFormat, 3)) = "MMM" Then
-                        sFormatStyle = 101
-                        sFormat = 10
-                    Else
                         sFormatStyle = 107
+                        sFormat = 12
+                    Else
+                        sFormatStyle = 101
                         sFormat = 10
                     End If
                 Else
@@ -99,7 +99,7 @@ Module Start
         If InCollection(gclnFile, Trim(txtFileName)) Then gclnFile.Remove(Trim(txtFileName))
         ' The entry holds name, Id, description and time, separated by tabs, for callers that
         ' split on vbTab.
-        Dim sp As String = Trim(txtFileName) & vbTab & Id & vbTab & Trim(Description) & vbTab & Format(Now, "hh:mm  am/pm")
+        Dim sp As String = Trim(txtFileName) & vbTab & Id & vbTab & Trim(Description) & vbTab & Format(Now, "hh:mm  tt")
 
         gclnFile.Add(sp, Trim(txtFileName))
     End Sub
@@ -131,14 +131,14 @@ Module Start
         Dim K As Byte
         Dim sC(5), sP As String
         Dim df As DataColumn
-        If rs.Columns.Count - 1 <> 0 Then
+        If rs.Rows.Count = 0 Then
             MsgBox("End Of File", , sTitle)
             Exit Sub
         End If
         K = 0
         For Each df In rs.Columns
             I = I + 1
-            sC(K) = sC(K) & df.ColumnName & "    " & df.ToString & vbCrLf
+            sC(K) = sC(K) & df.ColumnName & "    " & rs.Rows(0)(df).ToString & vbCrLf
             If I > 20 Then
                 K = K + 1
                 I = 0
@@ -259,15 +259,15 @@ Err_Trap:
         sS = sS & Format(((FinishTime - StartTime) / 1000), "###0.0000") & "  Sec"
         LastTimeElapsed = sS
 
-        ' The control is late bound; a control without Caption or Refresh is skipped silently.
+        ' The control is late bound; a control without Text or Refresh is skipped silently.
         On Error Resume Next
         If IsNothing(ctrl) Then
         Else
-            ctrl.Caption = sS
+            ctrl.Text = sS
             ctrl.Refresh()
         End If
         On Error GoTo 0
-        FinishTime = ConvertSecToMin(Format(((FinishTime - StartTime) / 1000), "###.0000")) & "    m : ss"
+        sS = ConvertSecToMin(Format(((FinishTime - StartTime) / 1000), "###.0000")) & "    m : ss"
 
         ' The start is reset here, so consecutive calls time consecutive intervals.
         StartTime = GetTickCount()
@@ -303,7 +303,7 @@ Not_Found:
 
     Public Sub ValidateDTPickerDate(ByVal oDt As System.Windows.Forms.DateTimePicker, ByVal MinDate As Date, ByVal MaxDate As Date, ByVal DefaultDate As Date)
         On Error GoTo Err_Handler
-        If IsNothing(DefaultDate) Then DefaultDate = Minimum(MaxDate, Maximum(MinDate, Now))
+        If DefaultDate = Nothing Then DefaultDate = Minimum(MaxDate, Maximum(MinDate, Now))
 
         If (IsDBNull(oDt.Value)) Or Val(oDt.Value) = 0 Then
             oDt.Value = DefaultDate
@@ -315,15 +315,15 @@ Not_Found:
             Exit Sub
         End If
 
-        ' yyyymmdd strings are fixed width, so comparing them as text orders by calendar day and
+        ' yyyyMMdd strings are fixed width, so comparing them as text orders by calendar day and
         ' ignores the time of day.
-        If (Format(oDt.Value, "yyyymmdd") > Format(MaxDate, "yyyymmdd")) Then
+        If (Format(oDt.Value, "yyyyMMdd") > Format(MaxDate, "yyyyMMdd")) Then
             goSvr.BeepSound(1)
             GMessage(oDt.Value & " (" & Format(oDt.Value, goSvr.EntryDateFormat) & ") Should be <= " & Format(MaxDate, goSvr.EntryDateFormat))
             oDt.Value = DefaultDate
             Exit Sub
         End If
-        If (Format(oDt.Value, "yyyymmdd") < Format(MinDate, "yyyymmdd")) Then
+        If (Format(oDt.Value, "yyyyMMdd") < Format(MinDate, "yyyyMMdd")) Then
             goSvr.BeepSound(1)
             GMessage(oDt.Value & " (" & Format(oDt.Value, goSvr.EntryDateFormat) & ") Should be >= " & Format(MinDate, goSvr.EntryDateFormat))
             oDt.Value = DefaultDate
@@ -356,11 +356,11 @@ Err_Handler:
         ' year is read from positions 7-10 in both cases.
         If sFormat = "D" Then
             cfrDate = Mid(sDateStr, 1, 2) & "-" & _
-                    Format("20/" & Mid(sDateStr, 4, 2), "mmmm") & "-" & _
+                    MonthName(CInt(Mid(sDateStr, 4, 2))) & "-" & _
                    Mid(sDateStr, 7, 4)
         Else
             cfrDate = Mid(sDateStr, 4, 2) & "-" & _
-                    Format("20/" & Mid(sDateStr, 1, 2), "mmmm") & "-" & _
+                    MonthName(CInt(Mid(sDateStr, 1, 2))) & "-" & _
                     Mid(sDateStr, 7, 4)
         End If
 
@@ -411,7 +411,7 @@ Err_Handler:
         StartTime = GetTickCount()
     End Sub
 
-    Public Sub StringToArray(ByVal sStr As String, ByVal aA() As String, Optional ByVal Delimiter As Object = Nothing)
+    Public Sub StringToArray(ByVal sStr As String, ByRef aA() As String, Optional ByVal Delimiter As Object = Nothing)
         Dim iPrev, I, K As Integer
         Dim sS As String
         ReDim aA(0)
@@ -474,7 +474,7 @@ Err_Handler:
 
     Public Sub MarkAllText(ByVal Ctl As Object)
         Ctl.SelectionStart = 0
-        Ctl.SelLength = Len(Ctl.Text)
+        Ctl.SelectionLength = Len(Ctl.Text)
     End Sub
     Public Function Maximum(ByVal Q1 As Object, ByVal Q2 As Object) As Object
         ' On a tie, Q2 is returned, in Minimum as well.
