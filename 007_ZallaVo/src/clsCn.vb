@@ -32,6 +32,9 @@ Public Class clsCn
         Dim sSql As String
         For i = 0 To UBound(tboName)
             sSql = DropTableSql(dboName, tboName(i))
+            Using cmd As New OleDbCommand(sSql, mCn)
+                cmd.ExecuteNonQuery()
+            End Using
         Next i
         DropTable = True
 L0:
