@@ -366,12 +366,12 @@ Public Class clsServer
             i = InStr(sTemp, "]")
             ' Without a closing "]" the value runs to the end of the command line.
             If i > 0 Then sTemp = Left(sTemp, i - 1)
-            ' A literal "App.Path" in any case is replaced by Application.ExecutablePath,
+            ' A literal "App.Path" in any case is replaced by Application.StartupPath,
             ' keeping whatever follows it.
             i = InStr(UCase(sTemp), UCase("App.Path"))
             If i > 0 Then
                 i = i + Len("App.Path")
-                sTemp = System.Windows.Forms.Application.ExecutablePath & Mid(sTemp, i, Len(sTemp) - i + 1)
+                sTemp = System.Windows.Forms.Application.StartupPath & Mid(sTemp, i, Len(sTemp) - i + 1)
             End If
             ReadCommandParameter = Trim(sTemp)
         End If
