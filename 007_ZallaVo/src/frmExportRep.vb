@@ -42,6 +42,7 @@ Public Class frmExportRep
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If PubExportImport = True Then
+            If cboReports.SelectedIndex < 0 Then Exit Sub
             With SaveFileDialog1
                 .AddExtension = True
                 .DefaultExt = "XML"
@@ -72,10 +73,10 @@ Public Class frmExportRep
                     If Trim(ExpFileName) <> "" Then
                         ' The whole path is lowercased, then "data" goes in before the first
                         ' ".xml", so "C:\Out\R01.XML" becomes "c:\out\r01data.xml". A name with no
-                        ' ".xml" gives RPos 0, and Insert(-1) raises.
+                        ' ".xml" gives RPos 0 and is kept as it is.
                         ExpFileName = LCase(ExpFileName)
                         Dim RPos As Int16 = InStr(ExpFileName, ".xml", CompareMethod.Text)
-                        ExpFileName = ExpFileName.Insert(RPos - 1, "data")
+                        If RPos > 0 Then ExpFileName = ExpFileName.Insert(RPos - 1, "data")
                         MsgBox(ExpFileName)
                         Dim Fom As New FrmMain
                     End If
@@ -90,6 +91,7 @@ Public Class frmExportRep
                 CloseConnection(mCn)
             End If
         Else
+            If Trim(cboReports.Text) = "" Then Exit Sub
             Dim dsGridLayout As New DataSet("GridReports")
             goCn.SetConnectionProperties(mCn, goSvr.DataPath, gSvr, "Admin", "<db-password>", Nothing, Nothing)
             Dim xmlSettings As New XmlReaderSettings
@@ -133,6 +135,9 @@ Public Class frmExportRep
                     goCn.DSUpdate(dsGridLayout, mCn, "Select * from RptColumn", "RptColumn")
                     If dsGridLayout.Tables.Contains("RptStyle") Then
                         If chkStyles.Checked Then
+                            For Each drStyle As DataRow In dsGridLayout.Tables("RptStyle").Rows
+                                goCn.dbCmd("Delete from RptStyle where RptID = '" & SqlText(drStyle("RptID")) & "'", mCn)
+                            Next
                             goCn.DSUpdate(dsGridLayout, mCn, "Select * from RptStyle", "RptStyle")
                         End If
                     End If
