@@ -128,6 +128,7 @@ Partial Public Class FrmMain
                         If cnt2 = 0 Then
                             CardViews(CardCnt) = New DevExpress.XtraGrid.Views.Card.CardView
                             MyGrid.MainView = CardViews(GridCnt)
+                            If Not dsleveldata.Tables.Contains(ParentId) Then ParentId = dsleveldata.Tables(0).TableName
                             MyGrid.MainView.PopulateColumns()
                             Gridmainview = 1
                         Else
@@ -159,6 +160,7 @@ Partial Public Class FrmMain
                         If cnt2 = 0 Then
                             AdGridViews(AdvGridCnt) = New DevExpress.XtraGrid.Views.BandedGrid.AdvBandedGridView
                             MyGrid.MainView = AdGridViews(AdvGridCnt)
+                            If Not dsleveldata.Tables.Contains(ParentId) Then ParentId = dsleveldata.Tables(0).TableName
                             AdGridViews(AdvGridCnt).PopulateColumns(dsleveldata.Tables(ParentId))
                             AdGridViews(AdvGridCnt).OptionsView.ShowChildrenInGroupPanel = True
                             If Not Trim(RelationNames(cnt2, 0)) = "" Then
@@ -209,6 +211,7 @@ Partial Public Class FrmMain
                         If cnt2 = 0 Then
                             AdGridViews(AdvGridCnt) = New DevExpress.XtraGrid.Views.BandedGrid.AdvBandedGridView
                             MyGrid.MainView = AdGridViews(AdvGridCnt)
+                            If Not dsleveldata.Tables.Contains(ParentId) Then ParentId = dsleveldata.Tables(0).TableName
                             AdGridViews(AdvGridCnt).PopulateColumns(dsleveldata.Tables(ParentId))
                             AdGridViews(AdvGridCnt).OptionsView.ShowChildrenInGroupPanel = True
                             If Not Trim(RelationNames(cnt2, 0)) = "" Then
@@ -317,7 +320,7 @@ Partial Public Class FrmMain
         Dim cnt As Integer
         Dim cnt1 As Integer
 
-        Dim gdView As New DevExpress.XtraGrid.Views.Grid.GridView
+        Dim gdView As DevExpress.XtraGrid.Views.Base.ColumnView = New DevExpress.XtraGrid.Views.Grid.GridView
 
         For cnt = 0 To MyGrid.ViewCollection.Count - 1
             If MyGrid.ViewCollection(cnt).Name = ColumnRow("RptLevelId") Then
