@@ -17,6 +17,7 @@ namespace System.Data.OleDb
         public OleDbCommand() { }
         public OleDbCommand(string cmdText) { CommandText = cmdText; }
         public OleDbCommand(string cmdText, OleDbConnection connection) { CommandText = cmdText; this.connection = connection; }
+        public OleDbCommand(string cmdText, OleDbConnection connection, OleDbTransaction transaction) : this(cmdText, connection) { Transaction = transaction; }
 
         public override string CommandText { get { return commandText; } set { commandText = value ?? ""; } }
         public override int CommandTimeout { get; set; } = 30;
@@ -28,7 +29,8 @@ namespace System.Data.OleDb
 
         protected override DbConnection DbConnection { get { return connection; } set { connection = (OleDbConnection)value; } }
         protected override DbParameterCollection DbParameterCollection { get { return parameters; } }
-        protected override DbTransaction DbTransaction { get; set; }
+        public new OleDbTransaction Transaction { get; set; }
+        protected override DbTransaction DbTransaction { get { return Transaction; } set { Transaction = (OleDbTransaction)value; } }
 
         public override void Cancel() { }
         public override void Prepare() { }
@@ -91,6 +93,7 @@ namespace System.Data.OleDb
             if (connection == null) throw new InvalidOperationException("ExecuteReader: Connection property has not been initialized.");
             if (connection.State != ConnectionState.Open) throw new InvalidOperationException("ExecuteReader requires an open and available Connection. The connection's current state is closed.");
             MySqlCommand cmd = connection.Inner.CreateCommand();
+            if (Transaction != null) cmd.Transaction = Transaction.Inner;
             cmd.CommandTimeout = CommandTimeout;
             if (CommandType == CommandType.StoredProcedure)
             {

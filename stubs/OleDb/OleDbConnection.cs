@@ -49,9 +49,12 @@ namespace System.Data.OleDb
             base.Dispose(disposing);
         }
 
+        public new OleDbTransaction BeginTransaction() { return (OleDbTransaction)BeginDbTransaction(IsolationLevel.Unspecified); }
+
         protected override DbTransaction BeginDbTransaction(IsolationLevel isolationLevel)
         {
-            throw new NotSupportedException("Transactions are not used.");
+            try { return new OleDbTransaction(this, Inner.BeginTransaction(isolationLevel)); }
+            catch (MySqlException ex) { throw new OleDbException(ex); }
         }
 
         protected override DbCommand CreateDbCommand() { return new OleDbCommand(null, this); }
