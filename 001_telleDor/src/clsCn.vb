@@ -131,7 +131,7 @@ L0:
                     mcn.ConnectionString = "Provider=sqloledb;" & _
                           "Data Source=" & Trim(goSvr.ExSvrName) & _
                           "\SQLEXPRESS;Initial Catalog=" & Trim(sDatabaseSource) & _
-                          ";User Id=sa;Password=YOUR_PASSWORD"
+                          ";User Id=sa;Password=" & System.Configuration.ConfigurationManager.AppSettings("ExDbPassword")
 
                 Case clsServer.svrServerName.svrDB2
                     'Add a constant for DB2

@@ -39,7 +39,7 @@ Public Class frmUnlockMe
         Dim _Server As String
         Try
             _Server = goSvr.ExSvrName
-            connUnLockMe.ConnectionString = "Provider=sqloledb;Data Source=" & Trim(_Server) & "\SQLEXPRESS;Initial Catalog=OneKey;User Id=sa;Password=<password>"
+            connUnLockMe.ConnectionString = "Provider=sqloledb;Data Source=" & Trim(_Server) & "\SQLEXPRESS;Initial Catalog=OneKey;User Id=sa;Password=" & System.Configuration.ConfigurationManager.AppSettings("ExDbPassword")
             connUnLockMe.Open()
             oleCmd.Connection = connUnLockMe
             SqlQry = "SELECT * FROM UserMaster WHERE UserName = ? AND Password = ?"

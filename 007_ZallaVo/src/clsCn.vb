@@ -109,7 +109,7 @@ L0:
                 Case clsServer.svrServerName.svrSQLExpress
                     ' SQL Express builds the server from ExSvrName plus the SQLEXPRESS instance
                     ' and takes sDatabaseSource as the catalog, ignoring uname and pass.
-                    mcn.connectionstring = "Provider=sqloledb;Data Source=" & Trim(goSvr.ExSvrName) & "\SQLEXPRESS;Initial Catalog=" & Trim(sDatabaseSource) & ";User Id=sa;Password=<password>"
+                    mcn.connectionstring = "Provider=sqloledb;Data Source=" & Trim(goSvr.ExSvrName) & "\SQLEXPRESS;Initial Catalog=" & Trim(sDatabaseSource) & ";User Id=sa;Password=" & System.Configuration.ConfigurationManager.AppSettings("ExDbPassword")
                 Case clsServer.svrServerName.svrDB2
                     mcn.connectionstring = "Provider=IBMDADB2.1;Mode=ReadWrite;User ID=" & Trim(uname) & ";Password=" & Trim(pass) & ";Data Source=" & Trim(sDatabaseSource) & ";Persist Security Info=False;"
             End Select
