@@ -167,7 +167,7 @@ Public Module Start
     End Function
     ''' <summary>
     ''' Elapsed time is the GetTickCount difference in milliseconds, shown in seconds with four
-    ''' decimals. ctrl is late-bound and needs Caption and Refresh. Errors from a control without
+    ''' decimals. ctrl is late-bound and needs Text and Refresh. Errors from a control without
     ''' them are ignored.
     ''' </summary>
     Public Sub FinishTimer(Optional ByVal ctrl As Object = Nothing, Optional ByVal sString As Object = Nothing)
@@ -187,11 +187,11 @@ Public Module Start
         On Error Resume Next
         If IsNothing(ctrl) = True Then
         Else
-            ctrl.Caption() = sTemp1
+            ctrl.Text = sTemp1
             ctrl.Refresh()
         End If
         On Error GoTo 0
-        FinishTime = ConvertSecToMin((Format((FinishTime - StartTime) / 1000, "###.0000"))) + "    m : ss"
+        sTemp1 = ConvertSecToMin((Format((FinishTime - StartTime) / 1000, "###.0000"))) + "    m : ss"
         ' StartTime is reset here, so the next FinishTimer call measures only the time since this
         ' one.
         StartTime = GetTickCount()
@@ -226,7 +226,7 @@ Public Module Start
 
 
         'Checking if Default date is older than today else set it to today
-        If IsNothing(DefaultDate) = True Then
+        If DefaultDate = Nothing Then
             DefaultDate = Minimum(MaxDate, Maximum(MinDate, Now))
         End If
 

@@ -134,10 +134,8 @@ Public Class frmDomain
 
     Private Sub txtDomainName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtDomainName.Validating
         'checks valid domain name
-        Dim sPattern As String = "^[a-zA-Z0-9()-_\s]{0,255}$"
-        ' Inside the brackets ')-_' is a range from ')' to '_', so characters in that span such as
-        ' '.', '/', ':' and '@' also pass. {0,255} lets an empty string match, so blank names are
-        ' caught on save, not here.
+        Dim sPattern As String = "^[a-zA-Z0-9()\-_\s]{0,255}$"
+        ' {0,255} lets an empty string match, so blank names are caught on save, not here.
         Dim reg As Regex = New Regex(sPattern)
 
         If Not reg.IsMatch(txtDomainName.Text.Trim) Then
@@ -157,7 +155,7 @@ Public Class frmDomain
 
     Private Sub txtCoName_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtCoName.Validating
         'checks valid company name
-        Dim sPattern As String = "^[a-zA-Z0-9()-_\s]{0,255}$"
+        Dim sPattern As String = "^[a-zA-Z0-9()\-_\s]{0,255}$"
         Dim reg As Regex = New Regex(sPattern)
 
         If Not reg.IsMatch(txtCoName.Text.Trim) Then
