@@ -195,6 +195,19 @@ Public Class AdminJobsTests
     End Sub
 
     <Fact>
+    Public Sub Users_DeleteDefaultUserAfterAnother_Refused()
+        Db("UPDATE UserMaster SET IsLogedIn=0 WHERE UserName='Admin'")
+        Dim m = Open(Of frmUserManager)(frmMain.mnuUserManager)
+        Raise(m.TreeView1, "Enter")
+        SelectItem(m.ListView1, "User")
+        Yes(AddressOf m.btnDeleteUser.PerformClick)
+        SelectItem(m.ListView1, "Admin")
+        Yes(AddressOf m.btnDeleteUser.PerformClick)
+        Assert.Equal("Default User's can't be deleted!", Messages.Last())
+        Assert.Equal("1" & vbTab & "0", Db("SELECT (SELECT COUNT(*) FROM UserMaster WHERE UserID=1), (SELECT COUNT(*) FROM UserMaster WHERE UserID=2)"))
+    End Sub
+
+    <Fact>
     Public Sub DataServers_AddEditDelete()
         Dim m = Open(Of frmDataServer)(frmMain.mnuServerManager)
         m.lstDomains.SelectedIndex = 0

@@ -30,6 +30,14 @@ Public Class LoginTests
     End Sub
 
     <Fact>
+    Public Sub Login_UserWithNoDomainRows_SeesEveryDomainWithoutWritingRows()
+        Db("DELETE FROM Users WHERE UserID=2")
+        Login("User", "user").Close()
+        Assert.Equal({"1"}, dsUser.Tables("DomainMaster").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DomainID"))))
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM Users WHERE UserID=2"))
+    End Sub
+
+    <Fact>
     Public Sub Login_WrongPassword_Fails()
         Dim f = Login("Admin", "wrong")
         Assert.Equal({"Login Failed"}, Messages)
