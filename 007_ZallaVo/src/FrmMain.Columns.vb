@@ -368,15 +368,11 @@ Partial Public Class FrmMain
                     End If
                     If goCn.FieldFound(rs.Tables(tboRptCol), "ColPreview") Then
                         If Not IsDBNull(rs.Tables(tboRptCol).Rows(0).Item("ColPreview")) AndAlso Trim(rs.Tables(tboRptCol).Rows(0).Item("ColPreview")) Then
-                            Dim prevOld As Array = ColPreview
+                            ' ReDim Preserve cannot grow the first dimension, so the earlier rows are copied
+                            ' over: both arrays have two columns, so their rows line up in memory.
+                            Dim prevOld(,) As String = ColPreview
                             ReDim ColPreview(colPreCnt, 1)
-                            If prevOld IsNot Nothing Then
-                                Dim r As Integer
-                                For r = 0 To Math.Min(prevOld.GetUpperBound(0), colPreCnt)
-                                    ColPreview(r, 0) = prevOld.GetValue(r, 0)
-                                    ColPreview(r, 1) = prevOld.GetValue(r, 1)
-                                Next
-                            End If
+                            If prevOld IsNot Nothing Then Array.Copy(prevOld, ColPreview, Math.Min(prevOld.Length, ColPreview.Length))
                             ' colPreCnt counts the preview columns recorded so far and gives the
                             ' row for this one.
                             ColPreview(colPreCnt, 0) = GridCol.Caption 'Array to store those column captions 
