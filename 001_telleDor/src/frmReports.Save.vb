@@ -167,15 +167,16 @@ Partial Public Class frmReports
 
         Dim dr As DataRow = Nothing
         Dim response As DialogResult
+        ' A row deleted here is read with its values back in place and deleted again below.
+        Dim deletedHere As Boolean = dbcx.Row.RowState = DataRowState.Deleted
+        If deletedHere Then dbcx.Row.RejectChanges()
 
         ' Only these six tables are reloaded; for any other table dr stays Nothing.
         Select Case dbcx.Row.Table.TableName
             Case "RptMain"
                 strSQLCmd = "Select * From " & dbcx.Row.Table.TableName & " Where DomainID = " & dbcx.Row("DomainId") & " and RptID = '" & dbcx.Row("RptId").ToString.Replace("'", "''") & "'"
                 goCn.OpenRecordsetEditable(dsReload, strSQLCmd, mCn, "RptMain")
-                ' If the record no longer exists in the database, Rows(0) throws before the dialog
-                ' is shown.
-                dr = dsReload.Tables("RptMain").Rows(0)
+                If dsReload.Tables("RptMain").Rows.Count > 0 Then dr = dsReload.Tables("RptMain").Rows(0)
             Case "RptLevel"
                 strSQLCmd = "Select * from " & dbcx.Row.Table.TableName & " Where RptID = '" & dbcx.Row("RptId").ToString.Replace("'", "''") & "' and RptLevelID = '" & dbcx.Row("RptLevelId").ToString.Replace("'", "''") & "'"
                 goCn.OpenRecordsetEditable(dsReload, strSQLCmd, mCn, "RptLevel")
@@ -183,8 +184,7 @@ Partial Public Class frmReports
                 keyFields(0) = dbcx.Row("RptId")
                 keyFields(1) = dbcx.Row("RptLevelId")
                 ' Find needs a primary key on the reloaded table over these columns, in this
-                ' order; it returns Nothing when no row matches, and the loop below then fails on
-                ' dr.
+                ' order; it returns Nothing when no row matches.
                 dr = dsReload.Tables(dbcx.Row.Table.TableName).Rows.Find(keyFields)
             Case "RptColumn"
                 strSQLCmd = "Select * from " & dbcx.Row.Table.TableName & " Where RptID = '" & dbcx.Row("RptId").ToString.Replace("'", "''") & "' and RptLevelID = '" & dbcx.Row("RptLevelId").ToString.Replace("'", "''") & "' and RptColId = " & dbcx.Row("RptColId")
@@ -195,7 +195,7 @@ Partial Public Class frmReports
                 keyFields(2) = dbcx.Row("RptColId")
                 Dim filterstring As String
                 filterstring = "RptId = '" & keyFields(0) & "' and  RptLevelId  = '" & keyFields(1) & "' and RptColId = " & keyFields(2)
-                dr = dsReload.Tables(dbcx.Row.Table.TableName).Select(filterstring, "")(0)
+                For Each dr In dsReload.Tables(dbcx.Row.Table.TableName).Select(filterstring, "") : Exit For : Next
             Case "RptBand"
                 strSQLCmd = "Select * from " & dbcx.Row.Table.TableName & " Where RptID = '" & dbcx.Row("RptId").ToString.Replace("'", "''") & "' and RptLevelID = '" & dbcx.Row("RptLevelId").ToString.Replace("'", "''") & "' and RptBandId = " & dbcx.Row("RptBandId")
                 goCn.OpenRecordsetEditable(dsReload, strSQLCmd, mCn, "RptBand")
@@ -214,7 +214,7 @@ Partial Public Class frmReports
                 keyFields(1) = dbcx.Row("ParaName")
                 Dim filterstring As String
                 filterstring = "RptId = '" & keyFields(0) & "' and ParaName = '" & keyFields(1) & "'"
-                dr = dsReload.Tables(dbcx.Row.Table.TableName).Select(filterstring)(0)
+                For Each dr In dsReload.Tables(dbcx.Row.Table.TableName).Select(filterstring) : Exit For : Next
             Case "RptStyleConditions"
                 strSQLCmd = "Select *from " & dbcx.Row.Table.TableName & " Where RptID= '" & dbcx.Row("RptID").ToString.Replace("'", "''") & "'"
                 goCn.OpenRecordsetEditable(dsReload, strSQLCmd, mCn, "RptStyleConditions")
@@ -224,8 +224,14 @@ Partial Public Class frmReports
                 keyFields(2) = dbcx.Row("RptColID")
                 Dim filterstring As String
                 filterstring = "RptID = '" & keyFields(0) & "' and StyleID = " & keyFields(1) & " and RptColID = " & keyFields(2)
-                dr = dsReload.Tables(dbcx.Row.Table.TableName).Select(filterstring)(0)
+                For Each dr In dsReload.Tables(dbcx.Row.Table.TableName).Select(filterstring) : Exit For : Next
         End Select
+        If dr Is Nothing Then
+            If deletedHere Then dbcx.Row.Delete()
+            Me.Cursor = Cursors.Default
+            MessageBox.Show("The record no longer exists in the database.", dbcx.Message)
+            Return
+        End If
         ' Each column is read by position from both rows, so the reloaded table must have the same
         ' column order as the local one; both come from Select *. A row with no Original or no
         ' Current version cannot be read this way.
@@ -234,6 +240,7 @@ Partial Public Class frmReports
             mStr_ci &= dr(intIndex, DataRowVersion.Current) & vbTab
             mStr_oc &= dbcx.Row(intIndex, DataRowVersion.Current) & vbTab
         Next
+        If deletedHere Then dbcx.Row.Delete()
         strMessageText = mStr_oi & vbCrLf
         strMessageText &= mStr_ci & vbCrLf
         strMessageText &= mStr_oc & vbCrLf
@@ -267,7 +274,9 @@ Partial Public Class frmReports
 
     Private Sub btnSave_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnSave.ItemClick
         SaveDetails()
-        goCn.SetConnectionProperties(mCn, goSvr.DataPath, clsServer.svrServerName.svrSQLExpress, "Admin", "YOUR_PASSWORD", Nothing, Nothing)
+        ' Rows that could not be saved keep their edits; the reload below would replace them.
+        If ds1.HasChanges() Then Exit Sub
+        goCn.SetConnectionProperties(mCn, goSvr.DataPath, CType(gSvr, clsServer.svrServerName), "Admin", KeyPass, Nothing, Nothing)
         Dim tempq As String
         tempq = "Select *From RptComments WHERE DomainID = " & u_dDomainId
         ' Clearing first makes the reload replace the rows rather than add to the ones already

@@ -309,6 +309,55 @@ Public Class ReportWriterTests
         Shut(f)
     End Sub
 
+    ' Another session removed the report: the save says so and the edit stays to be saved again.
+    <Fact>
+    Public Sub Save_ReportRemovedUnderneath_SaysSoAndKeepsTheEdit()
+        SeedReport()
+        Dim f = Writer()
+        Pick(f, "RptMain")
+        f.txtRptHead.Text = "Mine"
+        f.btnRepApply.PerformClick()
+        Db("DELETE FROM RptMain")
+        f.btnSave.PerformClick()
+        Assert.Equal("The record no longer exists in the database.", Messages(0))
+        Dim ds1 As DataSet = GetType(frmReports).GetField("ds1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
+        Assert.Equal("Mine", ds1.Tables("RptMain").Rows(0)("RptHead"))
+        Shut(f)
+    End Sub
+
+    ' A report deleted here that another session changed: the conflict dialog shows, and Yes deletes it.
+    <Fact>
+    Public Sub Delete_ReportChangedUnderneath_ShowsConcurrencyDialog()
+        SeedReport()
+        Dim f = Writer()
+        Pick(f, "RptMain")
+        Reply = "Yes"
+        f.btnDelete.PerformClick()
+        Db("UPDATE RptMain SET RptHead = 'Theirs'")
+        f.btnSave.PerformClick()
+        Assert.Contains("Theirs", Messages.First(Function(m) m.StartsWith("Original record")))
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM RptMain"))
+        Shut(f)
+    End Sub
+
+    ' The database refuses the new comment: the save fails and the comment stays in the writer.
+    <Fact>
+    Public Sub Save_CommentRefused_KeepsTheComment()
+        SeedReport()
+        Db("CREATE TRIGGER RefuseComment BEFORE INSERT ON RptComments FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'refused'")
+        Dim f = Writer()
+        Pick(f, "RptMain")
+        f.miComments.PerformClick()
+        f.txtRptComments.Text = "Monthly totals"
+        f.btnRptCommApply.PerformClick()
+        f.btnSave.PerformClick()
+        Db("DROP TRIGGER RefuseComment")
+        Assert.Contains("Save Failed!", Messages)
+        Dim ds1 As DataSet = GetType(frmReports).GetField("ds1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
+        Assert.Equal("Monthly totals", ds1.Tables("RptComments").Rows(0)("Comments"))
+        Shut(f)
+    End Sub
+
     <Fact>
     Public Sub StyleConditionsAndSummary_OfColumn_SavedWithReport()
         SeedReport()
