@@ -181,6 +181,7 @@ Public Class frmCallPara
                                             TempDateTimePicker.Name = "D" & Trim((dr2("ParamName")))
 
                                             If Not Trim(dr2("ParamVal")) = "" Then
+                                                TempDateTimePicker.Value = CDate(Trim(dr2("ParamVal")))
                                                 TempDateTimePicker.Enabled = False
                                                 TempButton.Visible = 0
                                             End If

@@ -76,6 +76,23 @@ Public Class ViewReportTests
     End Sub
 
     <Fact>
+    Public Sub ViewCubeReportWithPresetDate_PassesThePresetDate()
+        Db("UPDATE RptURights SET Rights = 'VRP' WHERE RptID = '900003';" &
+           "INSERT INTO para_master (ParameterID, ParamName, ParaCaption, ParamType, ParamVal, QueryID, DomainID) VALUES (2, 'Since', 'Since', 2, '2024-03-05', 0, 1);" &
+           "INSERT INTO para_query_master (QueryID, ParameterID) VALUES (9001, 2)")
+        Answer = Function(f)
+                     Dim c = TryCast(f, frmCallPara)
+                     If c IsNot Nothing AndAlso c.Tag Is Nothing Then
+                         c.Tag = 1
+                         c.BeginInvoke(New Action(AddressOf c.btnOk.PerformClick))
+                     End If
+                     Return True
+                 End Function
+        Menu("Customer Cube")("View Report").PerformClick()
+        Assert.Matches("\[NC_CountD=1\]\[NC_ParaD=Since\]\[Since=[^\]]*2024\]", UserProf.Para)
+    End Sub
+
+    <Fact>
     Public Sub WithoutViewRight_ViewStaysHidden()
         Dim items = Menu("Customer Cube")
         Assert.Equal({"Export Report"}, items.Keys.ToArray())
