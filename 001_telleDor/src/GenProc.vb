@@ -311,7 +311,7 @@ errL1:
         Dim Connection As New OleDbConnection()
 
         On Error GoTo RequeryErrors
-        Connection.Open()
+        goCn.SetConnectionProperties(Connection, goSvr.DataPath, gSvr)
         For Count = 0 To VB.UBound(mrs)
         Next
 

@@ -606,7 +606,7 @@ Public Class clsServer
         Dim cn As New System.Data.OleDb.OleDbConnection
 
         'Open ComPoint connection
-        cn.Open()
+        Constant.goCn.SetConnectionProperties(cn, DataPath, gSvr)
 
         If UserId <> 0 Then GMessage("Logging Off User - " & UserName, False, "", EventTypeEnum.evtInformation)
 

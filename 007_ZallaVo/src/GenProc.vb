@@ -265,7 +265,7 @@ L1:
         Dim x As Integer
         On Error GoTo ErrRoutine
 
-        mCnFrom.Open()
+        goCn.SetConnectionProperties(mCnFrom, goSvr.dboSystem, gSvr)
         For x = 0 To UBound(mrs)
         Next
 KExit:

@@ -794,7 +794,7 @@ Public Class clsServer
         Dim tcn As OleDbConnection
 
         On Error GoTo ErrLayer
-        tcn.Open()
+        goCn.SetConnectionProperties(tcn, dboSystem, gSvr)
 
         ' The log message is written only when a user was logged in.
         If UserId <> 0 Then GMessage("Logging Off User - " & UserName, False, "", EventTypeEnum.evtInformation)
