@@ -238,7 +238,7 @@ Partial Public Class FrmMain
         strContents = strContents & vbLf
         For j As Integer = 0 To CurrentView.SelectedRowsCount - 1
             For i As Integer = 0 To CurrentView.Columns.Count - 1
-                strContents = strContents & CurrentView.GetRowCellValue(j, CurrentView.Columns(i)) & ControlChars.Tab
+                strContents = strContents & CurrentView.GetRowCellValue(CurrentView.GetSelectedRows(j), CurrentView.Columns(i)) & ControlChars.Tab
             Next
 
             strContents = strContents & vbLf

@@ -346,17 +346,22 @@ Public Class JobTests
 
     <Fact>
     Public Sub ExportSelectedRowsCopiesThemWithTheCaptions()
-        Dim copied As String = ""
+        Dim copied As String = "", second As String = "", third As String = ""
         Run(Sub(m)
                 Dim view As Object = m.MyGrid.MainView
                 view.OptionsSelection.MultiSelect = True
                 view.SelectRow(0)
+                view.SelectRow(2)
+                second = view.GetRowCellValue(1, view.Columns.ColumnByFieldName("CustomerName"))
+                third = view.GetRowCellValue(2, view.Columns.ColumnByFieldName("CustomerName"))
                 Clipboard.SetText("-")
                 m.mnuexportrows.PerformClick()
                 copied = Clipboard.GetText()
             End Sub)
         Assert.StartsWith("Customer No" & vbTab & "Customer" & vbTab, copied)
         Assert.Contains("Alder Trading", copied)
+        Assert.Contains(third, copied)
+        Assert.DoesNotContain(second, copied)
     End Sub
 
     <Fact>
