@@ -153,15 +153,12 @@ namespace Cube
 			// anything except "Custom".
 			if (Operators.CompareString(cboSummaryType.EditValue.ToString(),"Custom",false) != 0) 
 			{
-				int vl = 0;
+				double vl = 0;
 				PivotDrillDownDataSource ds = e.CreateDrillDownDataSource();
 				for (int i = 0; i <= ds.RowCount - 1; i++)
 				{
 					PivotDrillDownDataRow row = ds[i];
-					// Values are added as objects and converted back to Int32 after each row, so
-					// the running total stays whole. For example, rows of 2.4 and 2.4 give 2 after
-					// the first add and 4 after the second, rather than 4.8.
-					vl = Convert.ToInt32(Operators.AddObject(vl, row[e.DataField]));
+					vl = Convert.ToDouble(Operators.AddObject(vl, row[e.DataField]));
 				}
 				
 				// The Freight branch and the other branch scale in the same way. With 250000 and

@@ -352,6 +352,18 @@ namespace Cube.Tests
         }
 
         [Fact]
+        public void UnitConversion_KeepsTheFractionsOfTheAmounts()
+        {
+            Constant.goCn.dbCmd("INSERT INTO CubeTestSales VALUES ('West','Pear','2024-08-01',2.5)", Constant.mCn);
+            form.Close();
+            form.Dispose();
+            form = Open();
+            Get<DevExpress.XtraEditors.ComboBoxEdit>(form, "cboUnitConversion").EditValue = "hundred";
+            Call(form, "btnUnitConversion_Click");
+            Assert.Equal(0.075, Convert.ToDouble(Cell("West", "Amount In HUNDRED")), 6);
+        }
+
+        [Fact]
         public void Reopen_ShowsTheSavedStyleConditionAndFormulaColumn()
         {
             Get<DevExpress.XtraEditors.TextEdit>(form, "txtName").Text = "Double";
