@@ -26,6 +26,8 @@ Public Class ReportTests
                                 Constant.AppUsernm = userName
                                 Constant.AppDomainId = "1"
                                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 250}
+                                ' A viewer that closes itself while it loads can still be up at one tick, never at two.
+                                Dim seen As New List(Of Form)
                                 AddHandler timer.Tick, Sub()
                                                            Dim forms = Application.OpenForms.Cast(Of Form)().ToArray()
                                                            Dim boxes = forms.Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToArray()
@@ -35,6 +37,10 @@ Public Class ReportTests
                                                            Next
                                                            If boxes.Length > 0 Then Return
                                                            For Each f In forms.OfType(Of FrmMain)().Where(Function(m) m.Visible)
+                                                               If Not seen.Contains(f) Then
+                                                                   seen.Add(f)
+                                                                   Continue For
+                                                               End If
                                                                result.Shown = True
                                                                If probe IsNot Nothing Then result.Probe = probe(f)
                                                                f.Close()
