@@ -27,11 +27,15 @@ Public Class ReportWriterTests
         Application.DoEvents()
     End Sub
 
+    ' The writer's data (its ds1).
+    Private Function Data(ByVal f As frmReports) As DataSet
+        Return GetType(frmReports).GetField("ds1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
+    End Function
+
     ' Makes a row of the writer's data current, as a click on its node in the tree does.
     Private Sub Pick(ByVal f As frmReports, ByVal table As String, Optional ByVal index As Integer = 0)
         Dim t = GetType(frmReports)
-        Dim ds1 As DataSet = t.GetField("ds1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
-        t.GetField("CurrentDataRow", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(f, ds1.Tables(table).Rows(index))
+        t.GetField("CurrentDataRow", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(f, Data(f).Tables(table).Rows(index))
         t.GetMethod("ShowDataInPanel", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, Nothing)
     End Sub
 
@@ -320,8 +324,7 @@ Public Class ReportWriterTests
         Db("DELETE FROM RptMain")
         f.btnSave.PerformClick()
         Assert.Equal("The record no longer exists in the database.", Messages(0))
-        Dim ds1 As DataSet = GetType(frmReports).GetField("ds1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
-        Assert.Equal("Mine", ds1.Tables("RptMain").Rows(0)("RptHead"))
+        Assert.Equal("Mine", Data(f).Tables("RptMain").Rows(0)("RptHead"))
         Shut(f)
     End Sub
 
@@ -353,8 +356,7 @@ Public Class ReportWriterTests
         f.btnSave.PerformClick()
         Db("DROP TRIGGER RefuseComment")
         Assert.Contains("Save Failed!", Messages)
-        Dim ds1 As DataSet = GetType(frmReports).GetField("ds1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)
-        Assert.Equal("Monthly totals", ds1.Tables("RptComments").Rows(0)("Comments"))
+        Assert.Equal("Monthly totals", Data(f).Tables("RptComments").Rows(0)("Comments"))
         Shut(f)
     End Sub
 
