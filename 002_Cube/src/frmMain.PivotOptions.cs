@@ -308,7 +308,8 @@ namespace Cube
 					cboFieldHideMultipal.Properties.Items.Add(new ImageComboBoxItem(fld.Caption.ToString(),fld,-1));
 					cboFieldHideMultipal.SelectedIndex = 0;
 					
-					cboFieldMultipalTotal.Properties.Items.Remove(fld);
+					foreach (ImageComboBoxItem item in cboFieldMultipalTotal.Properties.Items)
+						if (item.Value == fld) { cboFieldMultipalTotal.Properties.Items.Remove(item); break; }
 					cboFieldMultipalTotal.SelectedIndex = 0;
 				}
 
@@ -333,7 +334,8 @@ namespace Cube
 				if (fld.CustomTotals.Count > 1)
 				{
 					fld.CustomTotals.Clear();
-					cboFieldHideMultipal.Properties.Items.Remove(fld);
+					foreach (ImageComboBoxItem item in cboFieldHideMultipal.Properties.Items)
+						if (item.Value == fld) { cboFieldHideMultipal.Properties.Items.Remove(item); break; }
 					cboFieldHideMultipal.SelectedIndex = 0;
 					cboFieldMultipalTotal.Properties.Items.Add(new ImageComboBoxItem(fld.Caption.ToString(), fld,-1));
 					cboFieldMultipalTotal.SelectedIndex = 0;
