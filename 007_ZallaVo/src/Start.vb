@@ -489,7 +489,7 @@ Err_Handler:
             s = Val(s)
         Else
         End If
-        Return UCase(PadSpace)
+        Return UCase(s)
     End Function
 
     Public Function Replicate(ByVal PF As String, ByVal PL As Integer) As String
